@@ -1,0 +1,65 @@
+Imports Telerik.WinControls.UI
+
+Imports mSecureReaderDataAccess
+
+Public Class _BaseControl
+
+
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        ' Set the form's font to match the app's font
+        Me.Font = AppCore.Font
+
+        ' Listen to font changes to change our font to match
+        AddHandler AppCore.FontChanged, AddressOf AppCore_FontChanged
+    End Sub
+    Private Sub AppCore_FontChanged(ByVal font As Font)
+        ' Update font to match the font change
+        Me.Font = font
+    End Sub
+
+    ''' <summary>
+    ''' Walks the whole control tree recursively, and Nothing is ignored.
+    ''' </summary>
+    Public Sub UpdateFonts(ctrl As Control)
+        ' Update font on form and all children
+        If Not (IsNothing(ctrl)) Then
+            If Not (IsNothing(ctrl.Controls)) Then
+                For Each childCtrl As Control In ctrl.Controls
+                    ' Make font change where possible
+                    Try
+                        Dim objFontStyle As FontStyle = childCtrl.Font.Style
+                        ' Keeps each child's own style, such as bold, and takes only family and
+                        ' size from this control's font, so a bold label stays bold.
+                        childCtrl.Font = New Font(MyBase.Font, objFontStyle)
+                    Catch ex As Exception
+                        ' A failure on one child is only logged, and its children are still
+                        ' updated.
+                        Console.WriteLine(ex.Message)
+                    End Try
+
+                    ' Also update children on children
+                    UpdateFonts(childCtrl)
+                Next
+
+                ' Apply font change to selected grids
+                If (ctrl.GetType Is GetType(RadGridView)) Then
+                    Dim grid As RadGridView = ctrl
+
+                    Dim objFontStyle As FontStyle = grid.Font.Style
+                    grid.Font = New Font(MyBase.Font, objFontStyle)
+                End If
+            End If
+        End If
+    End Sub
+
+    Private Sub _BaseControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Update fonts
+        UpdateFonts(Me)
+    End Sub
+
+End Class
