@@ -1,4 +1,4 @@
-Imports System.Text
+﻿Imports System.Text
 Imports System.Collections.Immutable
 
 Public Module Crypto
@@ -40,6 +40,18 @@ Public Module Crypto
         ''' Suboptimal, da nicht vorhersagbar, bei Char unsortiert nicht standard
         ''' </summary>
         OLD = 99
+        ''' <summary>
+        ''' Noch nicht verschlüsselt: AES, wenn nötig
+        ''' </summary>
+        NotYetCrypted = 3
+        ''' <summary>
+        ''' Nur die Basis (DES mit Key und IV)
+        ''' </summary>
+        BaseOnly = 4
+        ''' <summary>
+        ''' Für Einstellungen (AES)
+        ''' </summary>
+        RMS = 5
     End Enum
     Public Function Decrypt(ByVal data As String, ByVal password As String, Optional type As eType = eType.AES, Optional ByRef returnMsg As String = "") As String
         Select Case type

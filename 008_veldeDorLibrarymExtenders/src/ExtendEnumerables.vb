@@ -1,4 +1,4 @@
-Option Compare Text
+﻿Option Compare Text
 Option Explicit On
 Option Infer On
 
@@ -123,6 +123,11 @@ Public Module ExtendEnumerables
     End Function
 
     <Extension()>
+    Public Function Count2(ByVal sender As System.Collections.IEnumerable) As Integer
+        Return Count2(Of Object)(sender)
+    End Function
+
+    <Extension()>
     Public Function Count2(Of T)(ByVal sender As System.Collections.IEnumerable) As Integer
         If IsNothing(sender) Then
             Return 0
@@ -154,6 +159,10 @@ Public Module ExtendEnumerables
         On Error Resume Next
 
         Return Not sender.GetEnumerator().MoveNext()
+    End Function
+    <Extension()>
+    Public Function IsEmpty(ByVal sender As System.Collections.IEnumerable) As Boolean
+        Return IsEmpty(Of Object)(sender)
     End Function
 
     ''' <summary>

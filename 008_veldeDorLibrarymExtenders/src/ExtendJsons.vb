@@ -201,7 +201,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
                 If Not IsNothing(sender.Value(Of Short)("#cdata-section")) Then
                     Return sender.Value(Of Short)("#cdata-section")
                 Else
@@ -225,7 +225,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
 
                 If Not IsNothing(sender.Value(Of Integer)("#cdata-section")) Then
                     Return sender.Value(Of Integer)("#cdata-section")
@@ -250,7 +250,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
 
                 If Not IsNothing(sender.Value(Of Single)("#cdata-section")) Then
                     Return sender.Value(Of Single)("#cdata-section")
@@ -276,7 +276,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
 
                 If Not IsNothing(sender.Value(Of Decimal)("#cdata-section")) Then
                     Return sender.Value(Of Decimal)("#cdata-section")
@@ -302,7 +302,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
 
                 If Not IsNothing(sender.Value(Of Date)("#cdata-section")) Then
                     Return sender.Value(Of Date)("#cdata-section")
@@ -328,7 +328,7 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
-            If HasProperty(sender, "#cdata-section") Then
+            If ExtendObjects.HasProperty(sender, "#cdata-section") Then
 
                 If Not IsNothing(sender.Value(Of Boolean)("#cdata-section")) Then
                     Return sender.Value(Of Boolean)("#cdata-section")

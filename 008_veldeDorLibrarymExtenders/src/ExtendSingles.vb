@@ -20,11 +20,11 @@ Public Function ToMoney(sender As Single, Optional ByVal numDigitsAfterSingle As
 End Function
 <Runtime.CompilerServices.Extension()>
 Public Function FormatMoney(sender As Single, Optional ByVal numDigitsAfterSingle As Integer = 2, Optional ByVal roundTo5 As Boolean = True) As String
-    Return ExtendDecimals.FormatMoney(sender, numDigitsAfterSingle, roundTo5)
+    Return ExtendDecimals.FormatMoney(CDec(sender), numDigitsAfterSingle, roundTo5)
 End Function
 <Runtime.CompilerServices.Extension()>
 Public Function FormatMoney(sender As Single, currencyCode As String) As String
-    Return ExtendDecimals.FormatMoney(sender, currencyCode)
+    Return ExtendDecimals.FormatMoney(CDec(sender), currencyCode)
 End Function
 
 <Runtime.CompilerServices.Extension()>

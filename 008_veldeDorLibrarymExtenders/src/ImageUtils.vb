@@ -98,13 +98,13 @@ Public Class ImageUtils
 
             Select Case item.Id
                 Case 40091
-                    If Len(title) > 0 Then item.Value = ToByte(title, "UTF8")
+                    If Len(title) > 0 Then item.Value = ExtendStrings.ToByte(title, "UTF8")
                 Case 40093
-                    If Len(author) > 0 Then item.Value = ToByte(author, "UTF8")
+                    If Len(author) > 0 Then item.Value = ExtendStrings.ToByte(author, "UTF8")
                 Case 40094
-                    If Len(keywords) > 0 Then item.Value = ToByte(keywords, "UTF8")
+                    If Len(keywords) > 0 Then item.Value = ExtendStrings.ToByte(keywords, "UTF8")
                 Case 40095
-                    If Len(subject) > 0 Then item.Value = ToByte(subject, "UTF8")
+                    If Len(subject) > 0 Then item.Value = ExtendStrings.ToByte(subject, "UTF8")
             End Select
         Next
 
