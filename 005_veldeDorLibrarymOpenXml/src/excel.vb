@@ -194,7 +194,8 @@ Public Module Excel
           ' Takes the zero-based column from the reference rather than the cell's position, so
           ' cells omitted from sparse rows do not shift values. For example, "C5" gives "C" and
           ' then 2.
-          colIndex = CInt(GetColIndexByLetters(GetColumnName(r.Descendants(Of Cell).ElementAt(cellIndex).CellReference)))
+          ' Cells without a reference (as WriteFromDataSet writes them) stand at their position.
+          colIndex = If(r.Descendants(Of Cell).ElementAt(cellIndex).CellReference Is Nothing, cellIndex, CInt(GetColIndexByLetters(GetColumnName(r.Descendants(Of Cell).ElementAt(cellIndex).CellReference))))
           value = Excel.GetCellValue(doc, r.Descendants(Of Cell).ElementAt(cellIndex), columnType, columnDefaultValue)
 
           ' In the header row, value holds the cell text returned by GetCellValue.
