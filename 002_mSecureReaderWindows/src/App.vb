@@ -44,7 +44,8 @@ Public Module App
     Public Sub Main()
         ' DPI awareness is set for the whole process and must come before any window is created.
         ' The return code is not checked.
-        SetProcessDpiAwareness(_Process_DPI_Awareness.Process_System_DPI_Aware)
+        ' shcore.dll exists on Windows only; elsewhere the call is skipped.
+        Try : SetProcessDpiAwareness(_Process_DPI_Awareness.Process_System_DPI_Aware) : Catch ex As Exception : End Try
 
         Patagames.Pdf.Net.PdfCommon.Initialize("YOUR-PDFIUM-LICENSE-KEY")
 
@@ -155,24 +156,29 @@ Public Module App
     End Sub
 
     Public Sub OpenConfiguration(switchName As String, accountId As String, selectedTabName As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplaySettings(selectedTabName, switchName))
     End Sub
 
     Private Sub AppCore_OpenAccountManagerCalled(switchName As String, accountId As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayAccountManager(switchName))
     End Sub
 
     Private Sub AppCore_ShowPortfolioCalled()
+        OnMasterWindow(Sub() MasterWindow.ShowPortfolio())
     End Sub
 
     Private Sub AppCore_OpenDeviceIdManagerCalled(switchName As String, accountId As String)
     End Sub
 
     Private Sub AppCore_OpenLicensesManagerCalled(switchName As String, accountId As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayLicenseManager(accountId, switchName))
     End Sub
 
     Private Sub AppCore_OpenDocumentsManagerCalled(switchName As String, accountId As String)
     End Sub
 
     Private Sub AppCore_OpenLabelsEditorCalled(switchName As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayLabelsManager(switchName))
     End Sub
 
     Private Sub AppCore_OpenImportLicenseCalled(switchName As String, accountId As String)
@@ -182,9 +188,23 @@ Public Module App
     End Sub
 
     Private Sub AppCore_HandleInfoOverlayCalled(show As Boolean, message As String)
+        OnMasterWindow(Sub() MasterWindow.HandleInfoOverlay(show, message))
     End Sub
 
     Private Sub AppCore_OpenContentCalled(switchName As String, accountId As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayContents(switchName))
+    End Sub
+
+    ''' <summary>
+    ''' AppCore raises its events from worker threads too: the main window's work runs on its UI thread.
+    ''' </summary>
+    Private Sub OnMasterWindow(action As Action)
+        If IsNothing(MasterWindow) Then Exit Sub
+        If MasterWindow.InvokeRequired Then
+            MasterWindow.Invoke(action)
+        Else
+            action()
+        End If
     End Sub
 
     Private FormConsole As FormConsole = Nothing

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class FormConsole
-	Inherits System.Windows.Forms.Form
+	Inherits _BaseForm
 
 	'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
 	<System.Diagnostics.DebuggerNonUserCode()>

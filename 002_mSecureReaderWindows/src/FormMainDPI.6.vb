@@ -240,6 +240,7 @@ Partial Public Class FormMainDPI
     End Sub
 
     Private Sub miPortfolio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles miPortfolio.Click
+        ShowPortfolio()
     End Sub
     ''' <summary>
     ''' The device ID, licence and document managers are all scoped to the OwnerID of the current
@@ -285,6 +286,11 @@ Partial Public Class FormMainDPI
     Private Sub FillPortfolios()
         Dim currentInstanceName As String = AppSettings.SettingValue("mSecureReader.InstanceName.current", "", "", "The last selected 'Instance'", "App", True, "")
         AppCore.DebugMessage("AppCore_FillPortfolios", "Portfolios building", "")
+        If Len(currentInstanceName) = 0 Then currentInstanceName = AppCore.CurrentSwitchName
+        UcPortfolio = UcPortfolios.Instances(currentInstanceName)
+        UcPortfolio.Dock = DockStyle.Fill
+        SplitContainer1.Panel1.Controls.Clear()
+        SplitContainer1.Panel1.Controls.Add(UcPortfolio)
     End Sub
 
 #End Region
@@ -337,7 +343,7 @@ Partial Public Class FormMainDPI
     ''' At most one settings window exists. A second call reuses it, switches to the requested tab
     ''' and brings it to the front.
     ''' </summary>
-    Private Sub OpenOrDisplaySettings(selected As String, switchName As String)
+    Friend Sub OpenOrDisplaySettings(selected As String, switchName As String)
         Dim wndPersonenDaten As DocumentWindow = Nothing
 
         ' This key must match the Tag assigned when the window is created below.
@@ -379,7 +385,7 @@ Partial Public Class FormMainDPI
     ''' At most one account window exists. A later call only focuses it and leaves its content
     ''' unchanged.
     ''' </summary>
-    Private Sub OpenOrDisplayAccountManager(switchName As String)
+    Friend Sub OpenOrDisplayAccountManager(switchName As String)
         Dim wndPersonenDaten As DocumentWindow = Nothing
 
         ' This key must match the Tag assigned at creation below.

@@ -64,7 +64,7 @@ Partial Public Class FormMainDPI
     ''' This takes the owner id first, unlike the device manager, which takes the switch name
     ''' first. Positional callers must follow each signature.
     ''' </summary>
-    Private Sub OpenOrDisplayLicenseManager(ownerId As String, switchName As String)
+    Friend Sub OpenOrDisplayLicenseManager(ownerId As String, switchName As String)
 
         Dim dwndLicenseManager As Telerik.WinControls.UI.Docking.DocumentWindow =
             CType(FindDocumentWindow("wndLicenses"), DocumentWindow)
@@ -128,7 +128,7 @@ Partial Public Class FormMainDPI
         FocusDockDocument(DocumentContainer1, dwndDocumentsManager)
     End Sub
 
-    Private Sub OpenOrDisplayLabelsManager(switchName As String)
+    Friend Sub OpenOrDisplayLabelsManager(switchName As String)
 
         Dim dwndLabels As Telerik.WinControls.UI.Docking.DocumentWindow =
             CType(FindDocumentWindow("wndLabels"), DocumentWindow)
@@ -152,13 +152,14 @@ Partial Public Class FormMainDPI
         }
         dwndLabels.Controls.Add(mngLabels)
         dwndLabels.Tag = "wndLabels"
+        App.IsLabelsEditorInUse = True
         dwndLabels.TabPanel.Image = ExtendImagesAndBitmaps.Resize(Datas.Instances(AppCore.CurrentSwitchName).ImageMenueKonfiguration(Global.mSecureReader_Windows.My.Resources.Resources.contract), 24, 24)
         AddHandler dwndLabels.HandleDestroyed, AddressOf doc_HandleDestroyed
         AddDockDocument(DocumentContainer1, dwndLabels)
         FocusDockDocument(DocumentContainer1, dwndLabels)
     End Sub
 
-    Private Sub OpenOrDisplayContents(switchName As String)
+    Friend Sub OpenOrDisplayContents(switchName As String)
 
         Dim dwndDocuments As Telerik.WinControls.UI.Docking.DocumentWindow =
             CType(FindDocumentWindow("wndContents"), DocumentWindow)
