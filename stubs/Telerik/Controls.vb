@@ -20,6 +20,7 @@ Namespace Telerik.WinControls.UI
         Public Sub New()
             AutoSize = True
         End Sub
+        Public Property AutoScroll As Boolean
         Public Property TextAlignment As ContentAlignment
             Get
                 Return TextAlign
