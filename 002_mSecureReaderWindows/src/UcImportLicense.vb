@@ -75,7 +75,7 @@ Partial Public Class UcImportLicense
     ''' <summary>
     ''' Returns True when the file was taken over as the instance's licence file.
     ''' </summary>
-    Public Function ImportSrl(srl As FileInfo) As Boolean
+    Private Function ImportSrl(srl As FileInfo) As Boolean
         Dim err As String = String.Empty
         Dim result As Boolean = False
         With Datas.Instances(SwitchName)
