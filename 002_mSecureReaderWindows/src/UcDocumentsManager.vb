@@ -56,11 +56,11 @@ Partial Public Class UcDocumentsManager
 
     Private Sub RegisterLabelControlsNotPermanentlyShown()
         For Each col As ColumnHeader In lvProducts.Columns
-            ControlsHandler.RegisterControlVirtual(lvProducts, col.Name, SwitchName, $"mSecureReader.UcDocumentsManager.lvProducts.{col.Name}.Text", col.Text)
+            ControlsHandler.RegisterControlVirtual(Me, col.Name, SwitchName, $"mSecureReader.UcDocumentsManager.lvProducts.{col.Name}.Text", col.Text)
         Next
-        ControlsHandler.RegisterControlVirtual(lvProducts, "Action.download", SwitchName, "mSecureReader.UcDocumentsManager.Action.download", "herunterladen")
-        ControlsHandler.RegisterControlVirtual(lvProducts, "Action.update", SwitchName, "mSecureReader.UcDocumentsManager.Action.update", "aktualisieren")
-        ControlsHandler.RegisterControlVirtual(lvProducts, "Action.delete", SwitchName, "mSecureReader.UcDocumentsManager.Action.delete", "löschen")
+        ControlsHandler.RegisterControlVirtual(Me, "Action.download", SwitchName, "mSecureReader.UcDocumentsManager.Action.download", "herunterladen")
+        ControlsHandler.RegisterControlVirtual(Me, "Action.update", SwitchName, "mSecureReader.UcDocumentsManager.Action.update", "aktualisieren")
+        ControlsHandler.RegisterControlVirtual(Me, "Action.delete", SwitchName, "mSecureReader.UcDocumentsManager.Action.delete", "löschen")
         ControlsHandler.RegisterControl(lblStatus, "mSecureReader.UcDocumentsManager.Count", SwitchName, "$[count] Dokumente sind herunterzuladen, zu aktualisieren oder zu löschen.")
     End Sub
 
