@@ -27,7 +27,6 @@ Partial Class UcContent
         Me.tvContent = New System.Windows.Forms.TreeView()
         Me.tDescription = New System.Windows.Forms.TextBox()
         Me.lblInfo = New System.Windows.Forms.Label()
-        CType(Me.splitContent, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.splitContent.Panel1.SuspendLayout()
         Me.splitContent.Panel2.SuspendLayout()
         Me.splitContent.SuspendLayout()
@@ -88,7 +87,6 @@ Partial Class UcContent
         Me.splitContent.Panel1.ResumeLayout(False)
         Me.splitContent.Panel2.ResumeLayout(False)
         Me.splitContent.Panel2.PerformLayout()
-        CType(Me.splitContent, System.ComponentModel.ISupportInitialize).EndInit()
         Me.splitContent.ResumeLayout(False)
         Me.ResumeLayout(False)
 
