@@ -163,7 +163,7 @@ Partial Public Class DatasInstance
     ''' <param name="returnMsg">A return message in case of error</param>
     ''' <returns>True if successful</returns>
     Public Function UseLicenseNumber(ByVal licenseNumber As String,
-                                     Optional ByRef returnLogInResult As clsEnumeratorseSecureReaderLogInResult = clsEnumeratorseSecureReaderLogInResult.Fail_NO_User,
+                                     Optional ByRef returnLogInResult As srLizenz.clsEnumeratorseSecureReaderLogInResult = srLizenz.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User,
                                      Optional ByRef returnRegisterResult As clsEnumeratorseLizenz_Client_Registration_Result = clsEnumeratorseLizenz_Client_Registration_Result.ungeprueft,
                                      Optional ByRef returnMsg As String = "") As Boolean
         Dim uRes As Boolean = False
@@ -248,7 +248,7 @@ Partial Public Class DatasInstance
     ''' <param name="returnMsg">A return message in case of error</param>
     ''' <returns>True if successful</returns>
     Public Function UseLicenseContract(ByVal licenseContractId As String,
-                                     Optional ByRef returnLogInResult As clsEnumeratorseSecureReaderLogInResult = clsEnumeratorseSecureReaderLogInResult.Fail_NO_User,
+                                     Optional ByRef returnLogInResult As srLizenz.clsEnumeratorseSecureReaderLogInResult = srLizenz.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User,
                                      Optional ByRef returnRegisterResult As clsEnumeratorseLizenz_Client_Registration_Result = clsEnumeratorseLizenz_Client_Registration_Result.ungeprueft,
                                      Optional ByRef returnUsedLicenseNumber As String = "",
                                      Optional ByRef returnFreeClientsCount As Integer = 0,

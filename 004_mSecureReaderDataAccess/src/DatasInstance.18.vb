@@ -72,11 +72,6 @@ Partial Public Class DatasInstance
     Return TryGetDocumentFilename(prod, ePathType.central, returnPath, returnFile)
   End Function
 
-  Private Enum ePathType
-    local = 1
-    central = 2
-  End Enum
-
   Private Function TryGetDocumentFilename(prod As JToken, type As ePathType, Optional ByRef returnPath As String = "", Optional ByRef returnFile As String = "") As String
     Dim file As FileInfo = Nothing
     Dim ret = String.Empty

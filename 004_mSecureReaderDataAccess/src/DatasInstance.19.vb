@@ -120,12 +120,6 @@ Partial Public Class DatasInstance
 
 	End Function
 
-	Private Function IsInsideFolder(ByVal baseFolder As String, ByVal candidate As String) As Boolean
-		Dim fullBase As String = Path.GetFullPath(If(String.IsNullOrEmpty(baseFolder), ".", baseFolder)).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar) & Path.DirectorySeparatorChar
-		Dim fullCandidate As String = Path.GetFullPath(candidate)
-		Return fullCandidate.StartsWith(fullBase, StringComparison.OrdinalIgnoreCase)
-	End Function
-
 	Public Function SaveMetaDataSrd(ByVal filenameAndPath As String, Optional ByVal srdJson As JObject = Nothing, Optional ByRef returnSrdJsonMeta As JObject = Nothing) As FileInfo
 
 		Dim fi As FileInfo

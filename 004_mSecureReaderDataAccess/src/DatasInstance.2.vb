@@ -40,7 +40,7 @@ Partial Public Class DatasInstance
 	''' Looked up by SwitchName on every access and may be Nothing. Title and Url then read as
 	''' empty, and setting Url is ignored.
 	''' </summary>
-	Public ReadOnly Property Instance As srStammdaten.Instance
+	Public ReadOnly Property Instance As mSecureReaderDataAccess.Instance
 		Get
 			Return AppCore.Instance(SwitchName)
 		End Get

@@ -9,10 +9,10 @@ Imports mSecureReaderDataAccess.DataClasses
 
 Partial Public Class DatasInstance
 
-    Public Sub ReadConfigData(lic As JObject, Optional userState As Object = Nothing) Implements Datas.Load.ReadConfigData
+    Public Sub ReadConfigData(lic As JObject, Optional userState As Object = Nothing)
         If Not IsNothing(lic) Then
             Dim firstStart As Boolean
-            Dim dateFile = MyBase.PathBaseData.ConcatPath("LastFileResDownload.info")
+            Dim dateFile = Me.PathBaseData.ConcatPath("LastFileResDownload.info")
             Dim file As New FileInfo(dateFile)
             If Not file.Exists Then
                 firstStart = True

@@ -21,9 +21,6 @@ Partial Public Class DatasInstance
 
 
 
-    Public ReadOnly Property SwitchName As String
-
-    Public Property PathDocumentsLocal As String
 
 #Region "Cross Classes "
 

@@ -201,7 +201,6 @@ Partial Public Class DatasInstance
         Return AddOnlineProtokoll
     End Function
 
-    Private WithEvents ProtocolQueue As XDocument
     Private Sub ProtocolQueueTimer_Elapsed(sender As Object, e As System.Timers.ElapsedEventArgs) Handles ProtocolQueueTimer.Elapsed
         ' The list is copied with ToList first so that removing sent entries inside the loop does
         ' not disturb the enumeration. An entry is removed only when AddProtocol reports it was

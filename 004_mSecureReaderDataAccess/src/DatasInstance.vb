@@ -1,5 +1,5 @@
 Imports System.Collections.Immutable
-Imports System.Data.IDataReader
+Imports System.Data
 Imports System.Drawing
 Imports System.IO
 Imports System.Linq

@@ -127,7 +127,7 @@ Namespace srBenutzerkonto
         ''' and this method checks none of them. The register result is the return value here,
         ''' whereas NewBenutzerkontoReturnSrl hands it back through a ByRef argument.
         ''' </summary>
-        Public Function NewBenutzerkonto(ByVal Emailadresse As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal optionalKundennummer As String, ByVal Client_Anwendung_Name As String, ByVal sendWelcomeEmail As Boolean, ByRef returnKundennummer As String, ByRef returnRegister_Device_ID_Result As mSecureReaderDataAccess.clsEnumeratorseDevice_ID_Registration_Result, ByRef returnFehler As String) As mSecureReaderDataAccess.clsEnumeratorseSecureReaderRegisterResult
+        Public Function NewBenutzerkonto(ByVal Emailadresse As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal optionalKundennummer As String, ByVal Client_Anwendung_Name As String, ByVal sendWelcomeEmail As Boolean, ByRef returnKundennummer As String, ByRef returnRegister_Device_ID_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseDevice_ID_Registration_Result, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderRegisterResult
             ' A new request object per call, so no state is carried from one call to the next.
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.NewBenutzerkontoRequest = New mSecureReaderDataAccess.srBenutzerkonto.NewBenutzerkontoRequest()
             inValue.Emailadresse = Emailadresse
@@ -189,7 +189,7 @@ Namespace srBenutzerkonto
         ''' Whether registration worked is in returnRegisterResult, not in the return value, so read
         ''' that first. Inputs are the same as for NewBenutzerkonto.
         ''' </summary>
-        Public Function NewBenutzerkontoReturnSrl(ByVal Emailadresse As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal optionalKundennummer As String, ByVal Client_Anwendung_Name As String, ByVal sendWelcomeEmail As Boolean, ByRef returnKundennummer As String, ByRef returnRegisterResult As mSecureReaderDataAccess.clsEnumeratorseSecureReaderRegisterResult, ByRef returnRegister_Device_ID_Result As mSecureReaderDataAccess.clsEnumeratorseDevice_ID_Registration_Result, ByRef returnSRL_Filename As String, ByRef returnFehler As String) As Byte()
+        Public Function NewBenutzerkontoReturnSrl(ByVal Emailadresse As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal optionalKundennummer As String, ByVal Client_Anwendung_Name As String, ByVal sendWelcomeEmail As Boolean, ByRef returnKundennummer As String, ByRef returnRegisterResult As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderRegisterResult, ByRef returnRegister_Device_ID_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseDevice_ID_Registration_Result, ByRef returnSRL_Filename As String, ByRef returnFehler As String) As Byte()
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.NewBenutzerkontoReturnSrlRequest = New mSecureReaderDataAccess.srBenutzerkonto.NewBenutzerkontoReturnSrlRequest()
             inValue.Emailadresse = Emailadresse
             inValue.Passwort = Passwort
@@ -248,7 +248,7 @@ Namespace srBenutzerkonto
         ''' Benutzername_or_Kundennummer, and Kundennummer is also sent as its own field. Both go to
         ''' the service exactly as passed. Only returnFehler comes back besides the result.
         ''' </summary>
-        Public Function UpdateBenutzerkonto(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Passwort_NEW As String, ByVal Emailadresse As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal Kundennummer As String, ByVal Client_Anwendung_Name As String, ByRef returnFehler As String) As mSecureReaderDataAccess.clsEnumeratorseSecureReaderRegisterResult
+        Public Function UpdateBenutzerkonto(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Passwort_NEW As String, ByVal Emailadresse As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal Kundennummer As String, ByVal Client_Anwendung_Name As String, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderRegisterResult
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.UpdateBenutzerkontoRequest = New mSecureReaderDataAccess.srBenutzerkonto.UpdateBenutzerkontoRequest()
             inValue.Benutzername_or_Kundennummer = Benutzername_or_Kundennummer
             inValue.Passwort = Passwort
@@ -295,7 +295,7 @@ Namespace srBenutzerkonto
         ''' Same inputs as UpdateBenutzerkonto. The register result and the SRL file name come back
         ''' through ByRef arguments, and the byte array is the return value.
         ''' </summary>
-        Public Function UpdateBenutzerkontoReturnSrl(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Passwort_NEW As String, ByVal Emailadresse As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal Kundennummer As String, ByVal Client_Anwendung_Name As String, ByRef returnRegisterResult As mSecureReaderDataAccess.clsEnumeratorseSecureReaderRegisterResult, ByRef returnSRL_Filename As String, ByRef returnFehler As String) As Byte()
+        Public Function UpdateBenutzerkontoReturnSrl(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByVal Passwort_NEW As String, ByVal Emailadresse As String, ByVal Anrede_Code As String, ByVal Berufstitel_Code As String, ByVal Name As String, ByVal Vorname As String, ByVal Firma As String, ByVal Firma1 As String, ByVal Strasse As String, ByVal Hausnummer As String, ByVal Postfach As String, ByVal PLZ As String, ByVal Ort As String, ByVal Land_Code As String, ByVal Telefon As String, ByVal Telefon_Direkt As String, ByVal Telefon_Mobil As String, ByVal Telefon_Privat As String, ByVal Zusatz As String, ByVal Fax As String, ByVal Sprach_Code As String, ByVal Kundennummer As String, ByVal Client_Anwendung_Name As String, ByRef returnRegisterResult As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderRegisterResult, ByRef returnSRL_Filename As String, ByRef returnFehler As String) As Byte()
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.UpdateBenutzerkontoReturnSrlRequest = New mSecureReaderDataAccess.srBenutzerkonto.UpdateBenutzerkontoReturnSrlRequest()
             inValue.Benutzername_or_Kundennummer = Benutzername_or_Kundennummer
             inValue.Passwort = Passwort
@@ -346,7 +346,7 @@ Namespace srBenutzerkonto
         ''' The login outcome comes back in result, apart from the returned Benutzer. Read result
         ''' and returnFehler to learn why a login did not succeed.
         ''' </summary>
-        Public Function CheckBenutzerkonto(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.Benutzer
+        Public Function CheckBenutzerkonto(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.Benutzer
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.CheckBenutzerkontoRequest = New mSecureReaderDataAccess.srBenutzerkonto.CheckBenutzerkontoRequest()
             inValue.Benutzername_or_Kundennummer = Benutzername_or_Kundennummer
             inValue.Passwort = Passwort
@@ -372,7 +372,7 @@ Namespace srBenutzerkonto
         ''' Signs in with CredKey in place of name and password; Device_ID is sent with it. Outputs
         ''' are the same as for CheckBenutzerkonto.
         ''' </summary>
-        Public Function GetByCredentialsKey(ByVal CredKey As String, ByVal Device_ID As String, ByRef result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.Benutzer
+        Public Function GetByCredentialsKey(ByVal CredKey As String, ByVal Device_ID As String, ByRef result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.Benutzer
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.GetByCredentialsKeyRequest = New mSecureReaderDataAccess.srBenutzerkonto.GetByCredentialsKeyRequest()
             inValue.CredKey = CredKey
             inValue.Device_ID = Device_ID
@@ -442,7 +442,7 @@ Namespace srBenutzerkonto
         ''' Sends credentials and gets back a name string. The login outcome comes separately in
         ''' returnLogIn_Result.
         ''' </summary>
-        Public Function GetBenutzername(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As String
+        Public Function GetBenutzername(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As String
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.GetBenutzernameRequest = New mSecureReaderDataAccess.srBenutzerkonto.GetBenutzernameRequest()
             inValue.Benutzername_or_Kundennummer = Benutzername_or_Kundennummer
             inValue.Passwort = Passwort
@@ -468,7 +468,7 @@ Namespace srBenutzerkonto
         ''' separate filters sent as given. returnLogIn_Result reports the caller's login, which is
         ''' separate from the list returned.
         ''' </summary>
-        Public Function SearchBenutzerkonto(ByVal Benutzername As String, ByVal Passwort As String, ByVal searchKundennummer As String, ByVal searchEmail As String, ByVal searchName As String, ByVal searchVorname As String, ByVal searchBenutzer_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Benutzer)
+        Public Function SearchBenutzerkonto(ByVal Benutzername As String, ByVal Passwort As String, ByVal searchKundennummer As String, ByVal searchEmail As String, ByVal searchName As String, ByVal searchVorname As String, ByVal searchBenutzer_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Benutzer)
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.SearchBenutzerkontoRequest = New mSecureReaderDataAccess.srBenutzerkonto.SearchBenutzerkontoRequest()
             inValue.Benutzername = Benutzername
             inValue.Passwort = Passwort
@@ -498,7 +498,7 @@ Namespace srBenutzerkonto
         ''' returnedMaxAllowedDevices is an Integer passed ByRef, so its incoming value is sent too.
         ''' Read it after the call together with the registration result that is returned.
         ''' </summary>
-        Public Function AddDeviceId(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnedMaxAllowedDevices As Integer, ByRef returnFehler As String) As mSecureReaderDataAccess.clsEnumeratorseDevice_ID_Registration_Result
+        Public Function AddDeviceId(ByVal Benutzername_or_Kundennummer As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnedMaxAllowedDevices As Integer, ByRef returnFehler As String) As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseDevice_ID_Registration_Result
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.AddDeviceIdRequest = New mSecureReaderDataAccess.srBenutzerkonto.AddDeviceIdRequest()
             inValue.Benutzername_or_Kundennummer = Benutzername_or_Kundennummer
             inValue.Passwort = Passwort
@@ -526,7 +526,7 @@ Namespace srBenutzerkonto
         ''' Differs from DeleteMyDeviceId only in that it also sends Benutzer_ID along with the
         ''' caller's credentials.
         ''' </summary>
-        Public Function DeleteDeviceId(ByVal Benutzername As String, ByVal Passwort As String, ByVal Benutzer_ID As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
+        Public Function DeleteDeviceId(ByVal Benutzername As String, ByVal Passwort As String, ByVal Benutzer_ID As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.DeleteDeviceIdRequest = New mSecureReaderDataAccess.srBenutzerkonto.DeleteDeviceIdRequest()
             inValue.Benutzername = Benutzername
             inValue.Passwort = Passwort
@@ -552,7 +552,7 @@ Namespace srBenutzerkonto
         ''' <summary>
         ''' Sends only the caller's credentials and the Device_ID; no Benutzer_ID is involved.
         ''' </summary>
-        Public Function DeleteMyDeviceId(ByVal Benutzername As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
+        Public Function DeleteMyDeviceId(ByVal Benutzername As String, ByVal Passwort As String, ByVal Device_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.DeleteMyDeviceIdRequest = New mSecureReaderDataAccess.srBenutzerkonto.DeleteMyDeviceIdRequest()
             inValue.Benutzername = Benutzername
             inValue.Passwort = Passwort
@@ -577,7 +577,7 @@ Namespace srBenutzerkonto
         ''' <summary>
         ''' Differs from GetMyDeviceIds only in that it also sends searchBenutzer_ID.
         ''' </summary>
-        Public Function GetDeviceIds(ByVal Benutzername As String, ByVal Passwort As String, ByVal searchBenutzer_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Lizenz_Client)
+        Public Function GetDeviceIds(ByVal Benutzername As String, ByVal Passwort As String, ByVal searchBenutzer_ID As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Lizenz_Client)
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.GetDeviceIdsRequest = New mSecureReaderDataAccess.srBenutzerkonto.GetDeviceIdsRequest()
             inValue.Benutzername = Benutzername
             inValue.Passwort = Passwort
@@ -599,7 +599,7 @@ Namespace srBenutzerkonto
             Return MyBase.Channel.GetMyDeviceIds(request)
         End Function
         
-        Public Function GetMyDeviceIds(ByVal Benutzername As String, ByVal Passwort As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Lizenz_Client)
+        Public Function GetMyDeviceIds(ByVal Benutzername As String, ByVal Passwort As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As System.Collections.Generic.List(Of mSecureReaderDataAccess.srBenutzerkonto.Lizenz_Client)
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.GetMyDeviceIdsRequest = New mSecureReaderDataAccess.srBenutzerkonto.GetMyDeviceIdsRequest()
             inValue.Benutzername = Benutzername
             inValue.Passwort = Passwort
@@ -652,7 +652,7 @@ Namespace srBenutzerkonto
         ''' LogFile travels whole inside a single message, so its size counts against the message
         ''' size limits set on the binding. Credentials and customer fields go in the same request.
         ''' </summary>
-        Public Function AddClientInformations(ByVal Reader_Benutzername As String, ByVal Passwort As String, ByVal LogFile() As Byte, ByVal Kundennummer As String, ByVal Kunde_Firma As String, ByVal Kunde_Name As String, ByVal Kunde_Vorname As String, ByVal Kunde_Email As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
+        Public Function AddClientInformations(ByVal Reader_Benutzername As String, ByVal Passwort As String, ByVal LogFile() As Byte, ByVal Kundennummer As String, ByVal Kunde_Firma As String, ByVal Kunde_Name As String, ByVal Kunde_Vorname As String, ByVal Kunde_Email As String, ByRef returnLogIn_Result As mSecureReaderDataAccess.srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult, ByRef returnFehler As String) As Boolean
             Dim inValue As mSecureReaderDataAccess.srBenutzerkonto.AddClientInformationsRequest = New mSecureReaderDataAccess.srBenutzerkonto.AddClientInformationsRequest()
             inValue.Reader_Benutzername = Reader_Benutzername
             inValue.Passwort = Passwort
