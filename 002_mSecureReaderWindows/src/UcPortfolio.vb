@@ -225,7 +225,7 @@ Partial Public Class UcPortfolio
     Public Function GetPortfolioMenuWindows() As ToolStripMenuItem
         If AppCore.IsInDesignMode OrElse IsNothing(App.MasterWindow) Then Return Nothing
         Dim container As DocumentContainer = App.MasterWindow.DocumentContainer1
-        If IsNothing(container) Then Return Nothing
+        If IsNothing(container) OrElse IsNothing(container.DockManager) Then Return Nothing
 
         Dim documents = container.DockManager.DockWindows.OfType(Of DockWindow).Where(Function(dw) TypeOf dw.Tag Is LicenseItemProdukt).ToList
         If documents.Count = 0 Then Return Nothing
