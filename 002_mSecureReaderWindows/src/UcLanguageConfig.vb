@@ -56,12 +56,12 @@ Partial Public Class UcLanguageConfig
                           cbLanguages.DataSource = languages
                           cbLanguages.SelectedItem = languages.FirstOrDefault(Function(l) LanguageTools.GetLanguageIdOfLanguageCode(l.Code) = currentId)
                           IsReadyToChangeLanguage = True
+                          ' Raised on the UI thread, the handlers touch their controls directly.
+                          RaiseEvent IsReady()
                       End Sub)
         Catch ex As Exception
             AppCore.DebugMessage("UcLanguageConfig.FillLanguages", ex.Message, AppCore.CurrentSwitchName)
         End Try
-
-        RaiseEvent IsReady()
     End Sub
 
     Private Sub cbLanguages_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbLanguages.SelectedIndexChanged
