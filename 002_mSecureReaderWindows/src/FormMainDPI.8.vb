@@ -26,7 +26,7 @@ Partial Public Class FormMainDPI
         RestoreAllNeeded()
     End Sub
 
-    Private Sub UcPortfolio_OpenDocument(sender As Object, productItem As LicenseItemProdukt) Handles UcPortfolio.OpenDocument
+    Private Sub UcPortfolio_OpenDocument(productItem As LicenseItemProdukt) Handles UcPortfolio.OpenDocument
         OpenOrDisplayDocument(productItem, AppCore.CurrentSwitchName)
     End Sub
 
