@@ -300,7 +300,7 @@ Partial Public Class FormMainDPI
         FocusDockDocument(DocumentContainer1, dwndIimportDocument)
     End Sub
 
-    Private Sub OpenOrDisplaySearchAsync(searchText As String, selectedLanguageCodes As List(Of String), switchName As String)
+    Private Sub OpenOrDisplaySearchAsync(searchText As String, selectedLanguageCodes As List(Of String), switchName As String) Handles UcPortfolio.SearchCalled
         ' The lookup and tab creation run on a new thread, so this method returns before the
         ' search tab exists.
         Dim myThread As New Thread(Sub() OpenOrDisplaySearch(searchText, selectedLanguageCodes, switchName))
