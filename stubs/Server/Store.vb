@@ -4,13 +4,19 @@ Namespace Global.Server
   ''' <summary>One tab-separated table file: lines starting with # are comments, the columns are fixed by the caller.</summary>
   Public Class Table
     Public Const Notice As String = "# Stand-in for the publisher's web services (stubs/Server): plain data file, tab-separated, lines starting with # are comments."
-    Private ReadOnly _file As String
+    Private ReadOnly _name As String
     Private ReadOnly _columns As String()
 
     Public Sub New(fileName As String, ParamArray columns As String())
-      _file = Path.Combine(Store.DataPath, fileName)
+      _name = fileName
       _columns = columns
     End Sub
+
+    Private ReadOnly Property _file As String
+      Get
+        Return Path.Combine(Store.DataPath, _name)
+      End Get
+    End Property
 
     Public Function Rows() As List(Of Dictionary(Of String, String))
       Dim result As New List(Of Dictionary(Of String, String))
@@ -64,7 +70,7 @@ Namespace Global.Server
     ''' <summary>Appends one line to a log file in the data folder (protocol.log, mail.log).</summary>
     Public Sub AppendLog(fileName As String, ParamArray fields As Object())
       SyncLock Lock
-        File.AppendAllText(Path.Combine(DataPath, fileName), Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & ControlChars.Tab & String.Join(ControlChars.Tab, fields.Select(Function(f) Table.Clean(If(f Is Nothing, "", f.ToString())))) & Environment.NewLine, Text.Encoding.UTF8)
+        File.AppendAllText(Path.Combine(DataPath, fileName), Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & ControlChars.Tab & String.Join(ControlChars.Tab, fields.Select(Function(f) Table.Clean(If(f Is Nothing, "", f.ToString())))) & Environment.NewLine, New Text.UTF8Encoding(False))
       End SyncLock
     End Sub
 
