@@ -75,6 +75,12 @@ Namespace Global.Server
     Function SearchLizenzVertragSet(ByVal request As Lz.SearchLizenzVertragSetRequest) As Lz.SearchLizenzVertragSetResponse
   End Interface
 
+  <ServiceContract(Name:="Isr2Dokument", [Namespace]:="http://tempuri.org/")>
+  Public Interface Isr2Dokument
+    <OperationContract(Action:="http://tempuri.org/Isr2Dokument/GetCryptedDocumentAsByte", ReplyAction:="http://tempuri.org/Isr2Dokument/GetCryptedDocumentAsByteResponse")>
+    Function GetCryptedDocumentAsByte(ByVal request As mSecureReaderDataAccess.srDocument.GetCryptedDocumentAsByteRequest) As mSecureReaderDataAccess.srDocument.GetCryptedDocumentAsByteResponse
+  End Interface
+
   <ServiceContract(Name:="Isr2Default", [Namespace]:="http://tempuri.org/")>
   Public Interface Isr2Default
     <OperationContract(Action:="http://tempuri.org/Isr2Default/ECHO", ReplyAction:="http://tempuri.org/Isr2Default/ECHOResponse")>

@@ -1,4 +1,4 @@
-' Stand-in for the publisher's web services: console program hosting sr2Stammdaten/sr2Content/sr2Benutzerkonto/sr2Lizenz/sr2Default.svc with WSHttpBinding (security None) and plain HTTP (/generate_204, shop root, /documents/) on one port.
+' Stand-in for the publisher's web services: console program hosting sr2Stammdaten/sr2Content/sr2Benutzerkonto/sr2Lizenz/sr2Dokument/sr2Default.svc with WSHttpBinding (security None) and plain HTTP (/generate_204, shop root, /documents/) on one port.
 Imports System.Net
 
 Namespace Global.Server
@@ -15,6 +15,7 @@ Namespace Global.Server
                            New With {.Name = "sr2Content", .Impl = CObj(New Sr2Content), .Contract = GetType(Isr2Content)},
                            New With {.Name = "sr2Benutzerkonto", .Impl = CObj(New Sr2Benutzerkonto), .Contract = GetType(Isr2Benutzerkonto)},
                            New With {.Name = "sr2Lizenz", .Impl = CObj(New Sr2Lizenz), .Contract = GetType(Isr2Lizenz)},
+                           New With {.Name = "sr2Dokument", .Impl = CObj(New Sr2Dokument), .Contract = GetType(Isr2Dokument)},
                            New With {.Name = "sr2Default", .Impl = CObj(New Sr2Default), .Contract = GetType(Isr2Default)}}
         Dim host As New ServiceHost(service.Impl)
         host.AddServiceEndpoint(service.Contract, Binding(), baseUrl & service.Name & ".svc")
