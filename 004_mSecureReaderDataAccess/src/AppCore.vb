@@ -165,7 +165,7 @@ Public Module AppCore
             AppSettings.SettingValue("mSecureReader.Config.Options.protocolize Events", True, , "Defines if Protocoll-Data willbe sent or not",,, CurrentSwitchName) = value
             Try
                 Dim datasInst As DatasInstance = Datas.Instances()
-                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "ProtocolizingEnabled()", "Protocol enabled", "", "", datasInst(), value.ToString())
+                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "ProtocolizingEnabled()", "Protocol enabled", "", "", datasInst(False), value.ToString())
                 datasInst = Nothing
             Catch ex As Exception
                 ' Do nothing
@@ -210,7 +210,7 @@ Public Module AppCore
 
             Try
                 Dim datasInst As DatasInstance = Datas.Instances()
-                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AutoUpdateSrl()", "AutoUpdate SRL", "", "", datasInst(), value.ToString())
+                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AutoUpdateSrl()", "AutoUpdate SRL", "", "", datasInst(False), value.ToString())
                 datasInst = Nothing
             Catch ex As Exception
                 ' Do nothing
@@ -253,7 +253,7 @@ Public Module AppCore
             AppSettings.SettingValue("mSecureReader.Config.Options.autoupdate Srds", False, , "Defines if the License-Data will be updated periodically",,, CurrentSwitchName) = value
             Try
                 Dim datasInst As DatasInstance = Datas.Instances()
-                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AutoUpdateSrds()", "AutoUpdate SRDs", "", "", datasInst(), value.ToString())
+                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AutoUpdateSrds()", "AutoUpdate SRDs", "", "", datasInst(False), value.ToString())
                 datasInst = Nothing
             Catch
                 ' Do nothing
@@ -296,7 +296,7 @@ Public Module AppCore
             AppSettings.SettingValue("mSecureReader.Config.Options.AppUpdate Messages", True, , "Defines if Application-Updates will be notified at StartUp or not",,, CurrentSwitchName) = value
             Try
                 Dim datasInst As DatasInstance = Datas.Instances()
-                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AppUpdateMessages()", "Update Messages", "", "", datasInst(), value.ToString())
+                datasInst.AddProtocolAsync(clsEnumeratorseProtocol_Type.Info, "AppUpdateMessages()", "Update Messages", "", "", datasInst(False), value.ToString())
                 datasInst = Nothing
             Catch
                 ' Do nothing
@@ -463,7 +463,7 @@ Public Module AppCore
     Private Sub InitInstances()
         If IsInDesignMode() Then Return
 
-        DebugMode = AppStartArguments.Argument("Debug")
+        DebugMode = AppStartArguments.Argument("Debug", False)
 
 
         ' AppSettings must be initialised before the switch name and the instances filename can be
@@ -476,7 +476,7 @@ Public Module AppCore
         ' "Test" gives "InstancesTest.cfg". A command-line InstanceFile argument overrides both.
         If switchName.Equals("default", StringComparison.OrdinalIgnoreCase) Then switchName = String.Empty
 
-        Dim fn As String = AppStartArguments.Argument("InstanceFile")
+        Dim fn As String = AppStartArguments.Argument("InstanceFile", "")
         If Not CBool(Len(fn)) Then
             fn = AppSettings.SettingValue("mSecureReader.Instances.Filename", $"Instances{switchName}.cfg",, "Filename for the current Instances-Config",,, "")
         End If

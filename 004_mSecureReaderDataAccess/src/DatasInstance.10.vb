@@ -218,7 +218,7 @@ Partial Public Class DatasInstance
         If Not _LanguageIdsOfCodesCombinations.TryGetValue(codesString.ToLower(), languageIds) Then
             Dim l As ImmutableList(Of Short).Builder, combinations As ImmutableDictionary(Of String, ImmutableList(Of Short)).Builder
             l = ImmutableList.CreateBuilder(Of Short)()
-            For Each item In Me.LanguageItems(type, False)
+            For Each item As srStammdaten.Languages In Me.LanguageItems(type, False)
                 If codesString.ToLower().Contains(item.Code.ToLower()) Then
                     ' Removing before adding keeps each id once.
                     l.Remove(CShort(item.LanguageId))
@@ -255,7 +255,7 @@ Partial Public Class DatasInstance
         If Not _LanguageCodesOfCodesCombinations.TryGetValue(codesString.ToLower(), codes) Then
             Dim l As ImmutableList(Of String).Builder, combinations As ImmutableDictionary(Of String, ImmutableList(Of String)).Builder
             l = ImmutableList.CreateBuilder(Of String)()
-            For Each item In Me.LanguageItems(type, False)
+            For Each item As srStammdaten.Languages In Me.LanguageItems(type, False)
                 If codesString.ToLower().Contains(item.Code.ToLower()) Then
                     l.Remove(item.Code.ToUpper())
                     l.Add(item.Code.ToUpper())

@@ -13,7 +13,7 @@ Partial Public Class DatasInstance
             ' Only replies tagged with this instance's id are handled. The handler is then
             ' removed, so each request is processed once.
             If CStr(e.UserState) = InstanceId Then
-                RemoveHandler Instances(SwitchName).wsStammdaten.GetLabelItemsShortCompleted, AddressOf wsStammdaten_GetLabelItemsShort
+                RemoveHandler Services.Instances(SwitchName).wsStammdaten.GetLabelItemsShortCompleted, AddressOf wsStammdaten_GetLabelItemsShort
 
                 If (Not IsNothing(e.Result)) Then
                     ' A null or empty result leaves both the saved file and the cache unchanged.
@@ -99,7 +99,7 @@ Partial Public Class DatasInstance
         End If
 
         Try
-            Dim oService = Instances(SwitchName)
+            Dim oService = Services.Instances(SwitchName)
 
             Dim labels As ImmutableList(Of srStammdaten.LabelModelSimple) = Nothing
             Dim builder1 = LabelItems.ToBuilder()
@@ -203,10 +203,10 @@ Partial Public Class DatasInstance
         Dim t As New Threading.Thread(
             Sub()
 
-                WaitForTrue(New Func(Of Boolean)(Function() LanguageItems.Any))
+                WaitForTrue(New Func(Of Boolean)(Function() LanguageItems(eLanguagesType.Ui).Any))
                 WaitForTrue(New Func(Of Boolean)(Function() LabelItems.Any))
 
-                Translations.DownloadLabelTextsAsExcel(savePath, LanguageItems, LabelItems)
+                Me.DownloadLabelTextsAsExcel(savePath, userState)
 
             End Sub) With {.Name = "DownloadLabelTextsAsExcel()"}
 

@@ -43,14 +43,14 @@ Partial Public Class DatasInstance
 		Dim result As Boolean = False
 
 		' V2.00.16825 Usermanagement ' V2.00.16807 Login
-		Instances(SwitchName).ClearUserStates()
+		Services.Instances(SwitchName).ClearUserStates()
 
 		Try
 			' A forced download implies a reload: the local file read is skipped and the
 			' LicenseLoaded shortcut is ignored.
 			If forceReDownloadLicense Then forceReloadLicense = True
 
-			Dim Instance As ServiceInstance = Instances(SwitchName)
+			Dim Instance As ServiceInstance = Services.Instances(SwitchName)
 
 			Dim login As String = Instance.Username
 			Dim pwd As String = Instance.Password
@@ -195,7 +195,7 @@ Me1:
 
 
 					RaiseEvent LoadLicenseStatus(DataClasses.LabelTools.Text("mSecureReader.Portfolio.Status.open License.validate", "überprüfe ihre Lizenz...", , SwitchName), False, userState)
-					Dim dsi As ServiceInstance = Instances(SwitchName)
+					Dim dsi As ServiceInstance = Services.Instances(SwitchName)
 
 					' AndAlso binds tighter than OrElse: a credential key alone, or both login
 					' and password, are enough.
@@ -251,7 +251,7 @@ Me2:
 						Exit Try
 					End If
 
-					Instances(SwitchName).ClearUserStates()
+					Services.Instances(SwitchName).ClearUserStates()
 
 
 					' A licence without products triggers one re-download when online.

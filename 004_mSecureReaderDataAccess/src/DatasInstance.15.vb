@@ -283,8 +283,8 @@ Partial Public Class DatasInstance
                         If .IsOnline(False, remark) = True Then
                             Dim currentLoginResult As srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult = srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
                             Try
-                                Dim lizenzclient As IEnumerable(Of Lizenz_Client) = .wsBenutzerkonto.GetMyDeviceIds(alternateUsernameForOnlineCheck, alternatePasswordForOnlineCheck, currentLoginResult, returnMsg)
-                                If lizenzclient.Any(Function(it) it.Device_Id.Equals(currentDeviceId, StringComparison.OrdinalIgnoreCase)) = False Then
+                                Dim lizenzclient As IEnumerable(Of srBenutzerkonto.Lizenz_Client) = .wsBenutzerkonto.GetMyDeviceIds(alternateUsernameForOnlineCheck, alternatePasswordForOnlineCheck, currentLoginResult, returnMsg)
+                                If lizenzclient.Any(Function(it) it.ID_Device.Equals(currentDeviceId, StringComparison.OrdinalIgnoreCase)) = False Then
                                     Dim deviceIdResult As srBenutzerkonto.clsEnumeratorseDevice_ID_Registration_Result = srBenutzerkonto.clsEnumeratorseDevice_ID_Registration_Result.ungeprueft
                                     Dim addLoginResult As srLizenz.clsEnumeratorseSecureReaderLogInResult = srLizenz.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
                                     If AddDeviceIdWithQuestion(currentDeviceId, deviceIdResult, addLoginResult, "", Nothing) Then

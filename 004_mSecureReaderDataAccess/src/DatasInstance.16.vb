@@ -179,7 +179,7 @@ Partial Public Class DatasInstance
                 ' returnMsg is ByRef and the service writes its own message into it, so it is
                 ' cleared first to drop any caller value.
                 returnMsg = String.Empty
-                returnRegisterResult = instance.wsLizenz.UseLizenzNummerReg(instance.Username, instance.Password, instance.DeviceId, LanguageTools.CurrentLanguageId, returnLogInResult, Me.Version(False), licenseNumber, anotherDevice, returnMsg)
+                returnRegisterResult = instance.wsLizenz.UseLizenzNummerReg(instance.Username, instance.Password, instance.DeviceId, LanguageTools.CurrentLanguageId, returnLogInResult, Me.UserId(False), licenseNumber, anotherDevice, returnMsg)
                 Select Case returnRegisterResult
                     Case clsEnumeratorseLizenz_Client_Registration_Result.registriert, clsEnumeratorseLizenz_Client_Registration_Result.registriert_fuer_gewuenschten_Benutzer
                         ' The server accepted the number, so the licence data is loaded again
@@ -222,14 +222,14 @@ Partial Public Class DatasInstance
                 ' Reached when there is no username or no network; returns the standard
                 ' connection-error text.
                 AddProtocolAsync(clsEnumeratorseProtocol_Type.Err,
-                                   "SendEmailValidationEmail(a)", "could Not send Validation-Email", netAccessError, "", Me.Version(False), instance.Username, "", "", "", "", "", "", "", "")
+                                   "SendEmailValidationEmail(a)", "could Not send Validation-Email", netAccessError, "", Me.UserId(False), instance.Username, "", "", "", "", "", "", "", "")
                 returnMsg = LabelTools.DefaultTextConnectionError(netAccessError, 0, Me.SwitchName)
                 uRes = False
             End If
         Catch ex As Exception
             ' The caller gets the raw exception message.
             AddProtocolAsync(clsEnumeratorseProtocol_Type.Err,
-                                   "SendEmailValidationEmail(b)", "could Not send Validation-Email", ex.Message, "", Me.Version(False), instance.Username, "", "", "", "", "", "", "", "")
+                                   "SendEmailValidationEmail(b)", "could Not send Validation-Email", ex.Message, "", Me.UserId(False), instance.Username, "", "", "", "", "", "", "", "")
             returnMsg = ex.Message
             uRes = False
         End Try
@@ -262,7 +262,7 @@ Partial Public Class DatasInstance
                 returnMsg = String.Empty
                 ' The service fills returnUsedLicenseNumber and returnFreeClientsCount through
                 ' ByRef.
-                returnRegisterResult = instance.wsLizenz.UseLizenzNummerNextFreeReg(instance.Username, instance.Password, instance.DeviceId, LanguageTools.CurrentLanguageId, returnLogInResult, Me.Version(False), licenseContractId,
+                returnRegisterResult = instance.wsLizenz.UseLizenzNummerNextFreeReg(instance.Username, instance.Password, instance.DeviceId, LanguageTools.CurrentLanguageId, returnLogInResult, Me.UserId(False), licenseContractId,
                                                                                     returnUsedLicenseNumber, returnFreeClientsCount, anotherDevice, returnMsg)
                 ' There is no ungeprueft case here, unlike UseLicenseNumber. That result and
                 ' any other unlisted one return False with whatever message the service wrote.
@@ -301,14 +301,14 @@ Partial Public Class DatasInstance
             Else
                 ' Reached when there is no username or no network.
                 AddProtocolAsync(clsEnumeratorseProtocol_Type.Err,
-                                   "SendEmailValidationEmail(a)", "could Not send Validation-Email", netAccessError, "", Me.Version(False), instance.Username, "", "", "", "", "", "", "", "")
+                                   "SendEmailValidationEmail(a)", "could Not send Validation-Email", netAccessError, "", Me.UserId(False), instance.Username, "", "", "", "", "", "", "", "")
                 returnMsg = LabelTools.DefaultTextConnectionError(netAccessError, 0, Me.SwitchName)
                 uRes = False
             End If
         Catch ex As Exception
             ' The caller gets the raw exception message.
             AddProtocolAsync(clsEnumeratorseProtocol_Type.Err,
-                                   "SendEmailValidationEmail(b)", "could Not send Validation-Email", ex.Message, "", Me.Version(False), instance.Username, "", "", "", "", "", "", "", "")
+                                   "SendEmailValidationEmail(b)", "could Not send Validation-Email", ex.Message, "", Me.UserId(False), instance.Username, "", "", "", "", "", "", "", "")
             returnMsg = ex.Message
             uRes = False
         End Try

@@ -442,7 +442,7 @@ Partial Public Class DatasInstance
 			If notify = TriState.True OrElse (notify = TriState.UseDefault AndAlso AppSettings.SettingValue("mSecureReader.Config.Options.AppUpdate Messages", True, "", "Defines if Application-Updates will be notified at StartUp or not.", "App", True, Me.SwitchName)) Then
 				RaiseEvent HasUpdateInfoCalled()
 			Else
-				AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "HasUpdate()", "Update-Check disabled by Settings or Argument", "", "", AppSettings.ExistsKey(AppSettings.eSettingsType.User, "mSecureReader.Config.Options.AppUpdate Messages").ToString, AppSettings.ExistsKey(AppSettings.eSettingsType.Machine, "mSecureReader.Config.Options.AppUpdate Messages").ToString, AppSettings.ExistsKey(AppSettings.eSettingsType.Application, "mSecureReader.Config.Options.AppUpdate Messages").ToString, "Argument (notify) = " & notify.ToString)
+				AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "HasUpdate()", "Update-Check disabled by Settings or Argument", "", "", AppSettings.ExistsKey(AppSettings.eSettingsType._default, "mSecureReader.Config.Options.AppUpdate Messages").ToString, AppSettings.ExistsKey(AppSettings.eSettingsType.priority, "mSecureReader.Config.Options.AppUpdate Messages").ToString, AppSettings.ExistsKey(AppSettings.eSettingsType.appglobal, "mSecureReader.Config.Options.AppUpdate Messages").ToString, "Argument (notify) = " & notify.ToString)
 			End If
 		End If
 

@@ -416,7 +416,7 @@ Partial Public Class DatasInstance
               If Len(.Username) > 0 AndAlso
                  Len(.Password) > 0 Then
                 Dim ErrorMessages As String = String.Empty
-                _OwnerBenutzergruppeCodes = .wsBenutzerkonto.CheckBenutzerkonto(.Username, .Password, .DeviceId, clsEnumeratorseSecureReaderLogInResult.Fail_NO_User, ErrorMessages).BenutzergruppenCodes
+                _OwnerBenutzergruppeCodes = .wsBenutzerkonto.CheckBenutzerkonto(.Username, .Password, .DeviceId, srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User, ErrorMessages).BenutzergruppenCodes
                 If Len(ErrorMessages) > 0 Then
                   _OwnerBenutzergruppeCodes = New List(Of String)
                   ' OwnerID(True) keeps error logging from triggering a licence load.

@@ -18,7 +18,10 @@ Partial Public Class DatasInstance
     ''' This property is write-only. It has no getter, so this key is only ever stored here,
     ''' never read back through this property.
     ''' </summary>
-    Public WriteOnly Property ImageMenueKonfigurationVerbindungseinstellungen(Optional defaultBitmap As Drawing.Bitmap = Nothing) As Drawing.Bitmap
+    Public Property ImageMenueKonfigurationVerbindungseinstellungen(Optional defaultBitmap As Drawing.Bitmap = Nothing) As Drawing.Bitmap
+        Get
+            Return get_Image("Menu.Konfiguration.Verbindungseinstellungen", defaultBitmap)
+        End Get
         Set(value As Drawing.Bitmap)
             Call set_Image("Menu.Konfiguration.Verbindungseinstellungen", Nothing, value)
         End Set

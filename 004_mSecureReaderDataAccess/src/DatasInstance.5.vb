@@ -116,7 +116,7 @@ Partial Public Class DatasInstance
                 DownloadFileAsync("App.Help", HelpDocumentationUrl(""), Paths.UserPath.ConcatPath(SwitchName).ConcatPath($"files\{AppCore.CurrentDatas.VersionString}\App.Help.{value}"), firstStart)
             End If
 
-            For Each item In Me.LanguageItemsUi()
+            For Each item As srStammdaten.Languages In Me.LanguageItemsUi()
                 HelpDocumentationUrl.Add(item.Code.ToUpper, lic("SRL")("Konfiguration").TryGetValue($"File_Help_{item.Code.ToUpper}_URL", "").Replace("\", "/"))
                 Dim value = Split(HelpDocumentationUrl(item.Code.ToUpper), ".").LastOrDefault(Function(m) m.Length > 0)
                 If IsNothing(value) Then
@@ -140,7 +140,7 @@ Partial Public Class DatasInstance
                 DownloadFileAsync("Provider.Policy", FileUrl, Paths.UserPath.ConcatPath(SwitchName).ConcatPath($"files\{AppCore.CurrentDatas.VersionString}\Policy.{value}"), firstStart)
             End If
 
-            For Each item In Me.LanguageItemsUi()
+            For Each item As srStammdaten.Languages In Me.LanguageItemsUi()
                 FileUrl = lic("SRL")("Konfiguration").TryGetValue($"File_Help_{item.Code.ToUpper}_URL", "").Replace("\", "/")
                 Dim value = Split(FileUrl, ".").LastOrDefault(Function(m) m.Length > 0)
                 If IsNothing(value) Then
@@ -169,7 +169,7 @@ Partial Public Class DatasInstance
                 DownloadFileAsync("Provider.AGB", FileUrl, Paths.UserPath.ConcatPath(SwitchName).ConcatPath($"files\{AppCore.CurrentDatas.VersionString}\AGB.{value}"), firstStart)
             End If
 
-            For Each item In Me.LanguageItemsUi()
+            For Each item As srStammdaten.Languages In Me.LanguageItemsUi()
                 FileUrl = lic("SRL")("Konfiguration").TryGetValue($"File_Help_{item.Code.ToUpper}_URL", "").Replace("\", "/")
                 Dim value = Split(FileUrl, ".").LastOrDefault(Function(m) m.Length > 0)
                 If IsNothing(value) Then

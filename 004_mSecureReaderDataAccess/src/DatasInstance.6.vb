@@ -152,7 +152,7 @@ Partial Public Class DatasInstance
                     AppCore.DebugMessage("DownloadImage", ex, SwitchName, parameters)
                 End Try
                 If Not IsNothing(bmp) Then
-                    Image(imgKey, Nothing) = bmp
+                    set_Image(imgKey, Nothing, bmp)
                 End If
             End If
         End If

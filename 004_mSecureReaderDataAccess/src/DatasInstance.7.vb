@@ -80,7 +80,7 @@ Partial Public Class DatasInstance
     Public ReadOnly Property SalutationItems(languageId As Int16) As IEnumerable(Of Anrede)
         Get
             ' Distinct keeps the first occurrence and its order, so the name sorting survives.
-            Return SalutationItems.Where(Function(a) a.Language = languageId).OrderBy(Function(a) a.Bezeichnung).Select(Function(a) a).Distinct.ToList
+            Return SalutationItems.Where(Function(a) a.LanguageId = languageId).OrderBy(Function(a) a.Bezeichnung).Select(Function(a) a).Distinct.ToList
 
         End Get
 
@@ -106,7 +106,7 @@ Partial Public Class DatasInstance
         Get
             ' Descending on the Boolean puts the default country first, then Sequenz, then
             ' name.
-            Return CountryItems.Where(Function(c) c.Language = languageId) _
+            Return CountryItems.Where(Function(c) c.LanguageId = languageId) _
                 .OrderByDescending(Function(c) c.isDefault).ThenBy(Function(c) c.Sequenz).ThenBy(Function(c) c.Bezeichnung) _
                 .Select(Function(c) c).Distinct.ToList
 
@@ -137,7 +137,7 @@ Partial Public Class DatasInstance
     ''' </summary>
     Public ReadOnly Property ObjectGroupItems(languageId As Int16, Optional ByVal reload As Boolean = True) As IEnumerable(Of ObjectGroupTreeItem)
         Get
-            Return ObjectGroupItems(reload).ToList.Where(Function(c) c.ObjectGroup.Language = languageId) _
+            Return ObjectGroupItems(reload).ToList.Where(Function(c) c.ObjectGroup.LanguageId = languageId) _
                 .OrderBy(Function(c) c.ObjectGroup.Sequenz).ThenBy(Function(c) c.ObjectGroup.Bezeichnung).Select(Function(c) c).Distinct.ToList
 
         End Get
@@ -213,7 +213,7 @@ Partial Public Class DatasInstance
                 Else
                     ' Fallback linear scan. Under Option Compare Text these string comparisons
                     ' ignore case.
-                    Return _LicenseObjectsGroup.Values.ToList.FirstOrDefault(Function(p) p.ID = id AndAlso p.Sprache = languageCode)
+                    Return _LicenseObjectsGroup.Values.ToList.FirstOrDefault(Function(p) p.ID = id AndAlso p.SprachCode = languageCode)
 
                 End If
 
@@ -248,7 +248,7 @@ Partial Public Class DatasInstance
                     Return tmp
 
                 Else
-                    Return _LicenseObjectsSubGroup.Values.ToList.FirstOrDefault(Function(p) p.ID = id AndAlso p.Sprache = languageCode)
+                    Return _LicenseObjectsSubGroup.Values.ToList.FirstOrDefault(Function(p) p.ID = id AndAlso p.SprachCode = languageCode)
 
                 End If
 

@@ -143,7 +143,7 @@ Partial Public Class DatasInstance
 						writePosition += 1S
 						' A label's LanguageId is matched against the language's LegacyCode.
 						' Languages without a text get an empty cell.
-						keyValueItem = keyItems.FirstOrDefault(Function(i) i.LanguageId = languagesItem.LegacyCode)
+						keyValueItem = keyItems.FirstOrDefault(Function(i) i.LanguageId = languagesItem.LanguageId)
 						If Not IsNothing(keyValueItem) Then
 							writeTable(languagesItem.Code.ToUpper()) = keyValueItem.Wert
 						Else

@@ -64,12 +64,12 @@ Public Class MasterConfigsLoader
     Private Function GetBestValue(Of T)(propertyname As String) As T
         Dim result As T = Nothing
         Try
-            If Not IsNothing(ConfigAppDir) Then result = mExtenders.GetPropertyValue(Of T)(ConfigAppDir, propertyname, Nothing)
+            If Not IsNothing(ConfigAppDir) Then result = mExtenders.ExtendObjects.GetPropertyValue(Of T)(ConfigAppDir, propertyname, Nothing)
             If IsNothing(result) OrElse (result.GetType Is GetType(String) AndAlso result.ToString = "") Then
-                If Not IsNothing(ConfigSettingsDir) Then result = mExtenders.GetPropertyValue(Of T)(ConfigSettingsDir, propertyname, Nothing)
+                If Not IsNothing(ConfigSettingsDir) Then result = mExtenders.ExtendObjects.GetPropertyValue(Of T)(ConfigSettingsDir, propertyname, Nothing)
             End If
             If IsNothing(result) OrElse (result.GetType Is GetType(String) AndAlso result.ToString = "") Then
-                If Not IsNothing(ConfigUserDir) Then result = mExtenders.GetPropertyValue(Of T)(ConfigUserDir, propertyname, Nothing)
+                If Not IsNothing(ConfigUserDir) Then result = mExtenders.ExtendObjects.GetPropertyValue(Of T)(ConfigUserDir, propertyname, Nothing)
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message)

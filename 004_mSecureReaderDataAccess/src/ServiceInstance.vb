@@ -670,7 +670,7 @@ Public Class ServiceInstance
   Private Function CheckForInternetConnection(Optional ByVal timeoutMs As Integer = 10000, Optional url As String = Nothing) As Boolean
     Try
       If String.IsNullOrEmpty(url) Then
-        url = "http://www.gstatic.com/generate_204"  ' Standard test  URL
+        url = AppSettings.SettingValue("mSecureReader.Config.Connection.Online Check Url", "http://www.gstatic.com/generate_204", "", "Address GET to test the internet connection", "Connection", True, Me.SwitchName)  ' Standard test  URL
       End If
 
       Dim request As HttpWebRequest = DirectCast(WebRequest.Create(url), HttpWebRequest)
@@ -705,10 +705,10 @@ Public Class ServiceInstance
         End Try
         Dim onlineNoError As Boolean = False
         Try
-          wClient.DownloadData("http://www.google.ch")
+          wClient.DownloadData(AppSettings.SettingValue("mSecureReader.Config.Connection.Online Shop Check Url", "http://www.google.ch", "", "Address GET to test the internet connection for the shop", "Connection", True, Me.SwitchName))
           onlineNoError = True
         Catch ex As Exception
-          returnMsg = ex.Message & " @ 'http://www.google.ch'"
+          returnMsg = ex.Message & " @ '" & AppSettings.SettingValue("mSecureReader.Config.Connection.Online Shop Check Url", "http://www.google.ch", "", "Address GET to test the internet connection for the shop", "Connection", True, Me.SwitchName) & "'"
           onlineNoError = False
         End Try
 
@@ -1047,7 +1047,7 @@ Public Class ServiceInstance
             logInMessage = mSecureReaderDataAccess.DataClasses.LabelTools.Text("mSecureReader.LogIn.fail." & returnLogInResult.ToString, "Ihre TCPIP-Adresse wurde von uns gesperrt. Bitte setzen Sie sich mit uns in Verbindung.", 0, Me.SwitchName)
           Case srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Verarbeitungsfehler
             logInMessage = mSecureReaderDataAccess.DataClasses.LabelTools.Text("mSecureReader.LogIn.fail." & returnLogInResult.ToString, "Bei der Verarbeitung ist ein unvorhergesehener Fehler aufgetreten. Bitte versuchen Sie es erneut oder setzen Sie sich mit uns in Verbindung." & vbCrLf & vbCrLf & "Fehlermeldung: $[ERROR]", 0, Me.SwitchName)
-          Case srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Registration_not_confirmed, srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Email_not_confirmed
+          Case srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Email_not_validated, srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.unknown_Email_validation_GUID
             logInMessage = mSecureReaderDataAccess.DataClasses.LabelTools.Text("mSecureReader.LogIn.fail." & returnLogInResult.ToString, "Sie haben die Registrierungs-Email noch nicht bestätigt.", 0, Me.SwitchName)
         End Select
         If logInMessage.ToLower.Contains("$[error]") Then logInMessage = Replace(logInMessage, "$[ERROR]", returnMsg)

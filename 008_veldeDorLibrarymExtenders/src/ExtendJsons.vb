@@ -398,4 +398,42 @@ Public Module ExtendJsons
         End Try
     End Function
 
+    ''' <summary>
+    ''' The value as T, read through "#cdata-section" when the token is such an object; defaultValue
+    ''' when the token is Nothing, null or cannot be converted.
+    ''' </summary>
+    <Extension()>
+    Public Function TryGetValue(Of T)(sender As JToken, defaultValue As T) As T
+        Try
+            If IsNothing(sender) Then Return defaultValue
+            Dim v As JToken = sender
+            If v.Type = JTokenType.Object AndAlso Not IsNothing(v("#cdata-section")) Then v = v("#cdata-section")
+            If v.Type = JTokenType.Null OrElse v.Type = JTokenType.Undefined Then Return defaultValue
+            Return v.ToObject(Of T)()
+        Catch ex As Exception
+            Return defaultValue
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The value of the child named key as T, or defaultValue when the child is missing.
+    ''' </summary>
+    <Extension()>
+    Public Function TryGetValue(Of T)(sender As JToken, key As String, defaultValue As T) As T
+        Try
+            If IsNothing(sender) OrElse sender.Type <> JTokenType.Object Then Return defaultValue
+            Return TryGetValue(Of T)(sender(key), defaultValue)
+        Catch ex As Exception
+            Return defaultValue
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The value as String, or "" when there is none.
+    ''' </summary>
+    <Extension()>
+    Public Function TryGetValue(sender As JToken) As String
+        Return TryGetValue(sender, String.Empty)
+    End Function
+
 End Module

@@ -36,6 +36,13 @@ Public Class LicenseItemUntergruppe
     ''' must be set before that property is read.
     ''' </summary>
     Public Property RelGruppen As List(Of String) = Nothing
+    ''' <summary>The first group of RelGruppen, or "".</summary>
+    Public ReadOnly Property groupId As String
+        Get
+            If IsNothing(RelGruppen) OrElse RelGruppen.Count = 0 Then Return String.Empty
+            Return RelGruppen(0)
+        End Get
+    End Property
     Public ReadOnly Property ParentGruppen As IEnumerable(Of LicenseItemGruppe)
         Get
             ' Runs again on every read, against the groups of the instance named by SwitchName.

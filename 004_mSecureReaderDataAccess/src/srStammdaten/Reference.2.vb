@@ -322,6 +322,24 @@ Namespace srStammdaten
         
         <System.Runtime.Serialization.EnumMemberAttribute()>  _
         Err = 99
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Print = 30
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        TryToPrint = 31
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        DocumentPrinted = 32
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        PrintNotAllowed = 33
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Copy = 40
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Display = 50
     End Enum
     
     '''<hinweise>
@@ -382,6 +400,33 @@ Namespace srStammdaten
         
         <System.Runtime.Serialization.EnumMemberAttribute()>  _
         Err = 99
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        undefined = 0
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        general = 2
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Start = 3
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Protocol = 4
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        ProtokollMeldung = 5
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Information = 6
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Lizenz_ImportSRL_OK = 30
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        Fehlermeldung = 97
+        
+        <System.Runtime.Serialization.EnumMemberAttribute()>  _
+        [Error] = 98
     End Enum
     
     '''<hinweise>
