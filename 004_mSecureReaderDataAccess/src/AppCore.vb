@@ -77,6 +77,13 @@ Public Module AppCore
         End If
     End Function
 
+    ''' <summary>The data instance of the current switch (Datas.Instances("")).</summary>
+    Public ReadOnly Property CurrentDatas As DatasInstance
+        Get
+            Return Datas.Instances("")
+        End Get
+    End Property
+
     Public Property CurrentSwitchName As String
         Get
             If IsInDesignMode() Then Return String.Empty

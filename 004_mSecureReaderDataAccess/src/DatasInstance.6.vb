@@ -394,7 +394,7 @@ Partial Public Class DatasInstance
             End If
             If localFile.Exists Then
                 If localFile.Length > 0 Then
-                    File(fileKey, Nothing) = localFile
+                    set_File(fileKey, Nothing, localFile)
                     Return
                 End If
                 Try

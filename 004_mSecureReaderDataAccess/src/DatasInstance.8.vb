@@ -359,7 +359,7 @@ Partial Public Class DatasInstance
 		' arrive in any order.
 		Dim thr As New Thread(
 			Sub()
-				AddProtocol(type, methodname, title, description, searchString, dynData1, dynData2, dynData3, dynData4, dynData5, dynData6, dynData7, dynData8, dynData9, dynData10)
+				AddProtocol(type, methodname, title, description, searchString, dynData1, dynData2, dynData3, dynData4, dynData5, dynData6, dynData7, dynData8, dynData9, dynData10, True)
 			End Sub)
 		thr.Name = "AddProtocol"
 		thr.Start()

@@ -130,27 +130,31 @@ Partial Public Class DatasInstance
         End Set
     End Property
 
-    Public Property File(key As String, Optional defaultFile As FileInfo = Nothing) As FileInfo
-        Get
-            If IsNothing(_Files) Then _Files = ImmutableDictionary(Of String, FileInfo).Empty
-            Dim result As FileInfo = Nothing
-            If _Files.TryGetValue(key.ToLower, result) AndAlso Not IsNothing(result) Then Return result
-            Dim cached = CachedResourceFile(ResourceCacheHandler.eResourceType.File, key)
-            If Not IsNothing(cached) Then
-                _Files = _Files.SetItem(key.ToLower, cached)
-                Return cached
-            End If
-            Return defaultFile
-        End Get
-        Set(value As FileInfo)
-            If IsNothing(_Files) Then _Files = ImmutableDictionary(Of String, FileInfo).Empty
-            If IsNothing(value) Then
-                _Files = _Files.Remove(key.ToLower)
-            Else
-                _Files = _Files.SetItem(key.ToLower, value)
-            End If
-        End Set
-    End Property
+    ''' <summary>
+    ''' The file stored under key; when none is in memory, the one the resource cache lists for the
+    ''' key; else defaultFile.
+    ''' </summary>
+    Private Function get_File(key As String, Optional defaultFile As FileInfo = Nothing) As FileInfo
+        If IsNothing(_Files) Then _Files = ImmutableDictionary(Of String, FileInfo).Empty
+        Dim result As FileInfo = Nothing
+        If _Files.TryGetValue(key.ToLower, result) AndAlso Not IsNothing(result) Then Return result
+        Dim cached = CachedResourceFile(ResourceCacheHandler.eResourceType.File, key)
+        If Not IsNothing(cached) Then
+            _Files = _Files.SetItem(key.ToLower, cached)
+            Return cached
+        End If
+        Return defaultFile
+    End Function
+
+    ''' <summary>Stores value under key; Nothing removes the key.</summary>
+    Private Sub set_File(key As String, defaultFile As FileInfo, value As FileInfo)
+        If IsNothing(_Files) Then _Files = ImmutableDictionary(Of String, FileInfo).Empty
+        If IsNothing(value) Then
+            _Files = _Files.Remove(key.ToLower)
+        Else
+            _Files = _Files.SetItem(key.ToLower, value)
+        End If
+    End Sub
 
     ''' <summary>The existing file the resource cache holds for type and key, or Nothing.</summary>
     Private Function CachedResourceFile(type As ResourceCacheHandler.eResourceType, key As String) As FileInfo
@@ -176,7 +180,7 @@ Partial Public Class DatasInstance
                 Dim ico = Icon(it.Key, Nothing)
             Next
             For Each it In Me.ResourceCacheHandler.GetItems(ResourceCacheHandler.eResourceType.File).Where(Function(i) i.FileExists).ToList
-                Dim fi = File(it.Key, Nothing)
+                get_File(it.Key, Nothing)
             Next
             If Not IsNothing(_LicenseJson) Then ReadConfigData(_LicenseJson)
         Catch ex As Exception
@@ -195,8 +199,8 @@ Partial Public Class DatasInstance
                 Dim lng = LanguageItemsUi().FirstOrDefault(Function(l) l.LanguageId = languageId)
                 If Not IsNothing(lng) Then code = lng.Code
             End If
-            Dim result = File("App.Help." & code.ToUpper, Nothing)
-            If IsNothing(result) Then result = File("App.Help", Nothing)
+            Dim result = get_File("App.Help." & code.ToUpper, Nothing)
+            If IsNothing(result) Then result = get_File("App.Help", Nothing)
             Return result
         End Get
     End Property

@@ -402,9 +402,6 @@ Namespace srStammdaten
         Err = 99
         
         <System.Runtime.Serialization.EnumMemberAttribute()>  _
-        undefined = 0
-        
-        <System.Runtime.Serialization.EnumMemberAttribute()>  _
         general = 2
         
         <System.Runtime.Serialization.EnumMemberAttribute()>  _
