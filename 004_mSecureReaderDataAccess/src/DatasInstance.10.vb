@@ -437,7 +437,7 @@ Partial Public Class DatasInstance
             Dim connected As Boolean, errMsg As String = ""
             ' The request is started only when online.
             If IsOnline(connected, errMsg) Then
-                ws.GetLabelItemsAsync(0, "mSecureReader.", "", Me.InstanceId)
+                ws.GetLabelItemsShortAsync(0, "mSecureReader.", "", Me.InstanceId)
             End If
         Catch ex As Exception
             DebugMessage(ex, Me.SwitchName, Nothing)

@@ -255,7 +255,7 @@ Partial Public Class DatasInstance
 
 
 			Case "ImportLicense".ToLower()
-				OpenImportLicense(action, Me(False))
+				OpenImportLicense(Me.SwitchName, Me(False))
 
 
 			Case "LicenseUpdate".ToLower(), "LicenseUpdate.sync".ToLower()
