@@ -152,7 +152,7 @@ Partial Public Class DatasInstance
                     AppCore.DebugMessage("DownloadImage", ex, SwitchName, parameters)
                 End Try
                 If Not IsNothing(bmp) Then
-                    Image(imgKey, Nothing) = bmp
+                    set_Image(imgKey, Nothing, bmp)
                 End If
             End If
         End If
@@ -394,7 +394,7 @@ Partial Public Class DatasInstance
             End If
             If localFile.Exists Then
                 If localFile.Length > 0 Then
-                    File(fileKey, Nothing) = localFile
+                    set_File(fileKey, Nothing, localFile)
                     Return
                 End If
                 Try
