@@ -50,6 +50,33 @@ Public Module ControlsHandler
         Return GetControls("").FirstOrDefault(Function(c As ControlKeyPair) Not IsNothing(c.Ctrl) AndAlso c.Path = ctrlPath)
     End Function
 
+    ''' <summary>
+    ''' The names from the top-level control down to ctrl, each followed by "\", e.g.
+    ''' "FormMainDPI\SplitContainer1\UcLogIn\bLogIn\"; an unnamed control gives its type name.
+    ''' Nothing gives an empty path.
+    ''' </summary>
+    Public Function GetPath(ctrl As Control) As String
+        Dim path As String = String.Empty
+        While Not IsNothing(ctrl)
+            path = If(Len(ctrl.Name) > 0, ctrl.Name, ctrl.GetType.Name) & "\" & path
+            ctrl = ctrl.Parent
+        End While
+        Return path
+    End Function
+
+    ''' <summary>
+    ''' The nearest parent whose name is Like namePattern (e.g. "Uc*"), or without a pattern the
+    ''' nearest parent UserControl or Form; Nothing when there is none.
+    ''' </summary>
+    Public Function GetTopControl(ctrl As Control, Optional namePattern As String = "") As Control
+        Dim parent As Control = If(IsNothing(ctrl), Nothing, ctrl.Parent)
+        While Not IsNothing(parent)
+            If If(Len(namePattern) > 0, parent.Name Like namePattern, TypeOf parent Is UserControl OrElse TypeOf parent Is Form) Then Return parent
+            parent = parent.Parent
+        End While
+        Return Nothing
+    End Function
+
     Public Class ControlKeyPair
         Public Overrides Function toString() As String
             Return SwitchName & " - " & LabelKey

@@ -25,7 +25,7 @@ Public Class FormConsole
             objPage = New RadPageViewPage
 
             With objPage
-                .Image = mExtenders.ExtendImagesAndBitmaps.Resize(Datas.Instances(objInstance.SwitchName).ProviderLogo, 24)
+                .Image = veldeDor.Library.mExtenders.ExtendImagesAndBitmaps.Resize(Datas.Instances(objInstance.SwitchName).ProviderLogo, 24)
                 If Not IsNothing(.Image) Then
                     ' Two leading spaces keep the name clear of the logo; without a logo the
                     ' name stands alone.

@@ -164,7 +164,7 @@ Public Module ControlDelegates
     ''' Clearing runs before adding, so clearItems with addItems replaces the menu. Enabled and
     ''' Visible are written only when they differ, to avoid needless redraws.
     ''' </summary>
-    Public Sub SetMenu(l As MenuStrip, visible As Boolean, enabled As Boolean, Optional addItems As List(Of ToolStripMenuItem) = Nothing, Optional clearItems As Boolean = False)
+    Public Sub SetMenu(l As MenuStrip, Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional addItems As List(Of ToolStripMenuItem) = Nothing, Optional clearItems As Boolean = False)
         On Error Resume Next
         If l.InvokeRequired Then
             l.Invoke(New SetMenuDelegate(AddressOf SetMenu), l, visible, enabled, addItems, clearItems)
@@ -189,7 +189,7 @@ Public Module ControlDelegates
     ''' currently sits on. Without a current parent, the change is applied on the calling thread. An
     ''' empty text or Nothing icon leaves the existing value.
     ''' </summary>
-    Public Sub SetMenuItem(l As ToolStripMenuItem, text As String, icon As Image, visible As Boolean, enabled As Boolean, Optional addItems As List(Of ToolStripMenuItem) = Nothing, Optional clearItems As Boolean = False)
+    Public Sub SetMenuItem(l As ToolStripMenuItem, text As String, icon As Image, visible As Boolean, Optional enabled As Boolean = True, Optional addItems As List(Of ToolStripMenuItem) = Nothing, Optional clearItems As Boolean = False)
         On Error Resume Next
         If Not IsNothing(l.GetCurrentParent) AndAlso l.GetCurrentParent.InvokeRequired Then
             l.GetCurrentParent.Invoke(New SetMenuItemDelegate(AddressOf SetMenuItem), l, text, icon, visible, enabled, addItems, clearItems)
