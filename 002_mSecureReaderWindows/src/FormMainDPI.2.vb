@@ -61,7 +61,7 @@ Partial Public Class FormMainDPI
         ' menus and the $[LogInState] token.
         If switchName = AppCore.CurrentSwitchName Then
 
-            Dim instance As Services.Instance = Services.Instances(switchName)
+            Dim instance As ServiceInstance = Services.Instances(switchName)
 
             FillMenuesAsync()
 

@@ -64,16 +64,16 @@ Public Class UcUpdateInfo
         ' Any language without its own description falls back to the German text.
         Select Case LanguageTools.CurrentLanguageId
 
-            Case LanguageTools.EnumLanguage.German
-                tmp = version.Description_D
-            Case LanguageTools.EnumLanguage.Italian
-                tmp = version.Description_I
-            Case LanguageTools.EnumLanguage.French
-                tmp = version.Description_F
-            Case LanguageTools.EnumLanguage.English
-                tmp = version.Description_E
+            Case LanguageTools.GetLanguageIdOfLanguageCode("de")
+                tmp = version._Description_D
+            Case LanguageTools.GetLanguageIdOfLanguageCode("it")
+                tmp = version._Description_I
+            Case LanguageTools.GetLanguageIdOfLanguageCode("fr")
+                tmp = version._Description_F
+            Case LanguageTools.GetLanguageIdOfLanguageCode("en")
+                tmp = version._Description_E
             Case Else
-                tmp = version.Description_D
+                tmp = version._Description_D
         End Select
         ' Every run of six spaces is removed. Twelve spaces vanish completely, and seven leave
         ' one.

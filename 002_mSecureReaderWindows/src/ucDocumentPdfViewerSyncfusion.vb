@@ -249,7 +249,7 @@ Public Class ucDocumentPdfViewerSyncfusion
             ' ProductItem must be set before a document loads. If it is Nothing, the exception
             ' ends up in OpenMessage through LoadDocument's Catch.
             WaterText = ProductItem.LicenseWatermarkInfo
-            WaterText = mSecureReaderDataAccess.Tools.ReplacePlaceholders(WaterText)
+            WaterText = mSecureReaderDataAccess.Tools.ReplacePlaceholders(WaterText, Nothing)
 
             WaterFont = New PdfTrueTypeFont(.LicenseWatermarkFont)
             WaterColor = .LicenseWatermarkColor
