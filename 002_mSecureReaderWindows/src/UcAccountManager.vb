@@ -7,7 +7,6 @@ Imports mSecureReaderDataAccess.srBenutzerkonto
 Imports mSecureReaderDataAccess.srStammdaten
 Imports veldeDor.Library.mExtenders
 Imports veldeDor.Library.mUITools.Windows.UIs
-Imports veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates
 Imports Telerik.WinControls
 Imports Telerik.WinControls.UI
 Imports Telerik.WinControls.UI.Docking
@@ -531,7 +530,7 @@ Public Class UcAccountManager
 
     ' Checked again on the worker because the connection can drop after the form was shown.
     If Not Services.Instances(SwitchName).IsOnline(False, "") Then
-      SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
+      veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
       SetLabelControl(lblInfo, "mSecureReader.UcAccountManager.lblInfo.Text.ERROR.offline", "Der Online-Dienst kann nicht (mehr) erreicht werden." & vbCrLf &
         "Bitte prüfen Sie Ihre Internetverbindung (ev. müssen Sie unter Konfiguration => Optionen die Netzwerkeinstellungen anpassen) oder probieren Sie es später nocheinmal.", -1, SwitchName, True, True, Nothing, Color.DarkRed, "")
     Else
@@ -575,7 +574,7 @@ Public Class UcAccountManager
         Changed = False
         RaiseEvent CloseNeeded()
       Else
-        SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
+        veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
         Dim replacements As New List(Of KeyValuePair(Of String, String))
         replacements.Add(New KeyValuePair(Of String, String)("$[ERROR]", ErrorMessage))
         SetLabelControl(lblInfo, "mSecureReader.UcAccountManager.lblInfo.Text.ERROR.fail", "Beim Speichern ging etwas schief:" & vbCrLf &
@@ -600,7 +599,7 @@ Public Class UcAccountManager
     SetControl(Me, True, False, Cursors.WaitCursor)
 
     If Not Services.Instances(SwitchName).IsOnline(False, "") Then
-      SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
+      veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
       SetLabelControl(lblInfo, "mSecureReader.UcAccountManager.lblInfo.Text.ERROR.offline", "Der Online-Dienst kann nicht (mehr) erreicht werden." & vbCrLf &
         "Bitte prüfen Sie Ihre Internetverbindung (ev. müssen Sie unter Konfiguration => Optionen die Netzwerkeinstellungen anpassen) oder probieren Sie es später nocheinmal.", -1, SwitchName, True, True, Nothing, Color.DarkRed, "")
     Else
@@ -631,7 +630,7 @@ Public Class UcAccountManager
         Changed = False
         RaiseEvent CloseNeeded()
       Else
-        SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
+        veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabelElement(lblStatus, "", Nothing, Nothing, True, True, "")
 
         ' The $[ERROR] placeholder is replaced here by Replace, and in lblInfo by the replacement
         ' list.

@@ -117,7 +117,7 @@ Public Class UcLabelsEditor
         ExtendersUi.SetLabelControl(lblTitle, , SwitchName)
 
         ExtendersUi.SetLabelControl(lblStatus, , SwitchName,)
-        SetControlText(tSchluessel)
+        SetControlText(tSchluessel, tSchluessel.Text)
 
         For Each col As Telerik.WinControls.UI.GridViewDataColumn In gvLabels.Columns
             ExtendersUi.SetGridViewColumnControl(col, gvLabels, SwitchName, LanguageTools.CurrentLanguageId)
@@ -215,7 +215,7 @@ Public Class UcLabelsEditor
             ExtendersUi.SetLabelControl(lblStatus, "mSecureReader.UcLabelsEditor.lblInfo.Text.ok", "", LanguageTools.CurrentLanguageId, SwitchName,,,,, "")
             ExtendersUi.SetLabelControl(lblInfo, "mSecureReader.UcLabelsEditor.lblInfo.Text.ok", "", LanguageTools.CurrentLanguageId, SwitchName, False, False)
 
-            SetSplitContainer(splitEditControlsPerLanguage)
+            SetSplitContainer(splitEditControlsPerLanguage, True, True)
 
             Dim masterSplitpanel As Telerik.WinControls.UI.SplitPanel = Nothing
             Dim childLabel As Telerik.WinControls.UI.RadLabel = Nothing
@@ -314,7 +314,7 @@ Public Class UcLabelsEditor
                     End With
 
                     'add masterSplitpanel to splitEdit
-                    SetSplitContainer(splitEditControlsPerLanguage, , , , False, , masterSplitpanel)
+                    SetSplitContainer(splitEditControlsPerLanguage, True, True, , False, , masterSplitpanel)
 
                 End If
             Next
@@ -605,7 +605,7 @@ Public Class UcLabelsEditor
     ''' </summary>
     Private Sub searchLabelsAsync(searchText As String, Optional ByRef returnMsg As String = "")
         Try
-            SetGridView(gvLabels, , False)
+            SetGridView(gvLabels, True, False)
 
             If AppCore.IsOnline Then
                 Services.Instances(SwitchName).wsStammdaten.SearchLabelItemsAsync(0, searchText.ToLower(), returnMsg, ControlGuid)
@@ -618,7 +618,7 @@ Public Class UcLabelsEditor
         ' The completion event is shared by all instances on this switch. Results tagged with
         ' another instance's ControlGuid are ignored.
         If Not IsNothing(e.UserState) AndAlso CStr(e.UserState) = ControlGuid Then
-            SetGridView(gvLabels, , True, e.Result.ToList)
+            SetGridView(gvLabels, True, True, e.Result.ToList)
         End If
     End Sub
 

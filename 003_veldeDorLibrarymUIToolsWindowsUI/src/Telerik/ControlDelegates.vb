@@ -643,7 +643,7 @@ Public Module ControlDelegates
     End Sub
 
     Private Delegate Sub SetWaitingBarDelegate(l As RadWaitingBar, text As String, enabled As Boolean, visible As Boolean, running As Boolean)
-    Public Sub SetWaitingBar(l As RadWaitingBar, text As String, enabled As Boolean, Optional visible As Boolean = True, Optional running As Boolean = False)
+    Public Sub SetWaitingBar(l As RadWaitingBar, text As String, Optional enabled As Boolean = True, Optional visible As Boolean = True, Optional running As Boolean = False)
         On Error Resume Next
         If l.InvokeRequired Then
             l.Invoke(New SetWaitingBarDelegate(AddressOf SetWaitingBar), New Object() {l, text, enabled, visible, running})
@@ -971,7 +971,7 @@ Optional image As Image = Nothing, Optional toolTipMessage As String = "")
 
     Private Delegate Sub SetPanelDelegate(l As RadPanel, visible As Boolean, enabled As Boolean,
     dockStyle As MyDockStyle, clearControls As Boolean, addControl As System.Windows.Forms.Control)
-    Public Sub SetPanel(l As RadPanel, visible As Boolean, enabled As Boolean,
+    Public Sub SetPanel(l As RadPanel, Optional visible As Boolean = True, Optional enabled As Boolean = True,
     Optional dockStyle As MyDockStyle = MyDockStyle.ignore, Optional clearControls As Boolean = False, Optional addControl As System.Windows.Forms.Control = Nothing)
         On Error Resume Next
         If l.InvokeRequired Then
