@@ -141,15 +141,15 @@ Namespace Global.veldeDor.Library.mExtenders
 #End Region
 
 #Region "Check boxes"
-        ''' <summary>checked UseDefault keeps the current state.</summary>
+        ''' <summary>checked is a Boolean or a TriState; Nothing or UseDefault keeps the current state.</summary>
         <Extension()>
-        Public Sub SetCheckboxControl(ctrl As Control, key As String, defaultText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As TriState = TriState.UseDefault, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
+        Public Sub SetCheckboxControl(ctrl As Control, key As String, defaultText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             Dim text As String = LabelText(key, defaultText, languageId, switchName, placeholders)
             Dim box As CheckBox = TryCast(ctrl, CheckBox)
             If TypeOf ctrl Is RadCheckBox Then
-                UIs.Telerik.ControlDelegates.SetCheckbox(CType(ctrl, RadCheckBox), text, visible, enabled, If(checked = TriState.UseDefault, box.Checked, checked = TriState.True))
+                UIs.Telerik.ControlDelegates.SetCheckbox(CType(ctrl, RadCheckBox), text, visible, enabled, If(IsNothing(checked) OrElse CInt(checked) = TriState.UseDefault, box.Checked, CBool(checked)))
             ElseIf Not IsNothing(box) Then
-                UIs.ControlDelegates.SetCheckbox(box, text, visible, enabled, If(checked = TriState.UseDefault, box.Checked, checked = TriState.True))
+                UIs.ControlDelegates.SetCheckbox(box, text, visible, enabled, If(IsNothing(checked) OrElse CInt(checked) = TriState.UseDefault, box.Checked, CBool(checked)))
             Else
                 UIs.Telerik.ControlDelegates.SetControlText(ctrl, text, Nothing, ctrl.ForeColor, enabled, visible)
             End If
@@ -157,7 +157,7 @@ Namespace Global.veldeDor.Library.mExtenders
         End Sub
         ''' <summary>The key is built from the control's name.</summary>
         <Extension()>
-        Public Sub SetCheckboxControl(ctrl As Control, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As TriState = TriState.UseDefault, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
+        Public Sub SetCheckboxControl(ctrl As Control, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetCheckboxControl(ctrl, DefaultKey(ctrl, ctrl.Name), ctrl.Text, languageId, switchName, visible, enabled, checked, placeholders)
         End Sub
 #End Region
