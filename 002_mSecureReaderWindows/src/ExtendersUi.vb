@@ -15,7 +15,9 @@ Namespace Global.veldeDor.Library.mExtenders
     ''' "mSecureReader.[UserControl or Form type].[control name].Text" and the default is the
     ''' control's current text. "$[..]" placeholders are replaced from the given list. Every change
     ''' goes through the ControlDelegates of mUITools, so the calls may come from any thread. The
-    ''' key "&lt;leer&gt;" shows an empty text and registers nothing.
+    ''' key "&lt;leer&gt;" shows an empty text and registers nothing. Only SetCheckboxControl is an
+    ''' extension (of CheckBox): an extension of Control would capture the unqualified calls made
+    ''' inside a control as calls on Me.
     ''' </summary>
     Public Module ExtendersUi
         Private Const EmptyKey As String = "<leer>"
@@ -98,13 +100,11 @@ Namespace Global.veldeDor.Library.mExtenders
 #End Region
 
 #Region "Buttons"
-        <Extension()>
         Public Sub SetButtonControl(ctrl As Control, key As String, defaultText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetButton(ctrl, LabelText(key, defaultText, languageId, switchName, placeholders), visible, enabled, image, toolTip)
             Register(ctrl, key, switchName, defaultText)
         End Sub
         ''' <summary>The key is built from the control's name.</summary>
-        <Extension()>
         Public Sub SetButtonControl(ctrl As Control, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             Dim key As String = DefaultKey(ctrl, ctrl.Name)
             Dim defaultText As String = ctrl.Text
@@ -112,17 +112,14 @@ Namespace Global.veldeDor.Library.mExtenders
             Register(ctrl, key, switchName, defaultText)
         End Sub
         ''' <summary>The key is built from the control's name, in the current language.</summary>
-        <Extension()>
         Public Sub SetButtonControl(ctrl As Control, switchName As String, visible As Boolean, enabled As Boolean, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetButtonControl(ctrl, -1, switchName, visible, enabled, image, toolTip, placeholders)
         End Sub
         ''' <summary>Keeps the text; only its placeholders are replaced.</summary>
-        <Extension()>
         Public Sub SetButtonControl(ctrl As Control, Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetButton(ctrl, ExtendStrings.ReplacePlaceholders(ctrl.Text, placeholders), visible, enabled, image, toolTip)
         End Sub
 
-        <Extension()>
         Public Sub SetButtonControlColors(ctrl As Button, foreColor As Color, backColor As Color)
             UIs.ControlDelegates.SetButtonColors(ctrl, foreColor, backColor)
         End Sub
@@ -143,34 +140,30 @@ Namespace Global.veldeDor.Library.mExtenders
 #Region "Check boxes"
         ''' <summary>checked is a Boolean or a TriState; Nothing or UseDefault keeps the current state.</summary>
         <Extension()>
-        Public Sub SetCheckboxControl(ctrl As Control, key As String, defaultText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
+        Public Sub SetCheckboxControl(ctrl As CheckBox, key As String, defaultText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             Dim text As String = LabelText(key, defaultText, languageId, switchName, placeholders)
-            Dim box As CheckBox = TryCast(ctrl, CheckBox)
+            Dim isChecked As Boolean = If(IsNothing(checked) OrElse CInt(checked) = TriState.UseDefault, ctrl.Checked, CBool(checked))
             If TypeOf ctrl Is RadCheckBox Then
-                UIs.Telerik.ControlDelegates.SetCheckbox(CType(ctrl, RadCheckBox), text, visible, enabled, If(IsNothing(checked) OrElse CInt(checked) = TriState.UseDefault, box.Checked, CBool(checked)))
-            ElseIf Not IsNothing(box) Then
-                UIs.ControlDelegates.SetCheckbox(box, text, visible, enabled, If(IsNothing(checked) OrElse CInt(checked) = TriState.UseDefault, box.Checked, CBool(checked)))
+                UIs.Telerik.ControlDelegates.SetCheckbox(CType(ctrl, RadCheckBox), text, visible, enabled, isChecked)
             Else
-                UIs.Telerik.ControlDelegates.SetControlText(ctrl, text, Nothing, ctrl.ForeColor, enabled, visible)
+                UIs.ControlDelegates.SetCheckbox(ctrl, text, visible, enabled, isChecked)
             End If
             Register(ctrl, key, switchName, defaultText)
         End Sub
         ''' <summary>The key is built from the control's name.</summary>
         <Extension()>
-        Public Sub SetCheckboxControl(ctrl As Control, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
+        Public Sub SetCheckboxControl(ctrl As CheckBox, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional checked As Object = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetCheckboxControl(ctrl, DefaultKey(ctrl, ctrl.Name), ctrl.Text, languageId, switchName, visible, enabled, checked, placeholders)
         End Sub
 #End Region
 
 #Region "Grid columns, tool strip items, forms"
         ''' <summary>The label is registered on the grid.</summary>
-        <Extension()>
         Public Sub SetGridViewColumnControl(col As GridViewColumn, grid As RadGridView, key As String, headerText As String, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing, Optional headerImage As Image = Nothing, Optional width As Integer = -1)
             UIs.Telerik.ControlDelegates.SetGridViewColumn(col, grid, LabelText(key, headerText, languageId, switchName, placeholders), visible, enabled, headerImage, width)
             Register(grid, key, switchName, headerText)
         End Sub
         ''' <summary>Example key: "mSecureReader.UcLabelsEditor.gvLabels.colKey.Text". The visibility stays.</summary>
-        <Extension()>
         Public Sub SetGridViewColumnControl(col As GridViewColumn, grid As RadGridView, Optional switchName As String = "", Optional languageId As Integer = -1)
             SetGridViewColumnControl(col, grid, DefaultKey(grid, grid.Name & "." & col.Name), col.HeaderText, languageId, switchName, col.IsVisible)
         End Sub
@@ -179,19 +172,16 @@ Namespace Global.veldeDor.Library.mExtenders
         ''' The item's Tag holds its key, else it is built from its name. toolTip is the label text
         ''' and becomes the item's text and tooltip; the label is registered on the item's tool strip.
         ''' </summary>
-        <Extension()>
         Public Sub SetToolStripItemControl(item As ToolStripItem, Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             Dim text As String = ExtendStrings.ReplacePlaceholders(If(Len(toolTip) > 0, toolTip, item.Text), placeholders)
             UIs.ControlDelegates.SetToolStripItem(item, text, enabled, visible, image)
             Register(item.Owner, If(Len(CStr(item.Tag)) > 0, CStr(item.Tag), DefaultKey(item.Owner, item.Name)), AppCore.CurrentSwitchName, text)
         End Sub
-        <Extension()>
         Public Sub SetToolStripButtonControl(item As ToolStripButton, Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional image As Image = Nothing, Optional toolTip As String = "", Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             SetToolStripItemControl(item, visible, enabled, image, toolTip, placeholders)
         End Sub
 
         ''' <summary>The key is "mSecureReader.[form type].Text".</summary>
-        <Extension()>
         Public Sub SetFormControl(f As Form, Optional languageId As Integer = -1, Optional switchName As String = "", Optional visible As Boolean = True, Optional enabled As Boolean = True, Optional icon As Icon = Nothing, Optional placeholders As List(Of KeyValuePair(Of String, String)) = Nothing)
             Dim key As String = "mSecureReader." & f.GetType.Name & ".Text"
             Dim defaultText As String = f.Text
