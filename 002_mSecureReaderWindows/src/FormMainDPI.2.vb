@@ -45,7 +45,7 @@ Partial Public Class FormMainDPI
     End Sub
 
     Private Sub ConfigurationRead(switchName As String)
-        With Instances(switchName)
+        With Datas.Instances(switchName)
             SetForm(Me, .AppTitle, .AppIcon, True, True, -1, -1, False)
             AppCore.DebugMessage("AppCore_ConfigurationRead", "Configuration read", switchName)
         End With
@@ -109,7 +109,7 @@ Partial Public Class FormMainDPI
 
         ' Language.Id comes from the argument. The other three tokens come from the matching entry
         ' of the info filter language list.
-        With Instances(AppCore.CurrentSwitchName).LanguageItems(DatasInstance.eLanguagesType.InfoFilterLanguages, False).FirstOrDefault(Function(l As Languages) l.Id = newLanguageId)
+        With Datas.Instances(AppCore.CurrentSwitchName).LanguageItems(DatasInstance.eLanguagesType.Ui, False).FirstOrDefault(Function(l As Languages) l.Id = newLanguageId)
             AppCore.SetReplacesItem("$[Language.Id]", CInt(newLanguageId).ToString)
             AppCore.SetReplacesItem("$[Language.Code]", .Code)
             AppCore.SetReplacesItem("$[Language.IsoCode]", .IsoCode)
@@ -134,7 +134,7 @@ Partial Public Class FormMainDPI
         thr.Start()
     End Sub
     Private Sub SetLabelTexts()
-        With Instances(AppCore.CurrentSwitchName)
+        With Datas.Instances(AppCore.CurrentSwitchName)
             SetForm(Me, .AppTitle, .AppIcon, True, True, Me.Width, Me.Height, True)
             RegisterLabelControlsNotPermanentlyShown()
         End With

@@ -1,6 +1,7 @@
 Imports System.Threading
 Imports mSecureReaderDataAccess
 Imports mSecureReaderDataAccess.Items
+Imports mSecureReaderDataAccess.DataClasses
 Imports veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates
 Imports Telerik.WinControls.UI.Docking
 

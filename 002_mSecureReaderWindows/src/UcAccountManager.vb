@@ -563,7 +563,7 @@ Public Class UcAccountManager
 
       Dim ErrorMessage As String = String.Empty
       Dim DeviceId As String = String.Empty
-      Dim RegisterResult As clsEnumeratorseDevice_ID_Registration_Result = clsEnumeratorseDevice_ID_Registration_Result.kein
+      Dim RegisterResult As clsEnumeratorseDevice_ID_Registration_Result = clsEnumeratorseDevice_ID_Registration_Result.ungeprueft
 
       If Datas.Instances(SwitchName).UpdateAccount(Email, oldPasword, newPasword, gendertitlecode, businesstitle, firstname, secondname, firm1, firm2, strasse, hausnummer, postfach, plz, city, landcode, phone, phoneDirect, phoneMobile, phonePrivate, zusatz, fax, DeviceId, RegisterResult, ErrorMessage) Then
         SetLabelControl(lblStatus, "mSecureReader.UcAccountManager.lblStatus.Text.update", "Ihre Benutzerdaten wurden aktualisiert.", -1, SwitchName, True, True, Nothing, Nothing, "")
@@ -605,7 +605,7 @@ Public Class UcAccountManager
     Else
       Dim ErrorMessage As String = String.Empty
       Dim DeviceId As String = String.Empty
-      Dim RegisterResult As clsEnumeratorseDevice_ID_Registration_Result = clsEnumeratorseDevice_ID_Registration_Result.kein
+      Dim RegisterResult As clsEnumeratorseDevice_ID_Registration_Result = clsEnumeratorseDevice_ID_Registration_Result.ungeprueft
       ' Passed as Nothing; RegisterAccount receives no replacement values from here.
       Dim Replacements As Dictionary(Of String, String) = Nothing
 

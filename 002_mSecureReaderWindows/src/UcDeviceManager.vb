@@ -217,7 +217,7 @@ Public Class UcDeviceManager
 
         Dim devices As IEnumerable(Of srBenutzerkonto.Lizenz_Client) = Nothing
         Dim errormsg = String.Empty
-        Dim isLoggedIn As srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult = srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Fail
+        Dim isLoggedIn As srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult = srBenutzerkonto.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
         With Services.Instances(SwitchName)
             Try
                 devices = .wsBenutzerkonto.GetMyDeviceIds(.Username, .Password, isLoggedIn, errormsg)
@@ -299,6 +299,13 @@ Public Class UcDeviceManager
                 DeleteDeviceIdAsync(deviceId)
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The last column (colDelete) shows the delete icon in every row.
+    ''' </summary>
+    Private Sub gvDeviceIdsRegistered_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex = Me.gvDeviceIdsRegistered.Columns.Count - 1 Then e.Value = My.Resources.window_close.Resize(16, 16)
     End Sub
 
     Private Sub bRefresh_Click(sender As Object, e As EventArgs) Handles bRefresh.Click

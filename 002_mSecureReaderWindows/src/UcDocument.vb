@@ -371,7 +371,7 @@ Public Class UcDocument : Inherits _BaseControl
                      ' timestamp.
                      DisplayDocumentStartTimestamp = DateTime.Now
                      Try
-                        Datas.Instances(SwitchName).AddProtocolProductAsync(clsEnumerators.eProtocolProduct_Type.Display, DataSource.ID,
+                        Datas.Instances(SwitchName).AddProtocolProductAsync(clsEnumeratorseProtocolProduct_Type.Display, DataSource.ID,
                                                                             "Display Document", "UcDocument.LoadDocumentCompleted()", "displayed",
                                                                             "", "", "", "", "", "", "", "",
                                                                             DataSource.LicensedFrom.ToString,
@@ -484,7 +484,7 @@ Public Class UcDocument : Inherits _BaseControl
       Try
          ' A close entry is logged on every dispose, whether or not a display entry was written
          ' before.
-         Datas.Instances(SwitchName).AddProtocolProductAsync(clsEnumerators.eProtocolProduct_Type.Display, DataSource.ID,
+         Datas.Instances(SwitchName).AddProtocolProductAsync(clsEnumeratorseProtocolProduct_Type.Display, DataSource.ID,
                                                              "Close Document", "UcDocument.Disposed()", "closed",
                                                              "", "", "", "", "", "", "", "",
                                                              DataSource.LicensedFrom.ToString,

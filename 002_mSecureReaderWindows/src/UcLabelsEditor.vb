@@ -823,7 +823,7 @@ Public Class UcLabelsEditor
                 With instance
                     ' Offline, SetLabel is never called and the save-error box is shown with an
                     ' empty message.
-                    If AppCore.IsOnline AndAlso .wsStammdaten.SetLabel(.Username, .Password, srStammdaten.clsEnumeratorseSecureReaderLogInResult.ResultIsOk, languageId, LabelEditing.Schluessel, ctrl.Text, msg) Then
+                    If AppCore.IsOnline AndAlso .wsStammdaten.SetLabel(.Username, .Password, srStammdaten.clsEnumeratorseSecureReaderLogInResult.OK, languageId, LabelEditing.Schluessel, ctrl.Text, msg) Then
                         Dim err As String = String.Empty
 
                         Dim allLanguages As List(Of srStammdaten.Languages) = Datas.Instances(SwitchName).LanguageItemsUi(False).ToList

@@ -106,7 +106,7 @@ Public Class UcOfflineHandler
         ' ErrorMessage is passed in so that the check can fill it. Its value replaces $[ERROR] in
         ' the chosen text.
         Select Case AppCore.IsOnlineShop(True, False, ErrorMessage)
-            Case ServiceInstance.eShopOnlineState.Online
+            Case ServiceInstance.eShopOnlineState.ShopOnline
                 ' The shop reports online, so a second check decides between "Connection OK" and
                 ' "Service not accessible". Both cases leave the proxy settings usable.
                 If AppCore.IsOnline(True, ErrorMessage) Then
@@ -124,7 +124,7 @@ Public Class UcOfflineHandler
                 ' The first flag enables UcProxyConfig here, so the user can adjust proxy settings
                 ' and retry.
                 UiControlDelegates.SetControl(UcProxyConfig, True, True, Cursors.Default)
-            Case ServiceInstance.eShopOnlineState.Shop_Offline
+            Case ServiceInstance.eShopOnlineState.ShopOffline
                 ReplaceStrings.Add(New KeyValuePair(Of String, String)("$[ERROR]", ErrorMessage))
                 SetLabelControl(lblInfo, "mSecureReader.FormOfflineHandler.lblInfo.Text.Shop offline", "Ihre Reader-Software benötigt eine intakte Internetverbindung zu https://shop.publisher.example, um einige Daten zu laden." & vbCrLf & vbCrLf &
                                          "Aktuell ist jedoch das Online-System nicht erreichbar." & vbCrLf &
@@ -133,7 +133,7 @@ Public Class UcOfflineHandler
                 ' The shop itself is unreachable, so proxy changes on this computer cannot help,
                 ' and the settings stay disabled.
                 UiControlDelegates.SetControl(UcProxyConfig, False, True, Cursors.Default)
-            Case ServiceInstance.eShopOnlineState.PC_Offline
+            Case ServiceInstance.eShopOnlineState.PcOffline
                 ReplaceStrings.Add(New KeyValuePair(Of String, String)("$[ERROR]", ErrorMessage))
                 SetLabelControl(lblInfo, "mSecureReader.FormOfflineHandler.lblInfo.Text.PC offline", "Ihre Reader-Software benötigt eine intakte Internetverbindung zu https://shop.publisher.example, um einige Daten zu laden." & vbCrLf & vbCrLf &
                                          "Die Reader-Software kann jedoch keine Verbindung mit dem Internet herstellen." & vbCrLf &

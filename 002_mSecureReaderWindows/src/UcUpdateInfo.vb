@@ -85,7 +85,7 @@ Public Class UcUpdateInfo
         veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetButton(bUpdate, LabelTools.Text(Me.GetType.FullName & ".bUpdate.Text", bUpdate.Text))
         ' The link is built from the shop URL and the upper-cased language code. For example, "de"
         ' gives "downloads/DE/ContentSimple".
-        veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabel(lblLink, ConcatUrl(Instances("").ShopURL(False), "downloads/" & LanguageTools.CurrentLanguageCode.ToUpper & "/ContentSimple"))
+        veldeDor.Library.mUITools.Windows.UIs.Telerik.ControlDelegates.SetLabel(lblLink, ConcatUrl(Datas.Instances("").ShopURL(False), "downloads/" & LanguageTools.CurrentLanguageCode.ToUpper & "/ContentSimple"))
 
 
         RegisterLabelControlsNotPermanentlyShown()

@@ -126,10 +126,10 @@ Partial Public Class UcUserInfo
                                     SwitchName:=SwitchName)
                 info = Datas.Instances(SwitchName).ReplaceLicensePlaceholders(info)
 
-                ControlDelegates.SetLabel(lblUserInfo, text:=info, replaceLineBreaks:=True)
+                ControlDelegates.SetLabel(lblUserInfo, info, Nothing, "")
                 ExtendersUi.SetButtonControl(bLogOut, "mSecureReader.UcUserInfo.bLogOut.Text", bLogOut.Text, , SwitchName)
             Else
-                ControlDelegates.SetLabel(lblUserInfo, text:="")
+                ControlDelegates.SetLabel(lblUserInfo, "", Nothing, "")
                 ' When logged out or without a license, the label is blanked and the button is set
                 ' through the other argument set.
                 ExtendersUi.SetButtonControl(bLogOut, "mSecureReader.UcUserInfo.bLogOut.Text", bLogOut.Text, , SwitchName, False, False)

@@ -713,7 +713,7 @@ Public Module AppCore
             Return If(IsNothing(MasterConfigs.ConfigMixed.KeepOffline) OrElse (Not MasterConfigs.ConfigMixed.KeepOffline.HasValue OrElse Not MasterConfigs.ConfigMixed.KeepOffline.Value), File.Exists(ConcatPath(Paths.ApplicationPath(), "OfflineOnly.cfg")), True)
         End Get
     End Property
-    Public Function IsOnline(raiseEvents As Boolean, Optional ByRef returnMsg As String = "") As Boolean
+    Public Function IsOnline(Optional raiseEvents As Boolean = False, Optional ByRef returnMsg As String = "") As Boolean
         Try
 
             ' The offline option is checked before any service is contacted. Exceptions become

@@ -27,8 +27,4 @@ Partial Public Class ServiceInstance
         Return Datas.Instances(SwitchName).OwnerEmail(False)
     End Function
 
-    Public Function IsOnline() As Boolean
-        Return IsOnline(False, "")
-    End Function
-
 End Class

@@ -632,7 +632,7 @@ Public Class ServiceInstance
     End Try
   End Function
 
-  Public Function IsOnline(raiseEvents As Boolean, Optional ByRef returnMsg As String = "") As Boolean
+  Public Function IsOnline(Optional raiseEvents As Boolean = False, Optional ByRef returnMsg As String = "") As Boolean
     If AppCore.IsInDesignMode Then Return False
     If AppCore.OptionNeverGoOnline Then Return False
     Dim returnValue As Boolean = False
