@@ -16,7 +16,13 @@ Public Class _BaseControl
 
         ' Listen to font changes to change our font to match
         AddHandler AppCore.FontChanged, AddressOf AppCore_FontChanged
+        AddHandler App.ScaleFactorChanged, Sub(factor As Double) RaiseEvent DpiChangedAfterParent(Me, EventArgs.Empty)
     End Sub
+
+    ''' <summary>
+    ''' Mono's WinForms has no DpiChangedAfterParent: the program's own DPI change (App.ScaleFactorChanged) raises it.
+    ''' </summary>
+    Public Shadows Event DpiChangedAfterParent As EventHandler
     Private Sub AppCore_FontChanged(ByVal font As Font)
         ' Update font to match the font change
         Me.Font = font

@@ -313,12 +313,12 @@ Namespace srContent
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function BeginGetObjectGroupsTree(ByVal publicationCodes As System.Collections.Generic.List(Of String), ByVal bereichKeyOrId As String, ByRef returnMsg As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements mSecureReaderDataAccess.srContent.Isr2Content.BeginGetObjectGroupsTree
-            Return MyBase.Channel.BeginGetObjectGroupsTree(publicationCodes, bereichKeyOrId, returnMsg, callback, asyncState)
+            Return SyncOperation.Begin(Function(msg) New Object() {Me.Channel.GetObjectGroupsTree(publicationCodes, bereichKeyOrId, msg), msg}, returnMsg, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function EndGetObjectGroupsTree(ByRef returnMsg As String, ByVal result As System.IAsyncResult) As System.Collections.Generic.List(Of ObjectGroupTreeItem) Implements mSecureReaderDataAccess.srContent.Isr2Content.EndGetObjectGroupsTree
-            Return MyBase.Channel.EndGetObjectGroupsTree(returnMsg, result)
+            Return SyncOperation.End(Of System.Collections.Generic.List(Of ObjectGroupTreeItem))(result, returnMsg)
         End Function
         
         ''' <summary>

@@ -470,13 +470,13 @@ Namespace srStammdaten
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function BeginGetAnredenItems(ByVal languageId As Integer, ByRef returnMsg As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Isr2Stammdaten.BeginGetAnredenItems
-            Return MyBase.Channel.BeginGetAnredenItems(languageId, returnMsg, callback, asyncState)
+            Return SyncOperation.Begin(Function(msg) New Object() {Me.Channel.GetAnredenItems(languageId, msg), msg}, returnMsg, callback, asyncState)
         End Function
         
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function EndGetAnredenItems(ByRef returnMsg As String, ByVal result As System.IAsyncResult) As System.Collections.Generic.List(Of Anrede) Implements Isr2Stammdaten.EndGetAnredenItems
-            Return MyBase.Channel.EndGetAnredenItems(returnMsg, result)
+            Return SyncOperation.End(Of System.Collections.Generic.List(Of Anrede))(result, returnMsg)
         End Function
         
         Private Function OnBeginGetAnredenItems(ByVal inValues() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
@@ -592,13 +592,13 @@ Namespace srStammdaten
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function BeginGetLaenderItems(ByVal languageId As Integer, ByRef returnMsg As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Isr2Stammdaten.BeginGetLaenderItems
-            Return MyBase.Channel.BeginGetLaenderItems(languageId, returnMsg, callback, asyncState)
+            Return SyncOperation.Begin(Function(msg) New Object() {Me.Channel.GetLaenderItems(languageId, msg), msg}, returnMsg, callback, asyncState)
         End Function
         
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function EndGetLaenderItems(ByRef returnMsg As String, ByVal result As System.IAsyncResult) As System.Collections.Generic.List(Of Laender) Implements Isr2Stammdaten.EndGetLaenderItems
-            Return MyBase.Channel.EndGetLaenderItems(returnMsg, result)
+            Return SyncOperation.End(Of System.Collections.Generic.List(Of Laender))(result, returnMsg)
         End Function
         
         Private Function OnBeginGetLaenderItems(ByVal inValues() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
@@ -1095,13 +1095,13 @@ Namespace srStammdaten
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function BeginGetLabelItemsShort(ByVal languageId As Integer, ByVal key As String, ByRef returnMsg As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Isr2Stammdaten.BeginGetLabelItemsShort
-            Return MyBase.Channel.BeginGetLabelItemsShort(languageId, key, returnMsg, callback, asyncState)
+            Return SyncOperation.Begin(Function(msg) New Object() {Me.Channel.GetLabelItemsShort(languageId, key, msg), msg}, returnMsg, callback, asyncState)
         End Function
         
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function EndGetLabelItemsShort(ByRef returnMsg As String, ByVal result As System.IAsyncResult) As System.Collections.Generic.List(Of LabelModelSimple) Implements Isr2Stammdaten.EndGetLabelItemsShort
-            Return MyBase.Channel.EndGetLabelItemsShort(returnMsg, result)
+            Return SyncOperation.End(Of System.Collections.Generic.List(Of LabelModelSimple))(result, returnMsg)
         End Function
         
         Private Function OnBeginGetLabelItemsShort(ByVal inValues() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
@@ -1580,13 +1580,13 @@ Namespace srStammdaten
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function BeginSearchLabelItems(ByVal languageId As Integer, ByVal searchString As String, ByRef returnMsg As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Isr2Stammdaten.BeginSearchLabelItems
-            Return MyBase.Channel.BeginSearchLabelItems(languageId, searchString, returnMsg, callback, asyncState)
+            Return SyncOperation.Begin(Function(msg) New Object() {Me.Channel.SearchLabelItems(languageId, searchString, msg), msg}, returnMsg, callback, asyncState)
         End Function
         
         '''<remarks/>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
         Public Function EndSearchLabelItems(ByRef returnMsg As String, ByVal result As System.IAsyncResult) As System.Collections.Generic.List(Of Label) Implements Isr2Stammdaten.EndSearchLabelItems
-            Return MyBase.Channel.EndSearchLabelItems(returnMsg, result)
+            Return SyncOperation.End(Of System.Collections.Generic.List(Of Label))(result, returnMsg)
         End Function
         
         Private Function OnBeginSearchLabelItems(ByVal inValues() As Object, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
