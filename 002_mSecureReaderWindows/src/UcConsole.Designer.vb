@@ -77,6 +77,7 @@ Partial Class UcConsole
         ' 
         ImageListButtons.ImageStream = CType(resources.GetObject("ImageListButtons.ImageStream"), ImageListStreamer)
         ImageListButtons.TransparentColor = Color.Transparent
+        If ImageListButtons.Images.Count = 0 Then ImageListButtons.Images.AddStrip(New Bitmap(16 * 4, 16)) ' the resx carries no ImageStream: blank images stand in for the named ones
         ImageListButtons.Images.SetKeyName(0, "airmail.png")
         ImageListButtons.Images.SetKeyName(1, "brush2.png")
         ImageListButtons.Images.SetKeyName(2, "cloud_computing_upload.png")

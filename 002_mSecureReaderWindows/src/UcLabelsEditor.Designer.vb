@@ -224,6 +224,7 @@ Partial Class UcLabelsEditor
         '
         Me.ImageListNodes.ImageStream = CType(resources.GetObject("ImageListNodes.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageListNodes.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageListNodes.Images.Count = 0 Then Me.ImageListNodes.Images.AddStrip(New System.Drawing.Bitmap(16 * 5, 16)) ' the resx carries no ImageStream: blank images stand in for the named ones
         Me.ImageListNodes.Images.SetKeyName(0, "Form")
         Me.ImageListNodes.Images.SetKeyName(1, "Form2")
         Me.ImageListNodes.Images.SetKeyName(2, "Parent")
@@ -324,6 +325,7 @@ Partial Class UcLabelsEditor
         '
         Me.imgButtons.ImageStream = CType(resources.GetObject("imgButtons.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imgButtons.TransparentColor = System.Drawing.Color.Transparent
+        If Me.imgButtons.Images.Count = 0 Then Me.imgButtons.Images.AddStrip(New System.Drawing.Bitmap(16, 16)) ' the resx carries no ImageStream: a blank image stands in
         Me.imgButtons.Images.SetKeyName(0, "XLS.jpg")
         '
         'panelExcelExport

@@ -107,6 +107,7 @@ Partial Class UcPathsConfigPerInstance
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        If Me.ImageList1.Images.Count = 0 Then Me.ImageList1.Images.AddStrip(New System.Drawing.Bitmap(16 * 2, 16)) ' the resx carries no ImageStream: blank images stand in for the named ones
         Me.ImageList1.Images.SetKeyName(0, "refresh.png")
         Me.ImageList1.Images.SetKeyName(1, "delete.png")
         '

@@ -38,6 +38,8 @@ Public Class ServiceInstance
 #Region " Disposable protection "
   Public Sub New(switchName As String)
     Me._switchName = switchName
+    ' Mono's client holds a POST body back for "100 Continue"; the stand-in's listener at times never reads it then and the call waits out the SendTimeout.
+    ServicePointManager.Expect100Continue = False
   End Sub
 #End Region
 
