@@ -19,6 +19,8 @@ Partial Public Class FormMainDPI
 
 
     Private Sub FillMenues()
+        ' Mono shows no drop-down items that were added on another thread: the menus are built on the UI thread.
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf FillMenues)) : Return
         ' Guard against re-entry while a build is running. The early return happens before the
         ' Try, so the Finally below does not run for it and does not reset the flag set by the
         ' running build.
