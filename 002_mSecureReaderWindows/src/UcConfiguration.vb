@@ -60,10 +60,10 @@ Public Class UcConfiguration
         With Datas.Instances(SwitchName)
             ' These keys are referenced by SetLabelTexts. The list stores the images at its 16x16
             ' ImageSize.
-            imgLstTabIcons.Images.Add("language", .ImageMenueKonfigurationAnwendungssprachen.Resize(18, 18))
-            imgLstTabIcons.Images.Add("network", .ImageMenueKonfigurationVerbindungseinstellungen.Resize(18, 18))
-            imgLstTabIcons.Images.Add("paths", .ImageMenueKonfigurationSpeicherorte.Resize(18, 18))
-            imgLstTabIcons.Images.Add("options", .ImageMenueKonfigurationOptionen.Resize(18, 18))
+            imgLstTabIcons.Images.Add("language", .ImageMenueKonfigurationAnwendungssprachen(My.Resources.teacher).Resize(18, 18))
+            imgLstTabIcons.Images.Add("network", .ImageMenueKonfigurationVerbindungseinstellungen(My.Resources.workstation_network).Resize(18, 18))
+            imgLstTabIcons.Images.Add("paths", .ImageMenueKonfigurationSpeicherorte(My.Resources.folder_document2).Resize(18, 18))
+            imgLstTabIcons.Images.Add("options", .ImageMenueKonfigurationOptionen(My.Resources.toolbox).Resize(18, 18))
         End With
         If Not IsNothing(UcPathsConfigPerInstance) Then
             UcPathsConfigPerInstance.SwitchName = SwitchName
