@@ -244,7 +244,7 @@ Partial Public Class DatasInstance
         Else
           Dim zipData As Byte() = Nothing
           Dim zipErr = String.Empty
-          If ExctractSrdContent(metaJ, zipData, zipErr, "") Then
+          If ExctractSrdContent(metaJ, zipData, returnProductId, zipErr) Then
             Dim checkErr = String.Empty
             If ValidateChecksumSrd(metaJ, zipData, returnProductId, checkErr) Then
               ret = True

@@ -136,6 +136,7 @@ Partial Public Class DatasInstance
 				End If
 
 				'bei Bedarf meta daten speichern
+				srdJson = srdJson.DeepClone ' the caller's SRD keeps its document data
 				For Each Json In srdJson("Document")
 					Json("Orig_Dokument_Crypted") = Nothing
 				Next

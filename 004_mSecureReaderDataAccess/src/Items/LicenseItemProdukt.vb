@@ -261,7 +261,7 @@ Public Class LicenseItemProdukt
             DatumBis = prod("Datum_BIS").TryGetValue(prod("DatumBis").TryGetValue(Date.MinValue))
         Else
             _FileData = data
-            ID = data("Id").TryGetValue("")
+            ID = data("ID").TryGetValue("")
             Produktnummer = data("Produktnummer").TryGetValue("")
             Produktnummer_B = data("Produktnummer_B").TryGetValue("")
             Produktnummer_C = data("Produktnummer_C").TryGetValue("")
@@ -270,8 +270,8 @@ Public Class LicenseItemProdukt
             SprachCode = data("Sprach_Code").TryGetValue("")
             DatumVon = data("Datum_VON").TryGetValue(Date.MinValue)
             DatumBis = data("Datum_BIS").TryGetValue(Date.MinValue)
-            LicensedFrom = data("Lizenziert_von").TryGetValue(Date.Now.AddYears(-99)).ToLocalTime
-            LicensedTo = data("Lizenziert_bis").TryGetValue(Date.Now.AddYears(-100)).ToLocalTime
+            LicensedFrom = data("Liz_Von").TryGetValue(Date.Now.AddYears(-99)).ToLocalTime
+            LicensedTo = data("Liz_Bis").TryGetValue(Date.Now.AddYears(-100)).ToLocalTime
             LizenzId = data("Lizenz_Id").TryGetValue("")
             LizenzVertragId = data("Lizenz_Vertrag_Id").TryGetValue("")
             RightView = data("Recht_View").TryGetValue(False)
