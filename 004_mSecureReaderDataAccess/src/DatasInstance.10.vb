@@ -305,7 +305,8 @@ Partial Public Class DatasInstance
             Dim values As ImmutableList(Of LabelModelSimple) = Nothing
             ' The lookup uses the lower-cased key. Nothing is returned when the key or the
             ' language is absent.
-            If Me.LabelItems(False).TryGetValue(key.ToLower(), values) Then
+            Dim items = Me.LabelItems(False) ' Nothing while no labels could be loaded
+            If Not IsNothing(items) AndAlso items.TryGetValue(key.ToLower(), values) Then
                 Return values.FirstOrDefault(Function(m) m.LanguageId = languageId)
             End If
             Return Nothing

@@ -265,6 +265,7 @@ Partial Public Class DatasInstance
 				End If
 			Catch ex As Exception
 				DebugMessage(ex.Message, SwitchName)
+				tmpOK = False ' a checksum that could not be checked does not pass
 			End Try
 		Next
 

@@ -181,7 +181,7 @@ Namespace Patagames.Pdf.Net.Controls.WinForms.ToolBars
                                                         PdfViewer.SizeMode = SizeModes.Zoom
                                                     End Sub
             Items.Add(_combo)
-            ZoomLevel = _levels
+            ZoomLevel = If(_levels, New Single() {50, 75, 100, 125, 150, 200, 400}) ' CreateItems runs from the base constructor, before _levels is initialised
             AddButton("Fit width", Sub() PdfViewer.SizeMode = SizeModes.FitToWidth)
             AddButton("Fit page", Sub() PdfViewer.SizeMode = SizeModes.FitToSize)
         End Sub
