@@ -98,38 +98,37 @@ Public Class DocumentOpenTests
         SetField(d, "_LicenseObjectsPrinterBlackList", New Dictionary(Of String, LicenseItemPrinterBlackList) From {
                  {"1", New LicenseItemPrinterBlackList(JObject.Parse("{""@Printername"":""*pdf*""}"), d.SwitchName)}}.ToImmutableDictionary)
         Using form As New Form
-            Dim viewer As New ucDocumentPdfViewerPdfium With {.SwitchName = d.SwitchName, .ProductItem = p, .DocumentName = "Drucken", .Dock = DockStyle.Fill}
+            Dim viewer As New ucDocumentPdfViewerPdfium With {.SwitchName = d.SwitchName, .ProductItem = p, .DocumentName = "Druckauftrag Test", .Dock = DockStyle.Fill}
             form.Controls.Add(viewer)
             form.Show()
             viewer.PdfDocument = TinyPdf(2)
             Assert.True(viewer.IsReady, viewer.OpenMessage)
             Dim pv = CType(Member(viewer, "PdfViewer1"), PdfViewer)
 
-            Dim print = Function(printer As String) As Integer
+            ' BeginPrint names the job after the document only when it lets the job pass.
+            Dim print = Function(printer As String) As String
                             Dim doc = CType(Activator.CreateInstance(GetType(PdfPrintDocument), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {pv.Document}, Nothing), PdfPrintDocument)
                             Invoke(viewer, "PdfPrintDocumentCreated", Me, New Patagames.Pdf.Net.EventArguments.EventArgs(Of PdfPrintDocument)(doc))
                             doc.PrintController = New PreviewPrintController
-                            doc.PrinterSettings.PrinterName = printer
-                            Dim pages = 0
-                            AddHandler doc.PrintPage, Sub() pages += 1
+                            ' Mono's PrinterSettings looks a printer name up in CUPS; here the name is only set.
+                            Dim field = GetType(PrinterSettings).GetField("printer_name", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                            If field Is Nothing Then doc.PrinterSettings.PrinterName = printer Else field.SetValue(doc.PrinterSettings, printer)
                             Try
                                 doc.Print()
-                            Catch ex As InvalidPrinterException
-                                ' No such printer here: BeginPrint let the job pass.
-                                pages = -1
+                            Catch ex As Exception
+                                ' No such printer on this machine; BeginPrint has run before.
                             End Try
-                            Return pages
+                            Return doc.DocumentName
                         End Function
 
-            Dim pagesRefused = 0
-            Dim boxes = CaptureMessageBoxes(Sub() pagesRefused = print("Team PDF Printer"))
-            Assert.Equal(0, pagesRefused)
+            Dim jobName = ""
+            Dim boxes = CaptureMessageBoxes(Sub() jobName = print("Team PDF Printer"))
+            Assert.NotEqual("Druckauftrag Test", jobName)
             Assert.Contains(boxes, Function(b) b.Contains("Team PDF Printer"))
 
-            Dim pagesAllowed = 0
-            boxes = CaptureMessageBoxes(Sub() pagesAllowed = print("Office Laser"))
+            boxes = CaptureMessageBoxes(Sub() jobName = print("Office Laser"))
             Assert.Empty(boxes)
-            Assert.NotEqual(0, pagesAllowed)
+            Assert.Equal("Druckauftrag Test", jobName)
         End Using
     End Sub
 End Class
