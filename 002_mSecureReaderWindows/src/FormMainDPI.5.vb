@@ -190,6 +190,10 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miLicenses) Then
                             miAdmin.DropDownItems.Add(miLicenses)
                         End If
+                        ' The documents manager (miDocuments_Click) sits beside the licences.
+                        SetMenuItem(miDocuments, LabelTools.Text("mSecureReader.TopMenu.Verwaltung.Dokumente.Text", "Dokumente"),
+                                    Datas.Instances(AppCore.CurrentSwitchName).ImageMenueDokumente(My.Resources.documentUpdate).Resize(24, 24), True)
+                        If Not miAdmin.DropDownItems.Contains(miDocuments) Then miAdmin.DropDownItems.Add(miDocuments)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Licenses", $"Fail to display the Menues!", ex.Message)
