@@ -2,139 +2,32 @@
 Namespace My.Resources
 
     Friend Module Resources
-        Private Function Placeholder(size As Integer) As Bitmap
-            Return New Bitmap(size, size)
-        End Function
-        Friend ReadOnly Property folder As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property window_close As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property briefcase As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property user_glasses As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property window_sidebar As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property laptop As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property contract As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property window_gear As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property teacher As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property folder_document2 As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property workstation_network As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property toolbox As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property text_field As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property information As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property rfq As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property cloud_refresh As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property list_style_numbered As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property documentUpdate As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property LANLENOR_Reader_rot As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Suchen As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Seite_drehen_links As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Seite_drehen_rechts As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Lupe_minus As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Lupe_plus As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Kopieren As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
-        Friend ReadOnly Property Reader_Drucker As Bitmap
-            Get
-                Return Placeholder(32)
-            End Get
-        End Property
+        Friend ReadOnly Property folder As New Bitmap(32, 32)
+        Friend ReadOnly Property window_close As New Bitmap(32, 32)
+        Friend ReadOnly Property briefcase As New Bitmap(32, 32)
+        Friend ReadOnly Property user_glasses As New Bitmap(32, 32)
+        Friend ReadOnly Property window_sidebar As New Bitmap(32, 32)
+        Friend ReadOnly Property laptop As New Bitmap(32, 32)
+        Friend ReadOnly Property contract As New Bitmap(32, 32)
+        Friend ReadOnly Property window_gear As New Bitmap(32, 32)
+        Friend ReadOnly Property teacher As New Bitmap(32, 32)
+        Friend ReadOnly Property folder_document2 As New Bitmap(32, 32)
+        Friend ReadOnly Property workstation_network As New Bitmap(32, 32)
+        Friend ReadOnly Property toolbox As New Bitmap(32, 32)
+        Friend ReadOnly Property text_field As New Bitmap(32, 32)
+        Friend ReadOnly Property information As New Bitmap(32, 32)
+        Friend ReadOnly Property rfq As New Bitmap(32, 32)
+        Friend ReadOnly Property cloud_refresh As New Bitmap(32, 32)
+        Friend ReadOnly Property list_style_numbered As New Bitmap(32, 32)
+        Friend ReadOnly Property documentUpdate As New Bitmap(32, 32)
+        Friend ReadOnly Property LANLENOR_Reader_rot As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Suchen As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Seite_drehen_links As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Seite_drehen_rechts As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Lupe_minus As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Lupe_plus As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Kopieren As New Bitmap(32, 32)
+        Friend ReadOnly Property Reader_Drucker As New Bitmap(32, 32)
     End Module
 
 End Namespace
