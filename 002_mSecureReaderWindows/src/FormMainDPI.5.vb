@@ -19,6 +19,8 @@ Partial Public Class FormMainDPI
 
 
     Private Sub FillMenues()
+        ' Mono's WinForms draws a drop-down only when it was made on the UI thread: the items are built there.
+        If Me.InvokeRequired Then Me.Invoke(New Action(AddressOf FillMenues)) : Return
         ' Guard against re-entry while a build is running. The early return happens before the
         ' Try, so the Finally below does not run for it and does not reset the flag set by the
         ' running build.
