@@ -1,0 +1,29 @@
+Imports System.Drawing
+Imports mSecureReaderDataAccess
+Imports veldeDor.Library.mAppSettings
+Imports veldeDor.Library.mExtenders
+
+''' <summary>Job 16: the font chosen in Konfiguration > Schriftart goes to Font.cfg and AppCore.LoadFont reads it back.</summary>
+Public Class FontTests
+    <Fact>
+    Public Sub FontIsSavedOnlyWhenReadyAndLoadedBack()
+        Dim fontCfg As String = Paths.UserPath().ConcatPath(AppCore.CurrentSwitchName & "\config\layouts\Font.cfg")
+        Dim before As Font = AppCore.Font
+        Try
+            AppCore.IsReady = True
+            AppCore.Font = New Font(FontFamily.GenericSansSerif, 13, FontStyle.Bold)
+            Assert.True(IO.File.Exists(fontCfg))
+
+            ' Before the window is ready a change is applied but not saved.
+            AppCore.IsReady = False
+            AppCore.Font = New Font(FontFamily.GenericSansSerif, 8)
+            AppCore.LoadFont()
+            Assert.Equal(13.0F, AppCore.Font.Size)
+            Assert.Equal(FontStyle.Bold, AppCore.Font.Style)
+        Finally
+            AppCore.IsReady = True
+            AppCore.Font = before
+            AppCore.IsReady = False
+        End Try
+    End Sub
+End Class
