@@ -66,6 +66,18 @@ Public Class _BaseControl
     Private Sub _BaseControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Update fonts
         UpdateFonts(Me)
+        CreateHandles(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's InvokeRequired is False while a control has no handle, so a control first shown from a worker thread
+    ''' got its window on that thread and later Invokes on it waited forever: the handles are made here, on the UI thread.
+    ''' </summary>
+    Private Sub CreateHandles(ctrl As Control)
+        For Each c As Control In ctrl.Controls
+            If Not c.IsHandleCreated Then c.Handle.ToInt64()
+            CreateHandles(c)
+        Next
     End Sub
 
 End Class
