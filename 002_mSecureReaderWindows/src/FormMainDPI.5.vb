@@ -133,6 +133,9 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miAccounts) Then
                             miAdmin.DropDownItems.Add(miAccounts)
                         End If
+                    Else
+                        ' Logged out (or no longer admin): the entry leaves the menu again.
+                        miAdmin.DropDownItems.Remove(miAccounts)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Account", $"Fail to display the Menues!", ex.Message)
@@ -169,6 +172,8 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miDeviceIds) Then
                             miAdmin.DropDownItems.Add(miDeviceIds)
                         End If
+                    Else
+                        miAdmin.DropDownItems.Remove(miDeviceIds)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#DeviceIds", $"Fail to display the Menues!", ex.Message)
@@ -190,6 +195,8 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miLicenses) Then
                             miAdmin.DropDownItems.Add(miLicenses)
                         End If
+                    Else
+                        miAdmin.DropDownItems.Remove(miLicenses)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Licenses", $"Fail to display the Menues!", ex.Message)
@@ -210,6 +217,8 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miLabels) Then
                             miAdmin.DropDownItems.Add(miLabels)
                         End If
+                    Else
+                        miAdmin.DropDownItems.Remove(miLabels)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Labels", $"Fail to display the Menues!", ex.Message)

@@ -121,6 +121,8 @@ Partial Public Class FormMainDPI
         End If
         SetLabelTexts()
         mSecureReaderDataAccess.AppCore.DebugMessage("FillMenuesAsync", mSecureReaderDataAccess.AppCore.CurrentSwitchName)
+        ' Mono makes a drop-down's window where it is first reached: here on the UI thread, not on FillMenues' thread (it then opened unpainted at 0,0).
+        For Each mi As ToolStripMenuItem In {miApp, miAdmin, miConfig, miContents} : mi.DropDown.CreateControl() : Next
         FillMenuesAsync()
 
         AddHandler mSecureReaderDataAccess.AppCore.OpenImportLicenseCalled, AddressOf OpenOrDisplayImportLicense

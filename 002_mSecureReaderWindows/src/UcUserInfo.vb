@@ -119,7 +119,7 @@ Partial Public Class UcUserInfo
         With Services.Instances(SwitchName)
             ' The text appears only when the user is logged in and the license JSON is loaded,
             ' because the $[Benutzer.*] placeholders come from that license.
-            If .IsLoggedIn AndAlso Not IsNothing(Datas.Instances(SwitchName).LicenseJson) Then
+            If .IsLoggedIn AndAlso Datas.Instances(SwitchName).LicenseLoaded Then
                 Dim info As String = LabelTools.Text("mSecureReader.UcUserInfo.UserInfo",
                                     $"Sie sind angemeldet als '$[Benutzer.Vorname] $[Benutzer.Name]'.{vbCrLf}" &
                                     $"Ihre Kundennummer lautet '$[Benutzer.Kundennummer]'.",
@@ -131,8 +131,8 @@ Partial Public Class UcUserInfo
             Else
                 ControlDelegates.SetLabel(lblUserInfo, "", Nothing, "")
                 ' When logged out or without a license, the label is blanked and the button is set
-                ' through the other argument set.
-                ExtendersUi.SetButtonControl(bLogOut, "mSecureReader.UcUserInfo.bLogOut.Text", bLogOut.Text, , SwitchName, False, False)
+                ' through the other argument set; the log-out stays while logged in, so a refused licence does not lock the user in.
+                ExtendersUi.SetButtonControl(bLogOut, "mSecureReader.UcUserInfo.bLogOut.Text", bLogOut.Text, , SwitchName, .IsLoggedIn, .IsLoggedIn)
             End If
         End With
     End Sub
