@@ -656,7 +656,7 @@ Public Class UcAccountManager
 
   Private Sub bOpenConnectionConfig_Click(sender As Object, e As EventArgs) Handles bOpenConnectionConfig.Click
     ' The configuration dialog is opened first. The online check below runs only after it returns.
-    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNatwork")
+    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNetwork")
 
 
     ' On success FillControl calls SetInfos, which swaps the offline panel back to the form.

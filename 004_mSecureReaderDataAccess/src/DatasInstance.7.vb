@@ -80,7 +80,7 @@ Partial Public Class DatasInstance
     Public ReadOnly Property SalutationItems(languageId As Int16) As IEnumerable(Of Anrede)
         Get
             ' Distinct keeps the first occurrence and its order, so the name sorting survives.
-            Return SalutationItems.Where(Function(a) a.LanguageId = languageId).OrderBy(Function(a) a.Bezeichnung).Select(Function(a) a).Distinct.ToList
+            Return SalutationItems().Where(Function(a) a.LanguageId = languageId).OrderBy(Function(a) a.Bezeichnung).Select(Function(a) a).Distinct.ToList
 
         End Get
 
@@ -106,7 +106,7 @@ Partial Public Class DatasInstance
         Get
             ' Descending on the Boolean puts the default country first, then Sequenz, then
             ' name.
-            Return CountryItems.Where(Function(c) c.LanguageId = languageId) _
+            Return CountryItems().Where(Function(c) c.LanguageId = languageId) _
                 .OrderByDescending(Function(c) c.isDefault).ThenBy(Function(c) c.Sequenz).ThenBy(Function(c) c.Bezeichnung) _
                 .Select(Function(c) c).Distinct.ToList
 
