@@ -168,6 +168,7 @@ Public Module App
     End Sub
 
     Private Sub AppCore_OpenDeviceIdManagerCalled(switchName As String, accountId As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayDeviceIdManager(switchName, accountId))
     End Sub
 
     Private Sub AppCore_OpenLicensesManagerCalled(switchName As String, accountId As String)
@@ -182,6 +183,7 @@ Public Module App
     End Sub
 
     Private Sub AppCore_OpenImportLicenseCalled(switchName As String, accountId As String)
+        OnMasterWindow(Sub() MasterWindow.OpenOrDisplayImportLicense(switchName, accountId))
     End Sub
 
     Private Sub AppCore_OpenImportDocumentCalled(switchName As String, accountId As String)

@@ -20,7 +20,7 @@ Imports Telerik.Windows.Documents.Fixed.Model.Layers
 Partial Public Class FormMainDPI
     Inherits _BaseForm
 
-    Private Sub OpenOrDisplayDeviceIdManager(switchName As String, ownerId As String)
+    Friend Sub OpenOrDisplayDeviceIdManager(switchName As String, ownerId As String)
 
         Dim dwndDeviceManager As Telerik.WinControls.UI.Docking.DocumentWindow =
             CType(FindDocumentWindow("wndDevices"), DocumentWindow)
@@ -234,7 +234,7 @@ Partial Public Class FormMainDPI
         FocusDockDocument(DocumentContainer1, dwndUpdateinfo)
     End Sub
 
-    Private Sub OpenOrDisplayImportLicense(switchName As String, accountId As String)
+    Friend Sub OpenOrDisplayImportLicense(switchName As String, accountId As String)
 
         Dim dwndIimportLicense As Telerik.WinControls.UI.Docking.DocumentWindow =
             CType(FindDocumentWindow("wndImportLicense"), DocumentWindow)

@@ -125,10 +125,8 @@ Partial Public Class FormMainDPI
         For Each mi As ToolStripMenuItem In {miApp, miAdmin, miConfig, miContents} : mi.DropDown.CreateControl() : Next
         FillMenuesAsync()
 
-        AddHandler mSecureReaderDataAccess.AppCore.OpenImportLicenseCalled, AddressOf OpenOrDisplayImportLicense
         AddHandler mSecureReaderDataAccess.AppCore.OpenImportDocumentCalled, AddressOf OpenOrDisplayImportDocument
         AddHandler mSecureReaderDataAccess.AppCore.OpenDocumentsManagerCalled, AddressOf OpenOrDisplayDocumentsManager
-        AddHandler mSecureReaderDataAccess.AppCore.OpenDeviceIdManagerCalled, AddressOf OpenOrDisplayDeviceIdManager
         AddHandler mSecureReaderDataAccess.AppCore.OpenUpdateInfoCalled, AddressOf OpenOrDisplayUpdateInfo
 
         mSecureReaderDataAccess.AppCore.DebugMessage("FillPortfolios", mSecureReaderDataAccess.AppCore.CurrentSwitchName)

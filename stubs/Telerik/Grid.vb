@@ -196,15 +196,15 @@ Namespace Telerik.WinControls.UI
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As GridViewDataColumn)
             MyBase.InsertItem(index, item)
-            owner.Columns.Insert(Math.Min(index, owner.Columns.Count), item.Column)
+            CType(owner, DataGridView).Columns.Insert(Math.Min(index, CType(owner, DataGridView).Columns.Count), item.Column)
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
-            owner.Columns.Remove(Me(index).Column)
+            CType(owner, DataGridView).Columns.Remove(Me(index).Column)
             MyBase.RemoveItem(index)
         End Sub
         Protected Overrides Sub ClearItems()
             For Each c In Me
-                owner.Columns.Remove(c.Column)
+                CType(owner, DataGridView).Columns.Remove(c.Column)
             Next
             MyBase.ClearItems()
         End Sub
@@ -353,6 +353,12 @@ Namespace Telerik.WinControls.UI
         End Sub
 
         Public ReadOnly Property MasterTemplate As MasterGridViewTemplate
+        ''' <summary>The template's grid columns (the DataGridView's own are MyBase.Columns).</summary>
+        Public Shadows ReadOnly Property Columns As GridViewColumnCollection
+            Get
+                Return MasterTemplate.Columns
+            End Get
+        End Property
         Public ReadOnly Property TableElement As GridTableElement
         Public Property ShowGroupPanel As Boolean
         Public Property AutoSizeRows As Boolean
@@ -386,7 +392,7 @@ Namespace Telerik.WinControls.UI
 
         Public Sub SaveLayout(fileName As String)
             Dim x As New XElement("GridLayout")
-            For Each c As DataGridViewColumn In Columns
+            For Each c As DataGridViewColumn In MyBase.Columns
                 x.Add(New XElement("Column", New XAttribute("Name", c.Name), New XAttribute("Width", c.Width),
                                    New XAttribute("DisplayIndex", c.DisplayIndex), New XAttribute("Visible", c.Visible)))
             Next
@@ -396,11 +402,11 @@ Namespace Telerik.WinControls.UI
         Public Sub LoadLayout(fileName As String)
             Dim x = XElement.Load(fileName)
             For Each e In x.Elements("Column").OrderBy(Function(m) CInt(m.@DisplayIndex))
-                Dim c = Columns(e.@Name)
+                Dim c = MyBase.Columns(e.@Name)
                 If c Is Nothing Then Continue For
                 c.Width = CInt(e.@Width)
                 c.Visible = CBool(e.@Visible)
-                c.DisplayIndex = Math.Min(CInt(e.@DisplayIndex), Columns.Count - 1)
+                c.DisplayIndex = Math.Min(CInt(e.@DisplayIndex), MyBase.Columns.Count - 1)
             Next
         End Sub
     End Class
