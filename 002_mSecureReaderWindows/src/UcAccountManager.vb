@@ -257,7 +257,7 @@ Public Class UcAccountManager
 
         tCompany1.Text = .Firma_Registriert
         tCompany2.Text = .Firma1_Registriert
-        cmbGenderTitle.SelectedValue = .AnredeCode
+        If Not IsNothing(.AnredeCode) Then cmbGenderTitle.SelectedValue = .AnredeCode
         tBusinessTitle.Text = .Berufstitel
         tName.Text = .Name
         tPrename.Text = .Vorname
@@ -267,7 +267,7 @@ Public Class UcAccountManager
         tNr.Text = .Hausnummer
         tZip.Text = .PLZ
         tCity.Text = .Ort
-        cmbCountry.SelectedValue = .LandCode
+        If Not IsNothing(.LandCode) Then cmbCountry.SelectedValue = .LandCode
 
         tPhone.Text = .Telefon
         tPhoneDirect.Text = .Telefon_direkt
