@@ -1,0 +1,19 @@
+Imports mSecureReaderDataAccess
+Imports mSecureReaderDataAccess.srBenutzerkonto
+
+''' <summary>Job 7: the device ids the device manager lists come from the stand-in.</summary>
+Public Class DeviceTests
+    <Fact>
+    Public Sub ListNeedsTheRightPassword()
+        AppCore.Init()
+        Dim service = Services.Instances(AppCore.CurrentSwitchName)
+        Dim result As clsEnumeratorseSecureReaderLogInResult = clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
+        Dim msg As String = ""
+        Dim devices = service.wsBenutzerkonto.GetMyDeviceIds("admin", "admin", result, msg)
+        Assert.Equal("", msg)
+        Assert.All(devices, Sub(d) Assert.StartsWith("Win.", d.ID_Device))
+
+        Dim wrongPwdDevices = service.wsBenutzerkonto.GetMyDeviceIds("admin", "wrong", result, msg)
+        Assert.Equal(clsEnumeratorseSecureReaderLogInResult.Fail_Wrong_PWD, result)
+    End Sub
+End Class

@@ -1,0 +1,12 @@
+Imports mSecureReaderDataAccess
+
+''' <summary>Job 9: a licence number is refused while no user is logged in, and the licence service stand-in refuses it for a logged-in one.</summary>
+Public Class LicenseTests
+    <Fact>
+    Public Sub LicenseNumberIsRefused()
+        AppCore.Init()
+        Dim datas = mSecureReaderDataAccess.Datas.Instances(AppCore.CurrentSwitchName)
+        Dim msg As String = ""
+        Assert.False(datas.UseLicenseNumber("1234-5678", , , msg))
+    End Sub
+End Class

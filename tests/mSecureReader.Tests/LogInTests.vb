@@ -1,0 +1,23 @@
+Imports mSecureReaderDataAccess
+Imports mSecureReaderDataAccess.srBenutzerkonto
+
+''' <summary>Job 5: log-in against the stand-in server (127.0.0.1:8731), set up like the program (AppCore.Init with the shipped cfg/Instances.cfg).</summary>
+Public Class LogInTests
+    <Fact>
+    Public Sub WrongPasswordAndUnknownUserAreRefused()
+        AppCore.Init()
+        Dim service = Services.Instances(AppCore.CurrentSwitchName)
+        Dim result As clsEnumeratorseSecureReaderLogInResult
+        Dim msg As String = ""
+
+        Assert.False(service.LogIn("admin", "wrong", False, False, result, msg))
+        Assert.Equal(clsEnumeratorseSecureReaderLogInResult.Fail_Wrong_PWD, result)
+
+        Assert.False(service.LogIn("nobody@example.org", "x", False, False, result, msg))
+        Assert.Equal(clsEnumeratorseSecureReaderLogInResult.Fail_NO_User, result)
+
+        ' An empty password never reaches the service.
+        Assert.False(service.LogIn("admin", "", False, False, result, msg))
+        Assert.False(service.IsLoggedIn)
+    End Sub
+End Class
