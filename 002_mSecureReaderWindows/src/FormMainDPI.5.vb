@@ -135,6 +135,9 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miAccounts) Then
                             miAdmin.DropDownItems.Add(miAccounts)
                         End If
+                    Else
+                        ' Logged out (or no longer admin): the entry leaves the menu again.
+                        miAdmin.DropDownItems.Remove(miAccounts)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Account", $"Fail to display the Menues!", ex.Message)
@@ -171,6 +174,8 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miDeviceIds) Then
                             miAdmin.DropDownItems.Add(miDeviceIds)
                         End If
+                    Else
+                        miAdmin.DropDownItems.Remove(miDeviceIds)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#DeviceIds", $"Fail to display the Menues!", ex.Message)
@@ -196,6 +201,9 @@ Partial Public Class FormMainDPI
                         SetMenuItem(miDocuments, LabelTools.Text("mSecureReader.TopMenu.Verwaltung.Dokumente.Text", "Dokumente"),
                                     Datas.Instances(AppCore.CurrentSwitchName).ImageMenueDokumente(My.Resources.documentUpdate).Resize(24, 24), True)
                         If Not miAdmin.DropDownItems.Contains(miDocuments) Then miAdmin.DropDownItems.Add(miDocuments)
+                    Else
+                        miAdmin.DropDownItems.Remove(miLicenses)
+                        miAdmin.DropDownItems.Remove(miDocuments)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Licenses", $"Fail to display the Menues!", ex.Message)
@@ -216,6 +224,8 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miLabels) Then
                             miAdmin.DropDownItems.Add(miLabels)
                         End If
+                    Else
+                        miAdmin.DropDownItems.Remove(miLabels)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Labels", $"Fail to display the Menues!", ex.Message)

@@ -123,10 +123,8 @@ Partial Public Class FormMainDPI
         mSecureReaderDataAccess.AppCore.DebugMessage("FillMenuesAsync", mSecureReaderDataAccess.AppCore.CurrentSwitchName)
         FillMenuesAsync()
 
-        AddHandler mSecureReaderDataAccess.AppCore.OpenImportLicenseCalled, AddressOf OpenOrDisplayImportLicense
         AddHandler mSecureReaderDataAccess.AppCore.OpenImportDocumentCalled, AddressOf OpenOrDisplayImportDocument
         AddHandler mSecureReaderDataAccess.AppCore.OpenDocumentsManagerCalled, AddressOf OpenOrDisplayDocumentsManager
-        AddHandler mSecureReaderDataAccess.AppCore.OpenDeviceIdManagerCalled, AddressOf OpenOrDisplayDeviceIdManager
         AddHandler mSecureReaderDataAccess.AppCore.OpenUpdateInfoCalled, AddressOf OpenOrDisplayUpdateInfo
 
         mSecureReaderDataAccess.AppCore.DebugMessage("FillPortfolios", mSecureReaderDataAccess.AppCore.CurrentSwitchName)

@@ -257,7 +257,7 @@ Public Class UcAccountManager
 
         tCompany1.Text = .Firma_Registriert
         tCompany2.Text = .Firma1_Registriert
-        cmbGenderTitle.SelectedValue = .AnredeCode
+        If Not IsNothing(.AnredeCode) Then cmbGenderTitle.SelectedValue = .AnredeCode
         tBusinessTitle.Text = .Berufstitel
         tName.Text = .Name
         tPrename.Text = .Vorname
@@ -267,7 +267,7 @@ Public Class UcAccountManager
         tNr.Text = .Hausnummer
         tZip.Text = .PLZ
         tCity.Text = .Ort
-        cmbCountry.SelectedValue = .LandCode
+        If Not IsNothing(.LandCode) Then cmbCountry.SelectedValue = .LandCode
 
         tPhone.Text = .Telefon
         tPhoneDirect.Text = .Telefon_direkt
@@ -656,7 +656,7 @@ Public Class UcAccountManager
 
   Private Sub bOpenConnectionConfig_Click(sender As Object, e As EventArgs) Handles bOpenConnectionConfig.Click
     ' The configuration dialog is opened first. The online check below runs only after it returns.
-    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNatwork")
+    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNetwork")
 
 
     ' On success FillControl calls SetInfos, which swaps the offline panel back to the form.
