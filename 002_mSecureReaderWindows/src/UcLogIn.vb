@@ -352,10 +352,8 @@ Public Class UcLogIn
     Private Sub bRegister_Click(sender As Object, e As EventArgs) Handles bRegister.Click
         If AppCore.IsInDesignMode Then Exit Sub
         Try
-            ' The shop URL is used as given and must end with a separator. With a base of ".../"
-            ' and language "de", this opens ".../DE/Registration". Failures such as a missing
-            ' browser are swallowed without notice.
-            Process.Start(Services.Instances(SwitchName).ShopURL(False) & LanguageTools.CurrentLanguageCode.ToUpper() & "/Registration")
+            ' The account manager registers in the program; its second button still opens the shop's registration.
+            AppCore.OpenAccountManager(SwitchName, "")
         Catch ex As Exception
 
         End Try

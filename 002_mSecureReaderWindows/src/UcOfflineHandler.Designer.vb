@@ -26,6 +26,7 @@ Partial Class UcOfflineHandler
         lblInfo = New Telerik.WinControls.UI.RadLabel()
         panelButtons = New Telerik.WinControls.UI.RadPanel()
         bEnd = New Telerik.WinControls.UI.RadButton()
+        bContinue = New Telerik.WinControls.UI.RadButton() With {.Dock = System.Windows.Forms.DockStyle.Right, .Width = 300, .Name = "bContinue", .Text = "Offline weiterarbeiten"}
         Me.UcProxyConfig = New mSecureReader_Windows.UcProxyConfig()
         CType(lblTitle, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(lblInfo, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -65,6 +66,7 @@ Partial Class UcOfflineHandler
         'panelButtons
         '
         panelButtons.Controls.Add(bEnd)
+        panelButtons.Controls.Add(bContinue)
         panelButtons.Dock = System.Windows.Forms.DockStyle.Bottom
         panelButtons.Location = New System.Drawing.Point(0, 491)
         panelButtons.Name = "panelButtons"
@@ -114,6 +116,7 @@ Partial Class UcOfflineHandler
     Friend WithEvents lblInfo As Telerik.WinControls.UI.RadLabel
     Friend WithEvents panelButtons As Telerik.WinControls.UI.RadPanel
     Friend WithEvents bEnd As Telerik.WinControls.UI.RadButton
+    Friend WithEvents bContinue As Telerik.WinControls.UI.RadButton
     Friend WithEvents UcProxyConfig As UcProxyConfig
 
 End Class

@@ -86,9 +86,10 @@ Public Class UcOfflineHandler
         CheckStatesAsync()
     End Sub
 
-    Private Sub bContinue_Click(sender As Object, e As EventArgs)
+    Private Sub bContinue_Click(sender As Object, e As EventArgs) Handles bContinue.Click
         AppCore.SaveAllSettings()
         Datas.Instances(SwitchName).AddProtocolAsync(clsEnumeratorseProtocol_Type.ProtokollMeldung, "FormOfflineHandler.bContinue_Click()", "Connection changed -> restart", "", "", ConnectionErrorMessage, CheckedUrl, "", "", "", "", "", "", "", "")
+        App.MasterWindow.CloseOfflineHandler(SwitchName)
     End Sub
 
     Private Sub CheckStatesAsync()
