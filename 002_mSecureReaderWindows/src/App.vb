@@ -42,6 +42,8 @@ Public Module App
 
     <STAThread>
     Public Sub Main()
+        ' WCF calls made on the UI thread wait there for replies Mono hands to the captured context: no WinForms context, no deadlock.
+        WindowsFormsSynchronizationContext.AutoInstall = False
         ' DPI awareness is set for the whole process and must come before any window is created.
         ' The return code is not checked.
         ' shcore.dll exists on Windows only; elsewhere the call is skipped.

@@ -463,10 +463,10 @@ Public Class UcAccountManager
     If Not IsNothing(userState) AndAlso CStr(userState) = ControlGuid Then
       If result Then
         SetLabelControl(lblEmailInfo, "mSecureReader.UcAccountManager.lblEmailInfo.Text.error.exists", "Diese Emailadresse existiert bereits. Bitte verwenden Sie eine andere.", -1, SwitchName, True, True, Nothing, Color.Red, ttMain)
-        HandleSubmitButtons(True, True)
+        HandleSubmitButtons(False, False)
       Else
         SetLabelControl(lblEmailInfo, "mSecureReader.UcAccountManager.lblEmailInfo.Text", "Bei Änderungen der Email-Adresse wird deren Gültigkeit überprüft.", -1, SwitchName, True, True, Nothing, Color.DarkGray, ttMain)
-        HandleSubmitButtons(False, False)
+        HandleSubmitButtons(True, True)
       End If
       ' The handler is removed after the first matching result, because tEmail_Leave adds a new
       ' one for every check.
