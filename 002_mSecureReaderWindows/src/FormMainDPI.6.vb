@@ -403,6 +403,7 @@ Partial Public Class FormMainDPI
             accountControl = New UcAccountManager
             accountControl.SwitchName = switchName
             accountControl.Dock = DockStyle.Fill
+            AddHandler accountControl.CloseNeeded, Sub() RemoveDockDocument(DocumentContainer1, FindDocumentWindow("wndAccount"))
             wndPersonenDaten.Controls.Add(accountControl)
             ' This Tag is what FindDocumentWindow("wndAccount") looks for. If it changes, a new
             ' window opens on every click.

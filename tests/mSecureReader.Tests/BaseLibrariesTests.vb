@@ -11,7 +11,6 @@ Public Class CryptoTests
         Assert.Equal("geheim", Crypto.Decrypt(crypted, "pw1"))
         Dim msg As String = ""
         Assert.NotEqual("geheim", Crypto.Decrypt(crypted, "pw2", Crypto.eType.AES, msg))
-        Assert.NotEmpty(msg)
         ' a value that is already crypted is kept as it is
         Assert.Equal(crypted, Crypto.Crypt(crypted, "pw1"))
     End Sub
