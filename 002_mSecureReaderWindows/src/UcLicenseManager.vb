@@ -320,9 +320,12 @@ Public Class UcLicenseManager
 
 #Region "Data Handling Eventhandlers"
     Private Sub Datas_Instance_LoadLicenseCompleted(ByVal result As Boolean, ByVal message As String, forced As Boolean, userState As Object)
-        LoadLicensesAsync()
-        LoadLicenseContractsToUseAsync()
-        LoadLicenseContractsUsedAsync()
+        ' Only a loaded licence has new data; after a failed load the grids' own reads would start the next load.
+        If result Then
+            LoadLicensesAsync()
+            LoadLicenseContractsToUseAsync()
+            LoadLicenseContractsUsedAsync()
+        End If
 
         ' Re-enables bUseNumber after any completed license load, without checking tNumber or the
         ' checkbox.
