@@ -559,7 +559,7 @@ Public Module AppCore
                             ' later flags are ignored.
                             If msg.Length > 1 AndAlso Trim(msg(1)) = "1" AndAlso Not CBool(Len(cIsDefaultSwitchName)) Then
                                 .IsDefault = True
-                                cIsDefaultSwitchName = CurrentSwitchName
+                                cIsDefaultSwitchName = .SwitchName
                             End If
 
                             If msg.Length > 2 Then .Title = Trim(msg(2))
