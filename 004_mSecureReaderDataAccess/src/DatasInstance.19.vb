@@ -264,6 +264,7 @@ Partial Public Class DatasInstance
 				End If
 			Catch ex As Exception
 				DebugMessage(ex.Message, SwitchName)
+				tmpOK = False
 			End Try
 		Next
 

@@ -15,6 +15,8 @@ Public Module TestEnv
         If IsNothing(UserFolder) Then
             UserFolder = NewTempFolder("msr_user")
             Paths.OverwriteUserPath(UserFolder)
+            ' as App.Main: the settings files (and the shipped config\Priority.SrConfig) end in .SrConfig
+            AppSettings.SettingsFilesExtension = ".SrConfig"
             AppSettings.BasePath = UserFolder & "Config\"
         End If
         If IsNothing(AppCore.Instance("Reader")) Then
@@ -38,3 +40,29 @@ Public Module TestEnv
         Return condition()
     End Function
 End Module
+
+''' <summary>Answers the message boxes the code shows on this thread (the test thread) with the given button.</summary>
+Public Class MessageBoxAnswer
+    Implements IDisposable
+    Private WithEvents _Timer As New System.Windows.Forms.Timer With {.Interval = 300}
+    Private ReadOnly _Answer As System.Windows.Forms.DialogResult
+    Public ReadOnly Captions As New List(Of String)
+
+    Public Sub New(answer As System.Windows.Forms.DialogResult)
+        _Answer = answer
+        _Timer.Start()
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles _Timer.Tick
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+            If f.Modal Then
+                Captions.Add(f.Text)
+                f.DialogResult = _Answer
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Timer.Dispose()
+    End Sub
+End Class
