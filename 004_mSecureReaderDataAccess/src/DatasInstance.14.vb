@@ -77,7 +77,7 @@ Partial Public Class DatasInstance
 
 			Dim _error As String = String.Empty
 
-			Dim _status As New srLizenz.clsEnumeratorseSecureReaderLogInResult
+			Dim _status As srLizenz.clsEnumeratorseSecureReaderLogInResult = srLizenz.clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
 			Dim _status_text As String = String.Empty
 			Dim _licenceNumberString As String = String.Empty
 			Dim _errorInit As String = String.Empty
