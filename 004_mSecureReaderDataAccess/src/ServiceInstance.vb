@@ -641,7 +641,7 @@ Public Class ServiceInstance
       Try
         If Me.CheckForInternetConnection(1000) Then
           wsStammdatenShortTimeout.ClientCpip(returnMsg)
-
+          _lastOnlineCheck = DateTime.Now
           Datas.Instances(Me.SwitchName).SetOnlineState(raiseEvents, True)
           returnValue = True
         Else
