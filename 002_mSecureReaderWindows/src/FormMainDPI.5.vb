@@ -19,6 +19,8 @@ Partial Public Class FormMainDPI
 
 
     Private Sub FillMenues()
+        ' Mono's WinForms draws a drop-down only when it was made on the UI thread: the items are built there.
+        If Me.InvokeRequired Then Me.Invoke(New Action(AddressOf FillMenues)) : Return
         ' Guard against re-entry while a build is running. The early return happens before the
         ' Try, so the Finally below does not run for it and does not reset the flag set by the
         ' running build.
@@ -190,6 +192,10 @@ Partial Public Class FormMainDPI
                         If Not miAdmin.DropDownItems.Contains(miLicenses) Then
                             miAdmin.DropDownItems.Add(miLicenses)
                         End If
+                        ' The documents manager (miDocuments_Click) sits beside the licences.
+                        SetMenuItem(miDocuments, LabelTools.Text("mSecureReader.TopMenu.Verwaltung.Dokumente.Text", "Dokumente"),
+                                    Datas.Instances(AppCore.CurrentSwitchName).ImageMenueDokumente(My.Resources.documentUpdate).Resize(24, 24), True)
+                        If Not miAdmin.DropDownItems.Contains(miDocuments) Then miAdmin.DropDownItems.Add(miDocuments)
                     End If
                 Catch ex As Exception
                     Datas.Instances(AppCore.CurrentSwitchName).AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.ERR, $"FillMenues()#Licenses", $"Fail to display the Menues!", ex.Message)
