@@ -7,7 +7,7 @@ Public Class LabelTextTests
     Public Sub LabelTextFromServerOrMarkedPlaceholder()
         TestEnv.StartReader()
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
-        Assert.True(TestEnv.WaitFor(Function() datas.HasLabels() AndAlso LanguageTools.GetLanguageCodeOfLanguageId(4) = "F"))
+        Assert.True(TestEnv.WaitUntil(Function() datas.HasLabels() AndAlso LanguageTools.GetLanguageCodeOfLanguageId(4) = "F"))
         ' a text from the stand-in's labels
         Assert.Equal("Le mot de passe est erroné.", LabelTools.Text("LogIn.fail.Fail_Wrong_PWD", "x", 4, "Reader"))
         ' a new key: the master language keeps the default, French gets a marked placeholder
@@ -36,9 +36,9 @@ Public Class ProtocolTests
             Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Offline")
             Dim queue As String = Path.Combine(datas.PathBaseData.Replace("\", "/"), "Protocol/Protocol.queue")
             datas.AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "Test()", "Titel <1>", "Beschreibung")
-            Assert.True(TestEnv.WaitFor(Function() File.Exists(queue)))
+            Assert.True(TestEnv.WaitUntil(Function() File.Exists(queue)))
             datas.AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "Test()", "Titel 2")
-            Assert.True(TestEnv.WaitFor(Function() XDocument.Load(queue).Root.Elements("Protocol").Count = 2))
+            Assert.True(TestEnv.WaitUntil(Function() XDocument.Load(queue).Root.Elements("Protocol").Count = 2))
             Dim first As XElement = XDocument.Load(queue).Root.Elements("Protocol").First(Function(p) p.Element("title").Value = "Titel <1>")
             Assert.Equal("Beschreibung", first.Element("description").Value)
             Assert.Equal("Test()", first.Element("methodname").Value)

@@ -32,7 +32,7 @@ Public Module TestEnv
         Return dir.Replace("/", "\") & "\"
     End Function
 
-    Public Function WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+    Public Function WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
         Dim until As Date = Now.AddSeconds(seconds)
         While Not condition() AndAlso Now < until
             Threading.Thread.Sleep(100)
