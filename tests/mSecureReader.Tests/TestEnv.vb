@@ -1,0 +1,68 @@
+Imports veldeDor.Library.mAppSettings
+Imports mSecureReaderDataAccess
+
+' Tests that go through AppCore, Datas, Services and AppSettings share their module state: they run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program's start for the tests: a temp user folder for the process and AppCore.Init with the
+''' shipped cfg\Instances.cfg (instance "Reader" on the stand-in server).
+''' </summary>
+Public Module TestEnv
+    Public UserFolder As String = Nothing
+
+    Public Sub StartReader()
+        If IsNothing(UserFolder) Then
+            UserFolder = NewTempFolder("msr_user")
+            Paths.OverwriteUserPath(UserFolder)
+            ' as App.Main: the settings files (and the shipped config\Priority.SrConfig) end in .SrConfig
+            AppSettings.SettingsFilesExtension = ".SrConfig"
+            AppSettings.BasePath = UserFolder & "Config\"
+        End If
+        If IsNothing(AppCore.Instance("Reader")) Then
+            Paths.OverwriteUserPath(UserFolder)
+            AppSettings.Switchname = "Default"
+            AppCore.Init()
+        End If
+    End Sub
+
+    Public Function NewTempFolder(prefix As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), prefix & "_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir.Replace("/", "\") & "\"
+    End Function
+
+    Public Function WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < until
+            Threading.Thread.Sleep(100)
+        End While
+        Return condition()
+    End Function
+End Module
+
+''' <summary>Answers the message boxes the code shows on this thread (the test thread) with the given button.</summary>
+Public Class MessageBoxAnswer
+    Implements IDisposable
+    Private WithEvents _Timer As New System.Windows.Forms.Timer With {.Interval = 300}
+    Private ReadOnly _Answer As System.Windows.Forms.DialogResult
+    Public ReadOnly Captions As New List(Of String)
+
+    Public Sub New(answer As System.Windows.Forms.DialogResult)
+        _Answer = answer
+        _Timer.Start()
+    End Sub
+
+    Private Sub Tick(sender As Object, e As EventArgs) Handles _Timer.Tick
+        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form).ToList()
+            If f.Modal Then
+                Captions.Add(f.Text)
+                f.DialogResult = _Answer
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Timer.Dispose()
+    End Sub
+End Class
