@@ -114,7 +114,7 @@ Partial Public Class DatasInstance
 #Region "Fill FirstItem"
             Try
                 ' Under Option Compare Text, = here compares keys without regard to case.
-                For Each x In builder2.Where(Function(entry) entry.Schluessel = item.Schluessel).ToList
+                For Each x In builder2.Where(Function(entry) entry.Schluessel = item.Schluessel AndAlso entry.LanguageId = item.LanguageId).ToList
                     builder2.Remove(x)
                 Next
             Catch ex As Exception
