@@ -264,7 +264,7 @@ Partial Public Class FormMainDPI
         OpenOrDisplayContents(AppCore.CurrentSwitchName)
     End Sub
     Private Sub miCheckUpdate_Click(sender As Object, e As EventArgs) Handles miCheckUpdate.Click
-        If Not AppCore.HasUpdate(CStr(-1)) Then
+        If Not AppCore.HasUpdate(AppCore.CurrentSwitchName) Then
             AppCore.DebugMessage("No Update found.", AppCore.CurrentSwitchName)
             AppCore.DebugMessage("Installed Version = " & AppCore.VersionString(""), AppCore.CurrentSwitchName)
             AppCore.DebugMessage("Online Version = " & AppCore.VersionOnlineString(""), AppCore.CurrentSwitchName)
