@@ -153,7 +153,7 @@ Namespace Telerik.WinControls.UI.Docking
         End Sub
         ''' <summary>Takes the tab out of the strip; the dock keeps the window.</summary>
         Public Shadows Sub Hide()
-            If DockTabStrip IsNot Nothing Then DockTabStrip.TabPages.Remove(Me)
+            If DockTabStrip IsNot Nothing Then DockTabStrip.Select() : DockTabStrip.TabPages.Remove(Me) ' Focus leaves the page first: Mono's TabControl read a stale SelectedIndex when the focused page went
         End Sub
         Public Shadows Sub [Select]()
             If DockManager IsNot Nothing Then DockManager.ActivateWindow(Me) Else MyBase.Select()
@@ -161,7 +161,7 @@ Namespace Telerik.WinControls.UI.Docking
         ''' <summary>Removes the window from the dock and disposes it.</summary>
         Public Sub Close()
             If DockManager IsNot Nothing Then DockManager.Remove(Me)
-            If DockTabStrip IsNot Nothing Then DockTabStrip.TabPages.Remove(Me)
+            If DockTabStrip IsNot Nothing Then DockTabStrip.Select() : DockTabStrip.TabPages.Remove(Me)
             Dispose()
         End Sub
     End Class
