@@ -68,7 +68,9 @@ Public Class ServerTests
     <Fact>
     Public Sub ContentObjectGroupsTree()
         TestEnv.StartReader()
-        Dim groups = mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(True)
+        ' as UcContent (Infos > Über ...) reads them: the groups of one UI language
+        Dim groups = mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(LanguageTools.LanguageIdMaster, True)
         Assert.Equal({"Gesetze", "Kommentare"}, groups.Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
+        Assert.Equal({"Lois", "Commentaires"}, mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(4, False).Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
     End Sub
 End Class
