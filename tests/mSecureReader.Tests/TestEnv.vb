@@ -32,12 +32,20 @@ Public Module TestEnv
         Return dir.Replace("/", "\") & "\"
     End Function
 
+    ''' <summary>Waits for the condition; a condition that throws (e.g. a file still being written) counts as not met yet.</summary>
     Public Function WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+        Dim met As Func(Of Boolean) = Function()
+                                          Try
+                                              Return condition()
+                                          Catch ex As Exception
+                                              Return False
+                                          End Try
+                                      End Function
         Dim until As Date = Now.AddSeconds(seconds)
-        While Not condition() AndAlso Now < until
+        While Not met() AndAlso Now < until
             Threading.Thread.Sleep(100)
         End While
-        Return condition()
+        Return met()
     End Function
 End Module
 
