@@ -51,4 +51,8 @@ Public Class _BaseForm
         UpdateFonts(Me)
     End Sub
 
+    Private Sub _BaseForm_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.FontChanged, AddressOf AppCore_FontChanged
+    End Sub
+
 End Class

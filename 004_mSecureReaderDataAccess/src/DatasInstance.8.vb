@@ -102,7 +102,7 @@ Partial Public Class DatasInstance
 		' The first call always passes because the flag starts False. The flag is set only
 		' when raiseEvents is True, so calls without events keep passing this check.
 		If Not IsOnlineChangedEventRaised _
-				OrElse currentInstance.PreviousIsOnline <> currentInstance.IsOnline _
+				OrElse currentInstance.IsOnline <> isOnline _
 				OrElse currentInstance.LastOnlineCheckMessage <> lastOnlineCheckError Then
 			' The cached client address is cleared whenever the online state is re-evaluated.
 			_ClientTcpIp = String.Empty

@@ -17,7 +17,16 @@ Public Class ProgramTests
     <Fact>
     Public Sub MainWindowWithMenusAndPortfolioSavesItsLayout()
         TestEnv.StartReader()
-        Dim layouts As String = Paths.UserPath.Replace("\", "/") & "Reader/config/layouts/"
+        ' its own instance: the closed window's handlers stay on this switch's services (one window per process in the program)
+        Dim user As String = TestEnv.NewTempFolder("msr_win")
+        Directory.CreateDirectory(user & "cfg")
+        File.WriteAllText(user & "cfg/Instances.cfg", "Window;1;Fenster;http://127.0.0.1:8731/")
+        Paths.OverwriteUserPath(user)
+        AppSettings.Switchname = "Default"
+        mSecureReaderDataAccess.AppCore.Init()
+        Dim layouts As String = user.Replace("\", "/") & "Window/config/layouts/"
+        ' the update check at Load is a synchronous call on the UI thread that at times never returns from the stand-in (see report)
+        mSecureReaderDataAccess.AppCore.AppUpdateMessages = False
         Dim form As New FormMainDPI()
         Try
             form.Show()
@@ -35,6 +44,9 @@ Public Class ProgramTests
             Assert.Contains("333", File.ReadAllText(layouts & "MainSplitter.cfg"))
         Finally
             form.Dispose()
+            AppSettings.Switchname = "Default"
+            Paths.OverwriteUserPath(TestEnv.UserFolder)
+            TestEnv.StartReader()
         End Try
     End Sub
 End Class

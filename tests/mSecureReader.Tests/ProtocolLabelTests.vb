@@ -7,6 +7,8 @@ Public Class LabelTextTests
     Public Sub LabelTextFromServerOrMarkedPlaceholder()
         TestEnv.StartReader()
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
+        ' the labels as the online start loads them (lookups made before keep their own entries)
+        datas.ReloadLabelItems(True)
         Assert.True(TestEnv.WaitUntil(Function() datas.HasLabels() AndAlso LanguageTools.GetLanguageCodeOfLanguageId(4) = "F"))
         ' a text from the stand-in's labels
         Assert.Equal("Le mot de passe est erroné.", LabelTools.Text("LogIn.fail.Fail_Wrong_PWD", "x", 4, "Reader"))

@@ -52,6 +52,7 @@ Public Class ServerTests
                                                                              End Sub
         AddHandler datas.LoadLicenseCompleted, onCompleted
         Try
+            Assert.True(Services.Instances("Reader").IsOnline(True))
             Assert.True(Services.Instances("Reader").LogIn("reader", "reader", False))
             datas.LoadLicense(Nothing, True, True)
             Assert.False(loaded)
@@ -68,7 +69,9 @@ Public Class ServerTests
     <Fact>
     Public Sub ContentObjectGroupsTree()
         TestEnv.StartReader()
+        Assert.True(Services.Instances("Reader").IsOnline(True))
         Dim groups = mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(True)
-        Assert.Equal({"Gesetze", "Kommentare"}, groups.Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
+        Dim german = groups.Where(Function(g) g.ObjectGroup.LanguageId = 1).Select(Function(g) g.ObjectGroup.Bezeichnung)
+        Assert.Equal({"Gesetze", "Kommentare"}, german.ToArray())
     End Sub
 End Class

@@ -23,6 +23,8 @@ Public Module TestEnv
             Paths.OverwriteUserPath(UserFolder)
             AppSettings.Switchname = "Default"
             AppCore.Init()
+            ' as the main window's start (CheckOnlineStatusAsync): a new Instance starts offline until checked
+            Services.Instances("Reader").IsOnline(True)
         End If
     End Sub
 
