@@ -38,6 +38,8 @@ Public Class ProgramTests
             form.Size = New Drawing.Size(901, 602)
             split.SplitterDistance = 333
             form.Close()
+            ' the portfolio's worker threads hand their results to this thread: let them finish
+            Pump(Function() False, 5)
             Dim window As String = File.ReadAllText(layouts & "MainWindow.cfg")
             Assert.Contains("901", window)
             Assert.Contains("602", window)
