@@ -257,7 +257,7 @@ Public Class UcAccountManager
 
         tCompany1.Text = .Firma_Registriert
         tCompany2.Text = .Firma1_Registriert
-        cmbGenderTitle.SelectedValue = .AnredeCode
+        If Not IsNothing(.AnredeCode) Then cmbGenderTitle.SelectedValue = .AnredeCode
         tBusinessTitle.Text = .Berufstitel
         tName.Text = .Name
         tPrename.Text = .Vorname
@@ -267,7 +267,7 @@ Public Class UcAccountManager
         tNr.Text = .Hausnummer
         tZip.Text = .PLZ
         tCity.Text = .Ort
-        cmbCountry.SelectedValue = .LandCode
+        If Not IsNothing(.LandCode) Then cmbCountry.SelectedValue = .LandCode
 
         tPhone.Text = .Telefon
         tPhoneDirect.Text = .Telefon_direkt
@@ -463,10 +463,10 @@ Public Class UcAccountManager
     If Not IsNothing(userState) AndAlso CStr(userState) = ControlGuid Then
       If result Then
         SetLabelControl(lblEmailInfo, "mSecureReader.UcAccountManager.lblEmailInfo.Text.error.exists", "Diese Emailadresse existiert bereits. Bitte verwenden Sie eine andere.", -1, SwitchName, True, True, Nothing, Color.Red, ttMain)
-        HandleSubmitButtons(True, True)
+        HandleSubmitButtons(False, False)
       Else
         SetLabelControl(lblEmailInfo, "mSecureReader.UcAccountManager.lblEmailInfo.Text", "Bei Änderungen der Email-Adresse wird deren Gültigkeit überprüft.", -1, SwitchName, True, True, Nothing, Color.DarkGray, ttMain)
-        HandleSubmitButtons(False, False)
+        HandleSubmitButtons(True, True)
       End If
       ' The handler is removed after the first matching result, because tEmail_Leave adds a new
       ' one for every check.
@@ -656,7 +656,7 @@ Public Class UcAccountManager
 
   Private Sub bOpenConnectionConfig_Click(sender As Object, e As EventArgs) Handles bOpenConnectionConfig.Click
     ' The configuration dialog is opened first. The online check below runs only after it returns.
-    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNatwork")
+    AppCore.OpenConfiguration(SwitchName, Datas.Instances(SwitchName).OwnerID(False), "pvNetwork")
 
 
     ' On success FillControl calls SetInfos, which swaps the offline panel back to the form.

@@ -70,8 +70,9 @@ Public Class ServerTests
     Public Sub ContentObjectGroupsTree()
         TestEnv.StartReader()
         Assert.True(Services.Instances("Reader").IsOnline(True))
-        Dim groups = mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(True)
-        Dim german = groups.Where(Function(g) g.ObjectGroup.LanguageId = 1).Select(Function(g) g.ObjectGroup.Bezeichnung)
-        Assert.Equal({"Gesetze", "Kommentare"}, german.ToArray())
+        ' as UcContent (Infos > Über ...) reads them: the groups of one UI language
+        Dim groups = mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(LanguageTools.LanguageIdMaster, True)
+        Assert.Equal({"Gesetze", "Kommentare"}, groups.Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
+        Assert.Equal({"Lois", "Commentaires"}, mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(4, False).Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
     End Sub
 End Class
