@@ -5,7 +5,7 @@ Imports mSecureReaderDataAccess
 Public Class AccountTests
     <Fact>
     Public Sub RegisterWithTakenEmailIsRefused()
-        AppCore.Init()
+        TestEnv.StartReader()
         Dim msg As String = ""
         Dim registered = Datas.Instances(AppCore.CurrentSwitchName).RegisterAccount("admin", "secret", "H", "", "Admin", "Ada", "", "", "Weg", "1", "", "8000", "Zürich", "CH",
                                                                                    "", "", "", "", "", "", , , msg)

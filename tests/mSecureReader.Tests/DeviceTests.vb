@@ -6,7 +6,7 @@ Imports mSecureReaderDataAccess.srBenutzerkonto
 Public Class DeviceTests
     <Fact>
     Public Sub ListNeedsTheRightPassword()
-        AppCore.Init()
+        TestEnv.StartReader()
         Dim service = Services.Instances(AppCore.CurrentSwitchName)
         Dim result As clsEnumeratorseSecureReaderLogInResult = clsEnumeratorseSecureReaderLogInResult.Fail_NO_User
         Dim msg As String = ""

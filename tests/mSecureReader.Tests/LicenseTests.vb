@@ -5,7 +5,7 @@ Imports mSecureReaderDataAccess
 Public Class LicenseTests
     <Fact>
     Public Sub LicenseNumberIsRefused()
-        AppCore.Init()
+        TestEnv.StartReader()
         Dim datas = mSecureReaderDataAccess.Datas.Instances(AppCore.CurrentSwitchName)
         Dim msg As String = ""
         Assert.False(datas.UseLicenseNumber("1234-5678", , , msg))

@@ -6,7 +6,7 @@ Imports mSecureReaderDataAccess.srBenutzerkonto
 Public Class LogInTests
     <Fact>
     Public Sub WrongPasswordAndUnknownUserAreRefused()
-        AppCore.Init()
+        TestEnv.StartReader()
         Dim service = Services.Instances(AppCore.CurrentSwitchName)
         Dim result As clsEnumeratorseSecureReaderLogInResult
         Dim msg As String = ""
