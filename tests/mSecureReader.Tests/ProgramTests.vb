@@ -17,7 +17,16 @@ Public Class ProgramTests
     <Fact>
     Public Sub MainWindowWithMenusAndPortfolioSavesItsLayout()
         TestEnv.StartReader()
-        Dim layouts As String = Paths.UserPath.Replace("\", "/") & "Reader/config/layouts/"
+        ' its own instance: the closed window's handlers stay on this switch's services (one window per process in the program)
+        Dim user As String = TestEnv.NewTempFolder("msr_win")
+        Directory.CreateDirectory(user & "cfg")
+        File.WriteAllText(user & "cfg/Instances.cfg", "Window;1;Fenster;http://127.0.0.1:8731/")
+        Paths.OverwriteUserPath(user)
+        AppSettings.Switchname = "Default"
+        mSecureReaderDataAccess.AppCore.Init()
+        Dim layouts As String = user.Replace("\", "/") & "Window/config/layouts/"
+        ' the update check at Load is a synchronous call on the UI thread that at times never returns from the stand-in (see report)
+        mSecureReaderDataAccess.AppCore.AppUpdateMessages = False
         Dim form As New FormMainDPI()
         Try
             form.Show()
@@ -29,12 +38,17 @@ Public Class ProgramTests
             form.Size = New Drawing.Size(901, 602)
             split.SplitterDistance = 333
             form.Close()
+            ' the portfolio's worker threads hand their results to this thread: let them finish
+            Pump(Function() False, 5)
             Dim window As String = File.ReadAllText(layouts & "MainWindow.cfg")
             Assert.Contains("901", window)
             Assert.Contains("602", window)
             Assert.Contains("333", File.ReadAllText(layouts & "MainSplitter.cfg"))
         Finally
             form.Dispose()
+            AppSettings.Switchname = "Default"
+            Paths.OverwriteUserPath(TestEnv.UserFolder)
+            TestEnv.StartReader()
         End Try
     End Sub
 End Class
