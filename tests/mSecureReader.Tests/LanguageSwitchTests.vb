@@ -8,7 +8,7 @@ Public Class LanguageSwitchTests
         TestEnv.StartReader()
         Const key As String = "mSecureReader.Tests.LanguageSwitch.Text"
         Dim before As Short = LanguageTools.CurrentLanguageId
-        Assert.True(Services.Instances(AppCore.CurrentSwitchName).IsOnline(True))
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances(AppCore.CurrentSwitchName).IsOnline(True)))
         Try
             LanguageTools.CurrentLanguageId = LanguageTools.GetLanguageIdOfLanguageCode("F")
             Dim french As String = LabelTools.Text(key, "Datei")
