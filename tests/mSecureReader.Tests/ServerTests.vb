@@ -53,7 +53,7 @@ Public Class ServerTests
                                                                              End Sub
         AddHandler datas.LoadLicenseCompleted, onCompleted
         Try
-            Assert.True(Services.Instances("Reader").IsOnline(True))
+            Assert.True(TestEnv.WaitUntil(Function() Services.Instances("Reader").IsOnline(True)))
             Assert.True(Services.Instances("Reader").LogIn("reader", "reader", False))
             datas.LoadLicense(Nothing, True, True)
             Assert.False(loaded)
@@ -71,7 +71,7 @@ Public Class ServerTests
     <Fact>
     Public Sub ContentObjectGroupsTree()
         TestEnv.StartReader()
-        Assert.True(Services.Instances("Reader").IsOnline(True))
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances("Reader").IsOnline(True)))
         ' as UcContent (Infos > Über ...) reads them: the groups of one UI language
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
         Dim reloaded = datas.ObjectGroupItems(LanguageTools.LanguageIdMaster, True)
