@@ -72,6 +72,9 @@ Public Class UcConfiguration
         AddHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
         SetLabelTextsAsync()
 
+        ' A page's control loads, and raises IsReady, only once its page was shown, so each page is
+        ' shown once here; ShowSelectedTab then selects the asked page.
+        For Each page As TabPage In pvSettings.TabPages : pvSettings.SelectedTab = page : Next
         ' Must be set before ShowSelectedTab. Until then the SelectedTabName getter keeps the
         ' assigned name instead of reading the tab control's default page.
         loaded = True

@@ -95,6 +95,8 @@ Partial Public Class UcProxyConfig
         With AppCore.ProxyConfig
             .useProxy = chkUseProxy.Checked
             .host = Trim(tHost.Text)
+            ' ServiceInstance.GetProxy uses host and port only for a type other than default and Pac.
+            .proxyType = If(.host = "", "default", "host")
             .port = CInt(numPort.Value)
             .useCredentials = chkUseCredentials.Checked
             .username = Trim(tUsername.Text)
