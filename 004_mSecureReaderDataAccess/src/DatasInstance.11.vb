@@ -135,7 +135,9 @@ Partial Public Class DatasInstance
             builder1.Clear()
             builder1 = Nothing
 
-            saveToDb = AddOrUpdateLabelItemEnabled
+            ' Only a caller's save is sent, and only while the labels editor is open; the texts reloaded
+            ' after a save are cached, not sent again.
+            saveToDb = saveToDb AndAlso AddOrUpdateLabelItemEnabled
 #Region "save Label in Db"
             If (saveToDb) Then
 

@@ -50,7 +50,7 @@ Namespace Global.Server
     Public Function GetSprachen(languageType As St.RelAppsLanguageseLanguageType, ByRef returnMsg As String) As List(Of St.Languages) Implements Isr2Stammdaten.GetSprachen
       Return Store.Languages.Rows().Where(Function(r) languageType = St.RelAppsLanguageseLanguageType._undefined OrElse r("Type").Equals(languageType.ToString(), StringComparison.OrdinalIgnoreCase)).
         Select(Function(r) New St.Languages With {.LanguageId = Int(r("LanguageId")), .Id = r("LanguageId"), .Code = r("Code"), .IsoCode = r("IsoCode"), .ISOCodes = r("IsoCode"),
-                                                   .ISOCodesList = New List(Of String) From {r("IsoCode")}, .Bezeichnung = r("Bezeichnung"), .Sequenz = CShort(Int(r("Sequenz"))), .IsMasterLanguage = r("IsMaster") = "1"}).
+                                                   .ISOCodesList = New List(Of String) From {r("IsoCode")}, .Bezeichnung = r("Bezeichnung"), .Sequenz = CShort(Int(r("Sequenz"))), .IsMasterLanguage = r("IsMaster") = "1", .Status = 1}).
         GroupBy(Function(l) l.LanguageId).Select(Function(g) g.First()).ToList()
     End Function
 

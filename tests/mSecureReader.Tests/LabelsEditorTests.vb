@@ -1,0 +1,62 @@
+Imports System.Windows.Forms
+Imports mSecureReaderDataAccess
+Imports mSecureReader_Windows
+
+''' <summary>Verwaltung > Sprachtexte (admin): a registered control picked in the tree fills one box per language; saving writes the texts to the server.</summary>
+Public Class LabelsEditorTests
+    Private Shared Function Pump(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return condition()
+    End Function
+
+    Private Shared Iterator Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        For Each n As TreeNode In nodes
+            Yield n
+            For Each c In AllNodes(n.Nodes)
+                Yield c
+            Next
+        Next
+    End Function
+
+    <Fact>
+    Public Sub AdminSavesTheFrenchTextOfAPickedControl()
+        TestEnv.StartReader()
+        Dim switchName As String = AppCore.CurrentSwitchName
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances(switchName).IsOnline(True)))
+        Assert.True(Services.Instances(switchName).LogIn("admin", "admin", False))
+        Const key As String = "mSecureReader.UcLabelsEditor.bSave.Text"
+        Dim french As Short = LanguageTools.GetLanguageIdOfLanguageCode("F")
+        Dim form As New Form With {.Size = New Drawing.Size(1000, 700)}
+        Dim editor As New UcLabelsEditor With {.SwitchName = switchName, .Dock = DockStyle.Fill}
+        Try
+            form.Controls.Add(editor)
+            form.Show()
+            Dim tree As TreeView = DirectCast(editor.Controls.Find("treeNavigation", True).Single(), TreeView)
+            Dim node As TreeNode = Nothing
+            Assert.True(Pump(Function()
+                                 node = AllNodes(tree.Nodes).FirstOrDefault(Function(n) TypeOf n.Tag Is ControlsHandler.ControlKeyPair AndAlso CType(n.Tag, ControlsHandler.ControlKeyPair).LabelKey = key)
+                                 Return node IsNot Nothing
+                             End Function))
+            tree.SelectedNode = node
+            Dim box As Control = editor.Controls.Find("tValue_" & french, True).Single()
+            Assert.Equal("[F]speichern", box.Text)
+
+            box.Text = "enregistrer"
+            Using answer As New MessageBoxAnswer(DialogResult.OK)
+                DirectCast(editor.Controls.Find("bSave", True).Single(), Button).PerformClick()
+                Assert.Empty(answer.Captions)
+            End Using
+            Dim msg As String = ""
+            Dim saved = Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg)
+            Assert.Equal("enregistrer", saved.Single().Wert)
+        Finally
+            form.Dispose()
+            Datas.Instances(switchName).RemoveDeviceId(Services.Instances(switchName).DeviceId(False))
+            Services.Instances(switchName).LogOut()
+        End Try
+    End Sub
+End Class
