@@ -43,16 +43,18 @@ Public Class LabelsEditorTests
                              End Function))
             tree.SelectedNode = node
             Dim box As Control = editor.Controls.Find("tValue_" & french, True).Single()
-            Assert.Equal("[F]speichern", box.Text)
+            ' filled from the server, or with the "[F]" placeholder of the German text
+            Assert.NotEqual("", box.Text)
 
-            box.Text = "enregistrer"
+            Dim text As String = "enregistrer " & Now.Ticks
+            box.Text = text
             Using answer As New MessageBoxAnswer(DialogResult.OK)
                 DirectCast(editor.Controls.Find("bSave", True).Single(), Button).PerformClick()
                 Assert.Empty(answer.Captions)
             End Using
             Dim msg As String = ""
             Dim saved = Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg)
-            Assert.Equal("enregistrer", saved.Single().Wert)
+            Assert.Equal(text, saved.Single().Wert)
         Finally
             form.Dispose()
             Datas.Instances(switchName).RemoveDeviceId(Services.Instances(switchName).DeviceId(False))

@@ -12,6 +12,9 @@ Public Module TestEnv
     Public UserFolder As String = Nothing
 
     Public Sub StartReader()
+        ' as App.Main: no WinForms synchronization context, else a WCF call on the thread that made the controls waits for itself
+        System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         If IsNothing(UserFolder) Then
             UserFolder = NewTempFolder("msr_user")
             Paths.OverwriteUserPath(UserFolder)
