@@ -61,4 +61,41 @@ Public Class LabelsEditorTests
             Services.Instances(switchName).LogOut()
         End Try
     End Sub
+    ' The editor's Excel buttons: all texts exported to a sheet (Key, D, F), a changed cell imported back to the server.
+    <Fact>
+    Public Sub ExcelExportAndImportOfAllTexts()
+        TestEnv.StartReader()
+        Dim switchName As String = AppCore.CurrentSwitchName
+        Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances(switchName)
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances(switchName).IsOnline(True)))
+        Assert.True(Services.Instances(switchName).LogIn("admin", "admin", False))
+        Const key As String = "mSecureReader.Portfolio.Error.open License.online"
+        Dim file As String = Path.Combine(TestEnv.NewTempFolder("msr_xlsx"), "labels.xlsx")
+        Dim states As New Concurrent.ConcurrentQueue(Of String)
+        Dim onStatus As DatasInstance.LabelTextExcelDownloadUploadStatusChangedEventHandler = Sub(t, st, m, u) states.Enqueue(t & "." & st)
+        AddHandler datas.LabelTextExcelDownloadUploadStatusChanged, onStatus
+        ' as the editor while it is open
+        datas.AddOrUpdateLabelItemEnabled = True
+        Try
+            datas.DownloadLabelTextsAsExcel(file)
+            Assert.Contains("1.9", states)
+            Dim sheet As DataTable = veldeDor.Library.mOpenXml.Excel.ReadAsDataTable(file, "LabelTexts", False, Nothing, Nothing)
+            Dim row As DataRow = sheet.Select().Single(Function(r) CStr(r("Key")) = key)
+            Dim msg As String = ""
+            Dim french As Short = LanguageTools.GetLanguageIdOfLanguageCode("F")
+            Assert.Equal(Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg).Single().Wert, CStr(row("F")))
+
+            Dim text As String = "Mot de passe erroné " & Now.Ticks
+            row("F") = text
+            veldeDor.Library.mOpenXml.Excel.WriteFromDataTable(sheet, file, False, Nothing)
+            ' (a cell of a language the key has no text in counts too)
+            Assert.True(datas.UploadLabelTextsAsExcel(file) >= 1)
+            Assert.Equal(text, Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg).Single().Wert)
+        Finally
+            datas.AddOrUpdateLabelItemEnabled = False
+            RemoveHandler datas.LabelTextExcelDownloadUploadStatusChanged, onStatus
+            datas.RemoveDeviceId(Services.Instances(switchName).DeviceId(False))
+            Services.Instances(switchName).LogOut()
+        End Try
+    End Sub
 End Class
