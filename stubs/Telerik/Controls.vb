@@ -517,7 +517,7 @@ Namespace Telerik.WinControls.UI
 
     Public Class RadMenuItemBase
         Inherits RadItem
-        Private ReadOnly item As New ToolStripMenuItem
+        Protected ReadOnly item As New ToolStripMenuItem
         Public Sub New()
             Hook(item)
             Items = New RadItemOwnerCollection(item.DropDownItems)
@@ -552,18 +552,7 @@ Namespace Telerik.WinControls.UI
 
     ''' <summary>An item of a drop-down button; its own items open as a sub menu.</summary>
     Public Class RadDropDownButtonElement
-        Inherits RadItem
-        Private ReadOnly item As New ToolStripMenuItem
-        Public Sub New()
-            Hook(item)
-            Items = New RadItemOwnerCollection(item.DropDownItems)
-        End Sub
-        Public Overrides ReadOnly Property Host As ToolStripItem
-            Get
-                Return item
-            End Get
-        End Property
-        Public ReadOnly Property Items As RadItemOwnerCollection
+        Inherits RadMenuItemBase
         Public ReadOnly Property DropDownMenu As ToolStripDropDown
             Get
                 Return item.DropDown

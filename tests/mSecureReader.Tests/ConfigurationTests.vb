@@ -15,11 +15,7 @@ Public Class ConfigurationTests
             form.Show()
             config.SelectedTabName = "pvNetwork"
             Dim pages As TabControl = DirectCast(config.Controls.Find("pvSettings", True).Single(), TabControl)
-            Dim until As Date = Now.AddSeconds(20)
-            While pages.SelectedTab.Name <> "pvNetwork" AndAlso Now < until
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            End While
+            TestEnv.Pump(Function() pages.SelectedTab.Name = "pvNetwork")
             Assert.Equal("pvNetwork", pages.SelectedTab.Name)
 
             Dim proxy As Control = config.Controls.Find("UcProxyConfig", True).Single()

@@ -4,15 +4,6 @@ Imports mSecureReader_Windows
 
 ''' <summary>Verwaltung > Sprachtexte (admin): a registered control picked in the tree fills one box per language; saving writes the texts to the server.</summary>
 Public Class LabelsEditorTests
-    Private Shared Function Pump(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
-        Dim until As Date = Now.AddSeconds(seconds)
-        While Not condition() AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        Return condition()
-    End Function
-
     Private Shared Iterator Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         For Each n As TreeNode In nodes
             Yield n
@@ -37,7 +28,7 @@ Public Class LabelsEditorTests
             form.Show()
             Dim tree As TreeView = DirectCast(editor.Controls.Find("treeNavigation", True).Single(), TreeView)
             Dim node As TreeNode = Nothing
-            Assert.True(Pump(Function()
+            Assert.True(TestEnv.Pump(Function()
                                  node = AllNodes(tree.Nodes).FirstOrDefault(Function(n) TypeOf n.Tag Is ControlsHandler.ControlKeyPair AndAlso CType(n.Tag, ControlsHandler.ControlKeyPair).LabelKey = key)
                                  Return node IsNot Nothing
                              End Function))
@@ -61,6 +52,7 @@ Public Class LabelsEditorTests
             Services.Instances(switchName).LogOut()
         End Try
     End Sub
+
     ' The editor's Excel buttons: all texts exported to a sheet (Key, D, F), a changed cell imported back to the server.
     <Fact>
     Public Sub ExcelExportAndImportOfAllTexts()
@@ -85,7 +77,7 @@ Public Class LabelsEditorTests
             Dim french As Short = LanguageTools.GetLanguageIdOfLanguageCode("F")
             Assert.Equal(Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg).Single().Wert, CStr(row("F")))
 
-            Dim text As String = "Mot de passe erroné " & Now.Ticks
+            Dim text As String = "impossible de télécharger la licence " & Now.Ticks
             row("F") = text
             veldeDor.Library.mOpenXml.Excel.WriteFromDataTable(sheet, file, False, Nothing)
             ' (a cell of a language the key has no text in counts too)

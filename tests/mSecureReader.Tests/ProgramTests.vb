@@ -3,15 +3,6 @@ Imports veldeDor.Library.mAppSettings
 Imports mSecureReader_Windows
 
 Public Class ProgramTests
-    Private Shared Function Pump(condition As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
-        Dim until As Date = Now.AddSeconds(seconds)
-        While Not condition() AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        Return condition()
-    End Function
-
     ' App.Main's path after AppCore.Init: the main window with its menus and the current switch's portfolio;
     ' closing it saves the window and splitter layout of the switch.
     <Fact>
@@ -30,7 +21,7 @@ Public Class ProgramTests
         Dim form As New FormMainDPI()
         Try
             form.Show()
-            Assert.True(Pump(Function() form.IsReady AndAlso form.MainMenuStrip.Items.Count >= 4))
+            Assert.True(TestEnv.Pump(Function() form.IsReady AndAlso form.MainMenuStrip.Items.Count >= 4, 30))
             Assert.Equal({"Datei", "Verwaltung", "Konfiguration", "Infos"}, form.MainMenuStrip.Items.Cast(Of ToolStripItem).Take(4).Select(Function(i) i.Text).ToArray())
             Dim split As SplitContainer = DirectCast(form.Controls.Find("SplitContainer1", True).Single(), SplitContainer)
             Assert.IsType(Of UcPortfolio)(split.Panel1.Controls.Cast(Of Control).Single())
@@ -39,7 +30,7 @@ Public Class ProgramTests
             split.SplitterDistance = 333
             form.Close()
             ' the portfolio's worker threads hand their results to this thread: let them finish
-            Pump(Function() False, 5)
+            TestEnv.Pump(Function() False, 5)
             Dim window As String = File.ReadAllText(layouts & "MainWindow.cfg")
             Assert.Contains("901", window)
             Assert.Contains("602", window)

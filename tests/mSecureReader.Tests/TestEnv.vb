@@ -37,6 +37,16 @@ Public Module TestEnv
         Return dir.Replace("/", "\") & "\"
     End Function
 
+    ''' <summary>Waits for the condition while the windows of this thread get their messages (Invoke from the program's threads).</summary>
+    Public Function Pump(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < until
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return condition()
+    End Function
+
     ''' <summary>Waits for the condition; a condition that throws (e.g. a file still being written) counts as not met yet.</summary>
     Public Function WaitUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
         Dim met As Func(Of Boolean) = Function()
