@@ -205,10 +205,10 @@ Partial Public Class UcPortfolio
             Exit Sub
         End If
 
-        ' The search covers every language the licensed products come in.
-        Dim languageCodes As New List(Of String)
+        ' The search covers every language the licensed products come in; without licensed products there is nothing to search.
         Dim products = Datas.Instances(SwitchName).LicenseObjectsProduct(False)
-        If Not IsNothing(products) Then languageCodes = products.Values.SelectMany(Function(p) p.SprachCodes).Distinct.ToList
+        If IsNothing(products) Then Exit Sub
+        Dim languageCodes As List(Of String) = products.Values.SelectMany(Function(p) p.SprachCodes).Distinct.ToList
 
         RaiseEvent SearchCalled(searchText, languageCodes, SwitchName)
     End Sub

@@ -219,4 +219,19 @@ Public Class PortfolioTests
             Assert.Contains(boxes, Function(b) b.Contains("Suchbegriff"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SearchWithoutLicenceSearchesNothing()
+        ' as after a log-in that the licence service refused: no licensed products
+        TestEnv.StartReader()
+        Using form As New Form
+            Dim portfolio As New UcPortfolio With {.SwitchName = "Reader"}
+            form.Controls.Add(portfolio)
+            Dim called = False
+            AddHandler portfolio.SearchCalled, Sub(t, l, s) called = True
+            CType(Member(portfolio, "tSearch"), TextBox).Text = "Recht"
+            CaptureMessageBoxes(Sub() Invoke(portfolio, "bSearch_Click", Nothing, EventArgs.Empty))
+            Assert.False(called)
+        End Using
+    End Sub
 End Class
