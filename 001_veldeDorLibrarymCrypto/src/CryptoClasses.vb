@@ -1,7 +1,7 @@
 Imports System.Security.Cryptography
 
 ''' <summary>
-''' AES-Verschlüsselung für Strings: Schlüssel aus dem Passwort (PBKDF2), Ergebnis "a~" &amp; Base64(Salt, IV, Daten)
+''' AES-Verschlüsselung für Strings: Schlüssel, Salt und IV aus dem Passwort (PBKDF2), Ergebnis "a~" &amp; Base64(Salt, IV, Daten)
 ''' </summary>
 Public Class CryptoAes
     Private Const Prefix As String = "a~"
@@ -14,12 +14,9 @@ Public Class CryptoAes
             Return data
         End If
         Try
-            Dim salt As Byte() = New Byte(15) {}
-            Using rng As RandomNumberGenerator = RandomNumberGenerator.Create()
-                rng.GetBytes(salt)
-            End Using
+            ' salt and IV come from the password: the same data and password give the same text
+            Dim salt As Byte() = SHA256.Create().ComputeHash(Encoding.UTF8.GetBytes(If(password, String.Empty))).Take(16).ToArray()
             Using aes As Aes = CreateAes(password, salt)
-                aes.GenerateIV()
                 Using enc As ICryptoTransform = aes.CreateEncryptor()
                     Dim plain As Byte() = Encoding.UTF8.GetBytes(data)
                     Dim cipher As Byte() = enc.TransformFinalBlock(plain, 0, plain.Length)
@@ -56,6 +53,7 @@ Public Class CryptoAes
         Dim aes As Aes = Aes.Create()
         Using derive As New Rfc2898DeriveBytes(If(password, String.Empty), salt, 10000)
             aes.Key = derive.GetBytes(32)
+            aes.IV = derive.GetBytes(16)
         End Using
         Return aes
     End Function

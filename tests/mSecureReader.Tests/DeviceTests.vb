@@ -17,4 +17,11 @@ Public Class DeviceTests
         Dim wrongPwdDevices = service.wsBenutzerkonto.GetMyDeviceIds("admin", "wrong", result, msg)
         Assert.Equal(clsEnumeratorseSecureReaderLogInResult.Fail_Wrong_PWD, result)
     End Sub
+
+    <Fact>
+    Public Sub DeviceIdStaysTheSameAtTheNextStart()
+        TestEnv.StartReader()
+        ' built anew as at each start (a new service instance), from the same base data folder (qporte.lck)
+        Assert.Equal(New ServiceInstance("Reader").DeviceId(True), New ServiceInstance("Reader").DeviceId(True))
+    End Sub
 End Class
