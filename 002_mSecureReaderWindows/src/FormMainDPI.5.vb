@@ -90,6 +90,25 @@ Partial Public Class FormMainDPI
                     End With
                     If Not lsI.Contains(miApp) Then lsI.Add(miApp)
 
+                    With miImportLicense
+                        SetMenuItem(miImportLicense,
+                                    LabelTools.Text("mSecureReader.TopMenu.Actions.License.Import.Text", "Lizenz offline einlesen"),
+                                    Datas.Instances(AppCore.CurrentSwitchName).ImageLicenseImport.Resize(24, 24), True)
+                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miImportLicense", "mSecureReader.TopMenu.Actions.License.Import.Text", AppCore.CurrentSwitchName, .Text)
+                    End With
+                    With miImportDocument
+                        SetMenuItem(miImportDocument,
+                                    LabelTools.Text("mSecureReader.TopMenu.Actions.Documents.Import.Text", "Dokument offline einlesen"),
+                                    Datas.Instances(AppCore.CurrentSwitchName).ImageMenueDokumentImport.Resize(24, 24), True)
+                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miImportDocument", "mSecureReader.TopMenu.Actions.Documents.Import.Text", AppCore.CurrentSwitchName, .Text)
+                    End With
+                    If Not (miApp.DropDownItems.Contains(miImportLicense)) Then
+                        miApp.DropDownItems.Add(miImportLicense)
+                    End If
+                    If Not (miApp.DropDownItems.Contains(miImportDocument)) Then
+                        miApp.DropDownItems.Add(miImportDocument)
+                    End If
+
                     With miEnd
                         SetMenuItem(miEnd,
                                     LabelTools.Text("mSecureReader.TopMenu.Anwendung.beenden.Text", "beenden"),

@@ -215,6 +215,14 @@ Partial Public Class FormMainDPI
         End Try
     End Sub
 
+    Private Sub miImportLicense_Click(ByVal sender As Object, ByVal e As EventArgs) Handles miImportLicense.Click
+        Datas.Instances(AppCore.CurrentSwitchName).ExecuteAction(Me, "ImportLicense")
+    End Sub
+
+    Private Sub miImportDocument_Click(ByVal sender As Object, ByVal e As EventArgs) Handles miImportDocument.Click
+        Datas.Instances(AppCore.CurrentSwitchName).ExecuteAction(Me, "ImportDocument")
+    End Sub
+
     Private Sub miConfigs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles miConfigLanguages.Click
         OpenOrDisplaySettings("pvLanguages", AppCore.CurrentSwitchName)
     End Sub

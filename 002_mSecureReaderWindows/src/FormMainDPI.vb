@@ -29,6 +29,8 @@ Partial Public Class FormMainDPI
     Private __IsReady As Boolean = False
     Private IsBuildingMenue As Boolean = False
     Private miApp As New ToolStripMenuItem
+    Private WithEvents miImportLicense As New ToolStripMenuItem
+    Private WithEvents miImportDocument As New ToolStripMenuItem
     Private WithEvents miEnd As New ToolStripMenuItem
     Private miAdmin As New ToolStripMenuItem
     Private miInstances As New ToolStripMenuItem

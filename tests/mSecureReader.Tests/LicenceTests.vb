@@ -49,6 +49,24 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
+    Public Sub ImportScreenRefusesAFileThatIsNoLicence()
+        TestEnv.StartReader()
+        Dim file As String = Path.Combine(TestEnv.NewTempFolder("msr_srl").Replace("\", "/"), "keine.v2.srl")
+        IO.File.WriteAllText(file, "keine Lizenz")
+        ' as Datei > Lizenz offline einlesen opens it (FormMainDPI.OpenOrDisplayImportLicense)
+        Using form As New System.Windows.Forms.Form
+            Dim screen As New mSecureReader_Windows.UcImportLicense With {.SwitchName = "Reader", .Dock = System.Windows.Forms.DockStyle.Fill}
+            form.Controls.Add(screen)
+            form.Show()
+            Dim import = screen.GetType.GetMethod("ImportSrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.False(CBool(import.Invoke(screen, {New FileInfo(file)})))
+            Dim info = screen.Controls.Find("lblInfo", True).Single()
+            Assert.True(TestEnv.Pump(Function() info.Text.Contains("Die Lizenz ist ungültig.")), info.Text)
+            Assert.False(mSecureReaderDataAccess.Datas.Instances("Reader").LocalLicenseExists)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SrdChecksumRefusesChangedDocument()
         TestEnv.StartReader()
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
