@@ -325,14 +325,14 @@ Partial Public Class DatasInstance
 				Dim fiQueue As New FileInfo(ConcatPath(ConcatPath(Me.PathBaseData, "Protocol"), "Protocol.queue"))
 				If fiQueue.Exists Then
 					Try
-						ProtocolQueue = XDocument.Load(fiQueue.FullName)
+						_ProtocolQueue = XDocument.Load(fiQueue.FullName)
 					Catch ex As Exception
 						' Any content of an unreadable queue file is lost from memory here.
-						ProtocolQueue = New XDocument(New XDeclaration("1.0", "ISO-8859-1", "yes"), New XElement("ProtocolQueue"))
+						_ProtocolQueue = New XDocument(New XDeclaration("1.0", "ISO-8859-1", "yes"), New XElement("ProtocolQueue"))
 					End Try
 
 				Else
-					ProtocolQueue = New XDocument(New XDeclaration("1.0", "ISO-8859-1", "yes"), New XElement("ProtocolQueue"))
+					_ProtocolQueue = New XDocument(New XDeclaration("1.0", "ISO-8859-1", "yes"), New XElement("ProtocolQueue"))
 
 				End If
 			End If

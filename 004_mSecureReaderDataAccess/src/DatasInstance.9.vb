@@ -90,7 +90,7 @@ Partial Public Class DatasInstance
                     ' The queue file is read from disk only on the first queued entry. After that,
                     ' entries are appended to the in-memory document, and the whole document is
                     ' saved each time.
-                    If IsNothing(ProtocolQueue) Then
+                    If IsNothing(_ProtocolQueue) Then
                         If Not fiProtocolQueue.Directory.Exists Then
                             fiProtocolQueue.Directory.Create()
                         End If

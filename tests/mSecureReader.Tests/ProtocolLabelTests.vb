@@ -50,4 +50,30 @@ Public Class ProtocolTests
             TestEnv.StartReader()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub QueuedProtocolIsSentAtTheNextOnlineStart()
+        TestEnv.StartReader()
+        Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
+        Dim queue As String = Path.Combine(datas.PathBaseData.Replace("\", "/"), "Protocol/Protocol.queue")
+        Dim title As String = "Warteschlange " & Guid.NewGuid.ToString("N")
+        ' a start with the program's own offline switch: the service counts as unreachable and the entry is queued
+        Dim offline As String = Path.Combine(Paths.ApplicationPath().Replace("\", "/"), "OfflineOnly.cfg")
+        File.WriteAllText(offline, "")
+        Try
+            datas.AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "Test()", title)
+            Assert.True(TestEnv.WaitUntil(Function() XDocument.Load(queue).Root.Elements("Protocol").Any(Function(p) p.Element("title").Value = title)))
+        Finally
+            File.Delete(offline)
+        End Try
+        ' the next start, online: the switch's new instance finds the queue file; its resend timer (every 5 minutes) made due at once
+        Dim restarted As New DatasInstance("Reader")
+        restarted.AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Info, "Test()", "online")
+        Dim timerField = GetType(DatasInstance).GetField("_ProtocolQueueTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.True(TestEnv.WaitUntil(Function() timerField.GetValue(restarted) IsNot Nothing))
+        CType(timerField.GetValue(restarted), Timers.Timer).Interval = 200
+        Assert.True(TestEnv.WaitUntil(Function() Not XDocument.Load(queue).Root.Elements("Protocol").Any(), 30))
+        Dim serverData As String = If(Environment.GetEnvironmentVariable("SERVER_DATA_DIR"), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/Server/bin/data"))
+        Assert.Contains(title, File.ReadAllText(Path.Combine(serverData, "protocol.log")))
+    End Sub
 End Class
