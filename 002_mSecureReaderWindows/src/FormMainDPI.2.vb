@@ -108,7 +108,7 @@ Partial Public Class FormMainDPI
         AppCore.DebugMessage("AppCore_LanguageChanged", "Language changed to " & newLanguageId.ToString, AppCore.CurrentSwitchName)
 
         ' Language.Id comes from the argument. The other three tokens come from the matching entry
-        ' of the info filter language list.
+        ' of the UI language list.
         With Datas.Instances(AppCore.CurrentSwitchName).LanguageItems(DatasInstance.eLanguagesType.Ui, False).FirstOrDefault(Function(l As Languages) l.Id = newLanguageId)
             AppCore.SetReplacesItem("$[Language.Id]", CInt(newLanguageId).ToString)
             AppCore.SetReplacesItem("$[Language.Code]", .Code)

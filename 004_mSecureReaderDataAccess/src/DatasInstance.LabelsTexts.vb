@@ -141,7 +141,7 @@ Partial Public Class DatasInstance
 					writePosition = 0
 					For Each languagesItem In languagesItems
 						writePosition += 1S
-						' A label's LanguageId is matched against the language's LegacyCode.
+						' A label's LanguageId is matched against the language's LanguageId.
 						' Languages without a text get an empty cell.
 						keyValueItem = keyItems.FirstOrDefault(Function(i) i.LanguageId = languagesItem.LanguageId)
 						If Not IsNothing(keyValueItem) Then

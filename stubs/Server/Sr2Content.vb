@@ -19,7 +19,7 @@ Namespace Global.Server
     Private Function Children(rows As List(Of Dictionary(Of String, String)), parentId As String, level As Integer) As List(Of Ct.ObjectGroupTreeItem)
       Return rows.Where(Function(r) r("ParentId") = parentId).OrderBy(Function(r) Int(r("Sequenz"))).Select(Function(r) New Ct.ObjectGroupTreeItem With {
         .Level = level, .IncludeChilds = True, .OnlyActives = True,
-        .ObjectGroup = New Ct.ObjectGroup With {.Id = r("Id"), .Code = r("Code"), .Bezeichnung = r("Bezeichnung"), .Sequenz = Int(r("Sequenz")), .LanguageId = CShort(Int(r("LanguageId"), 1)), .IsActive = True},
+        .ObjectGroup = New Ct.ObjectGroup With {.Id = r("Id"), .Code = r("Code"), .Bezeichnung = r("Bezeichnung"), .Sequenz = Int(r("Sequenz")), .LanguageId = CShort(Int(r("LanguageId"), 1)), .Beschreibung = r("Beschreibung"), .IsActive = True},
         .ChildObjectGroupItems = Children(rows, r("Id"), level + 1)}).ToList()
     End Function
   End Class

@@ -57,7 +57,7 @@ Namespace Global.Server
     Public ReadOnly Property Languages As New Table("languages.txt", "Type", "LanguageId", "Code", "IsoCode", "Bezeichnung", "Sequenz", "IsMaster")
     Public ReadOnly Property Salutations As New Table("salutations.txt", "LanguageId", "Code", "Bezeichnung", "Sequenz")
     Public ReadOnly Property Countries As New Table("countries.txt", "LanguageId", "Code", "IsoCode", "IsoCode2", "Bezeichnung", "DialCode", "IsDefault")
-    Public ReadOnly Property ObjectGroups As New Table("objectgroups.txt", "Id", "ParentId", "Code", "Bezeichnung", "Sequenz", "LanguageId")
+    Public ReadOnly Property ObjectGroups As New Table("objectgroups.txt", "Id", "ParentId", "Code", "Bezeichnung", "Sequenz", "LanguageId", "Beschreibung")
     Public ReadOnly Property Settings As New Table("settings.txt", "Name", "Value")
     Public ReadOnly Property Version As New Table("version.txt", "Name", "Value")
 

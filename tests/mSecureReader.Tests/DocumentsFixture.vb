@@ -19,6 +19,7 @@ Friend Module DocumentsFixture
     Private Const SrdIv As String = "srdIv#01"
 
     Friend Function NewInstance(switchName As String) As DatasInstance
+        TestEnv.UseTempUser()
         Const srlKey As String = "srlKey#1", srlIv As String = "srlIv#01", cp As String = "ISO-8859-1"
         AppSettings.SettingValue("mSecureReader.SRL.Key", "<SRLKEY>", AppCore.CryptoPassword, , "SRL",, switchName) = srlKey
         AppSettings.SettingValue("mSecureReader.SRL.IV", "<SRL_IV>", AppCore.CryptoPassword, , "SRL",, switchName) = srlIv

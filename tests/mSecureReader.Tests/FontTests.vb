@@ -7,6 +7,7 @@ Imports veldeDor.Library.mExtenders
 Public Class FontTests
     <Fact>
     Public Sub FontIsSavedOnlyWhenReadyAndLoadedBack()
+        TestEnv.UseTempUser()
         Dim fontCfg As String = Paths.UserPath().ConcatPath(AppCore.CurrentSwitchName & "\config\layouts\Font.cfg")
         Dim before As Font = AppCore.Font
         Try

@@ -21,9 +21,9 @@ Public Class ProgramTests
         Dim form As New FormMainDPI()
         Try
             form.Show()
-            Assert.True(TestEnv.Pump(Function() form.IsReady AndAlso form.MainMenuStrip.Items.Count >= 4, 30))
-            Assert.Equal({"Datei", "Verwaltung", "Konfiguration", "Infos"}, form.MainMenuStrip.Items.Cast(Of ToolStripItem).Take(4).Select(Function(i) i.Text).ToArray())
             Dim split As SplitContainer = DirectCast(form.Controls.Find("SplitContainer1", True).Single(), SplitContainer)
+            Assert.True(TestEnv.Pump(Function() form.IsReady AndAlso form.MainMenuStrip.Items.Count >= 4 AndAlso split.Panel1.Controls.Count > 0, 30))
+            Assert.Equal({"Datei", "Verwaltung", "Konfiguration", "Infos"}, form.MainMenuStrip.Items.Cast(Of ToolStripItem).Take(4).Select(Function(i) i.Text).ToArray())
             Assert.IsType(Of UcPortfolio)(split.Panel1.Controls.Cast(Of Control).Single())
 
             form.Size = New Drawing.Size(901, 602)

@@ -77,5 +77,7 @@ Public Class ServerTests
         Dim reloaded = datas.ObjectGroupItems(LanguageTools.LanguageIdMaster, True)
         Assert.True(TestEnv.WaitUntil(Function() datas.ObjectGroupItems(LanguageTools.LanguageIdMaster, False).Select(Function(g) g.ObjectGroup.Bezeichnung).SequenceEqual({"Gesetze", "Kommentare"})))
         Assert.Equal({"Lois", "Commentaires"}, mSecureReaderDataAccess.Datas.Instances("Reader").ObjectGroupItems(4, False).Select(Function(g) g.ObjectGroup.Bezeichnung).ToArray())
+        ' the description the about page shows for a selected group
+        Assert.Equal("Gesetzestexte, nach Rechtsgebiet geordnet.", datas.ObjectGroupItems(LanguageTools.LanguageIdMaster, False).First.ObjectGroup.Beschreibung)
     End Sub
 End Class

@@ -15,19 +15,24 @@ Public Module TestEnv
         ' as App.Main: no WinForms synchronization context, else a WCF call on the thread that made the controls waits for itself
         System.Windows.Forms.WindowsFormsSynchronizationContext.AutoInstall = False
         Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
-        If IsNothing(UserFolder) Then
-            UserFolder = NewTempFolder("msr_user")
-            Paths.OverwriteUserPath(UserFolder)
-            ' as App.Main: the settings files (and the shipped config\Priority.SrConfig) end in .SrConfig
-            AppSettings.SettingsFilesExtension = ".SrConfig"
-            AppSettings.BasePath = UserFolder & "Config\"
-        End If
+        UseTempUser()
         If IsNothing(AppCore.Instance("Reader")) Then
             Paths.OverwriteUserPath(UserFolder)
             AppSettings.Switchname = "Default"
             AppCore.Init()
             ' as the main window's start (CheckOnlineStatusAsync): a new Instance starts offline until checked
             Services.Instances("Reader").IsOnline(True)
+        End If
+    End Sub
+
+    ''' <summary>Every test's user and settings folder: a temp folder of the process, never the user's own settings.</summary>
+    Public Sub UseTempUser()
+        If IsNothing(UserFolder) Then
+            UserFolder = NewTempFolder("msr_user")
+            Paths.OverwriteUserPath(UserFolder)
+            ' as App.Main: the settings files (and the shipped config\Priority.SrConfig) end in .SrConfig
+            AppSettings.SettingsFilesExtension = ".SrConfig"
+            AppSettings.BasePath = UserFolder & "Config\"
         End If
     End Sub
 
