@@ -8,6 +8,7 @@ Public Class LabelTextTests
         TestEnv.StartReader()
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
         ' the labels as the online start loads them (lookups made before keep their own entries)
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances("Reader").IsOnline(True)))
         datas.ReloadLabelItems(True)
         Assert.True(TestEnv.WaitUntil(Function() datas.HasLabels() AndAlso LanguageTools.GetLanguageCodeOfLanguageId(4) = "F"))
         ' a text from the stand-in's labels
@@ -54,6 +55,7 @@ Public Class ProtocolTests
     <Fact>
     Public Sub QueuedProtocolIsSentAtTheNextOnlineStart()
         TestEnv.StartReader()
+        Assert.True(TestEnv.WaitUntil(Function() Services.Instances("Reader").IsOnline(True)))
         Dim datas As DatasInstance = mSecureReaderDataAccess.Datas.Instances("Reader")
         Dim queue As String = Path.Combine(datas.PathBaseData.Replace("\", "/"), "Protocol/Protocol.queue")
         Dim title As String = "Warteschlange " & Guid.NewGuid.ToString("N")
