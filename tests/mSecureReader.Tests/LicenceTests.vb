@@ -58,8 +58,7 @@ Public Class LicenceTests
             Dim screen As New mSecureReader_Windows.UcImportLicense With {.SwitchName = "Reader", .Dock = System.Windows.Forms.DockStyle.Fill}
             form.Controls.Add(screen)
             form.Show()
-            Dim import = screen.GetType.GetMethod("ImportSrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Assert.False(CBool(import.Invoke(screen, {New FileInfo(file)})))
+            Assert.False(CBool(Invoke(screen, "ImportSrl", New FileInfo(file))))
             Dim info = screen.Controls.Find("lblInfo", True).Single()
             Assert.True(TestEnv.Pump(Function() info.Text.Contains("Die Lizenz ist ungültig.")), info.Text)
             Assert.False(mSecureReaderDataAccess.Datas.Instances("Reader").LocalLicenseExists)
