@@ -28,7 +28,7 @@ Partial Public Module Crypto
 
                 Dim sHexValue As String = String.Empty
 
-                For i As Integer = Asc(" ") To 255
+                For i As Integer = 0 To 255
                     sHexValue = Hex(i)
                     If Len(sHexValue) < 2 Then
                         sHexValue = "0" & sHexValue
@@ -53,10 +53,10 @@ Partial Public Module Crypto
         Private Function GetStringValue(hexValue As String) As String
             InitPairs()
 
-            Dim Pair = HexToString.FirstOrDefault(Function(p) p.Value.Equals(hexValue, StringComparison.Ordinal))
+            Dim Pair = HexToString.FirstOrDefault(Function(p) p.Key.Equals(hexValue, StringComparison.Ordinal))
 
-            If Not IsNothing(Pair) Then
-                Return Pair.Key
+            If Not IsNothing(Pair.Value) Then
+                Return Pair.Value
             Else
                 Return String.Empty
             End If
@@ -165,6 +165,7 @@ Partial Public Module Crypto
 
             Catch ex As Exception
                 returnError = ex.Message
+                If aMode = eMode.Crypt Then Return String.Empty
                 Return aData
             Finally
                 If Not IsNothing(returnString) Then returnString.Clear()
