@@ -30,6 +30,7 @@ Public Module ControlsHandler
     ''' result is a snapshot list.
     ''' </summary>
     Public Function GetControls(switchName As String) As IEnumerable(Of ControlKeyPair)
+        If IsNothing(Controls) Then Return Empty(Of ControlKeyPair)()
         Dim imList = ImmutableList.CreateBuilder(Of ControlKeyPair)
         For Each c In Controls.Values
             imList.AddRange(c.Values.Where(Function(c1 As ControlKeyPair) Len(switchName) = 0 OrElse c1.SwitchName.Equals(switchName, StringComparison.OrdinalIgnoreCase)))
@@ -153,8 +154,8 @@ Public Module ControlsHandler
         On Error Resume Next
 
         If sender.TabPages.Count < 2 Then
-            ' A zero item size only takes effect in Fixed size mode, so both are set.
-            sender.ItemSize = New System.Drawing.Size(0, 0)
+            ' A zero-width item size only takes effect in Fixed size mode, so both are set.
+            sender.ItemSize = New System.Drawing.Size(0, 1)
             sender.SizeMode = TabSizeMode.Fixed
             sender.SelectedIndex = 0
         End If
