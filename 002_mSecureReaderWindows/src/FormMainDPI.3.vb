@@ -45,7 +45,7 @@ Partial Class FormMainDPI
          ControlsHandler.RegisterControlVirtual(lErrorTexts, "RequiredFieldValidationError", lInstance.SwitchName,
                                       "mSecureReader.DefaultTexts.RequiredFieldValidationError", "'{0}' darf nicht leer sein!")
          ControlsHandler.RegisterControlVirtual(lErrorTexts, "UniqueValueFieldValidationError", lInstance.SwitchName,
-                                      "mSecureReader.DefaultTexts.UniqueValueFieldValidationError", "Es existiert schon ein '{2}'-Datensatz mit '{0}' = '{1}!")
+                                      "mSecureReader.DefaultTexts.UniqueValueFieldValidationError", "Es existiert schon ein '{2}'-Datensatz mit '{0}' = '{1}'!")
          ' The slot order is fixed by the wording. For example, ("Menge", 1, 10) gives "'Menge'
          ' muss zwischen 1 und 10 liegen!"; swapping the last two arguments reverses the range in
          ' the message.
