@@ -375,7 +375,7 @@ Partial Public Class FormMainDPI
                         SetMenuItem(miCheckUpdate,
                                     RegisterText,
                                     Datas.Instances(AppCore.CurrentSwitchName).ImageMenueCheckUpdate(My.Resources.cloud_refresh).Resize(24, 24), True)
-                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miCheckUpdate", "mSecureReader.TopMenu.Info.Upcate-Check.Text", AppCore.CurrentSwitchName, .Text)
+                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miCheckUpdate", "mSecureReader.TopMenu.Info.Update-Check.Text", AppCore.CurrentSwitchName, .Text)
                     End With
 
                     ' The update entry is always prepared, but it is only put into the info
@@ -392,7 +392,7 @@ Partial Public Class FormMainDPI
                         SetMenuItem(miHelp,
                                     LabelTools.Text("mSecureReader.TopMenu.Info.Help.Text", $"Hilfe öffnen"),
                                     Datas.Instances(AppCore.CurrentSwitchName).ImageMenueHelp(My.Resources.list_style_numbered).Resize(24, 24), True)
-                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miHelp", "mSecureReader.TopMenu.Info.Reader-Infos.Text", AppCore.CurrentSwitchName, .Text)
+                        ControlsHandler.RegisterControlVirtual(pMenuItemControl, $"miHelp", "mSecureReader.TopMenu.Info.Help.Text", AppCore.CurrentSwitchName, .Text)
                     End With
 
                     If (Not (miContents.DropDownItems.Contains(miHelp))) Then
