@@ -35,6 +35,12 @@ Partial Public Class UcConsole
         Init()
     End Sub
 
+    Private Sub UcConsole_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If mSecureReaderDataAccess.AppCore.IsInDesignMode Then Exit Sub
+        RemoveHandler AppCore.DebugWrite, AddressOf _DebugWrite
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub Init()
         If mSecureReaderDataAccess.AppCore.IsInDesignMode Then Exit Sub
 
