@@ -228,10 +228,8 @@ Partial Public Class UcDocumentPdfViewer
             If Not IsNothing(_PdfDocument) AndAlso _PdfDocument.Length > 0 Then
                 _PdfMemoryStream = New MemoryStream(_PdfDocument)
 
-                MessageBox.Show("Vor dem Laden des Dokuments in den Viewer")
                 UITelerik.ControlDelegates.SetPdfViewer(RadPdfViewer,
                                           True, True, False, _PdfMemoryStream)
-                MessageBox.Show("Dokument in den Viewer geladen.")
 
             Else
                 UITelerik.ControlDelegates.SetPdfViewer(RadPdfViewer,
