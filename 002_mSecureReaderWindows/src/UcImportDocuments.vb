@@ -40,6 +40,9 @@ Public Class UcImportDocuments
     End If
     Init()
   End Sub
+  Private Sub UcImportDocuments_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+    RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+  End Sub
   Private Sub Init()
     If AppCore.IsInDesignMode Then
       Return
