@@ -33,20 +33,19 @@ Public Class UcOptionsConfig
 
     Private Sub SetLabelTextsAsync()
         Dim Thread = New Threading.Thread(Sub()
-                                              SetLabelTexts()
+                                              Me.BeginInvoke(New Action(AddressOf SetLabelTexts))
                                           End Sub) With {.Name = "SetLabelTexts()"}
         Thread.Start()
     End Sub
 
     Private Sub SetLabelTexts()
-        RegisterLabelControlsNotPermanentlyShown()
-
         chkProtocolizeEvents.SetCheckboxControl("mSecureReader.UcOptionsConfig.chkProtocolizeEvents.Text", chkProtocolizeEvents.Text, (-1), AppCore.CurrentSwitchName, True, True, chkProtocolizeEvents.Checked)
         chkNotifyAppUpdates.SetCheckboxControl("mSecureReader.UcOptionsConfig.chkNotifyAppUpdates.Text", chkNotifyAppUpdates.Text, (-1), AppCore.CurrentSwitchName, True, True, chkNotifyAppUpdates.Checked)
         ' Both auto-update switches are passed as not visible, unlike the two switches above.
         chkAutoUpdateSrds.SetCheckboxControl("mSecureReader.UcOptionsConfig.chkAutoUpdateSrds.Text", chkAutoUpdateSrds.Text, (-1), AppCore.CurrentSwitchName, False, True, chkAutoUpdateSrds.Checked)
         chkAutoUpdateSrl.SetCheckboxControl("mSecureReader.UcOptionsConfig.chkAutoUpdateSrl.Text", chkAutoUpdateSrl.Text, (-1), AppCore.CurrentSwitchName, False, True, chkAutoUpdateSrl.Checked)
 
+        RegisterLabelControlsNotPermanentlyShown()
     End Sub
 
     ''' <summary>
