@@ -242,6 +242,7 @@ Public Class UcPathsConfigPerInstance
             tLocalPath_TextChanged(sender, e)
 
         End If
+        PathBrowseDialog.Dispose()
         PathBrowseDialog = Nothing
 
     End Sub
@@ -257,6 +258,7 @@ Public Class UcPathsConfigPerInstance
             tCentralDataPath_TextChanged(sender, e)
 
         End If
+        PathBrowseDialog.Dispose()
         PathBrowseDialog = Nothing
 
     End Sub
@@ -273,18 +275,21 @@ Public Class UcPathsConfigPerInstance
             tBaseDataPath.Text = PathBrowseDialog.SelectedPath
 
         End If
+        PathBrowseDialog.Dispose()
         PathBrowseDialog = Nothing
 
     End Sub
 
     Private Sub bLocalPathReset_Click(sender As Object, e As EventArgs) Handles bLocalPathReset.Click
         tLocalPath.Text = Datas.Instances(SwitchName).PathDocumentsLocalDefault
+        tLocalPath_TextChanged(sender, e)
 
     End Sub
 
     Private Sub bCentralDataPathReset_Click(sender As Object, e As EventArgs) Handles bCentralDataPathReset.Click
         ' The central path has no default; resetting it clears the field.
         tCentralDataPath.Text = ""
+        tCentralDataPath_TextChanged(sender, e)
 
     End Sub
 
