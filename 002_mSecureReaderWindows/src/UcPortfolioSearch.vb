@@ -96,6 +96,10 @@ Public Class UcPortfolioSearch
         SetLabelTextsAsync()
     End Sub
 
+    Private Sub UcPortfolioSearch_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub SetLabelTextsAsync()
         Dim th As New Thread(Sub()
                                  Call SetLabelTexts()
