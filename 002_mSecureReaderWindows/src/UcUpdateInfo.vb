@@ -136,7 +136,7 @@ Public Class UcUpdateInfo
                 Throw New UriFormatException()
             End If
             Process.Start(link)
-            Datas.Instances("").AddProtocolAsync(clsEnumeratorseProtocol_Type.Protocol, Me.GetType.Name() & ".bUpdate_Click()", "SecureReader-Update started", "", "", version._Version.ToString,
+            Datas.Instances("").AddProtocolAsync(clsEnumeratorseProtocol_Type.Protocol, Me.GetType.Name() & ".bUpdate_Click()", "SecureReader-Update started", "", "", If(IsNothingVersionInCore, "", version._Version.ToString),
                         link, isNothingVersionOnline.ToString, isnothingVersionUrl.ToString, IsNothingVersionInCore.ToString, "", "", "", "", "")
         Catch ex As Exception
             Datas.Instances("").AddProtocolAsync(clsEnumeratorseProtocol_Type.Error, Me.GetType.Name() & ".bUpdate_Click()", "could not start Download", ex.Message, "", IsNothing(version).ToString,
