@@ -194,16 +194,16 @@ Public Class WindowConfig
         Public Property minimumHeight As Integer = 300
 
         ''' <summary>
-        ''' A factor of 1 restores the base constants. Any other factor scales the values held at
-        ''' that moment, so each successive change starts from the last result.
+        ''' A factor of 1 restores the base constants. Any other factor scales the base constants,
+        ''' so each successive change starts from the same base values.
         ''' </summary>
         Public Sub ResetDefaultValues()
-            defaultWidth = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(defaultWidth), 800)
-            defaultHeight = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(defaultHeight), 600)
-            defaultTop = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(defaultTop), 50)
-            defaultLeft = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(defaultLeft), 50)
-            minimumWidth = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(minimumWidth), 500)
-            minimumHeight = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(minimumHeight), 300)
+            defaultWidth = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(800), 800)
+            defaultHeight = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(600), 600)
+            defaultTop = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(50), 50)
+            defaultLeft = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(50), 50)
+            minimumWidth = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(500), 500)
+            minimumHeight = IIf(App.ScaleFactor <> 1, ScaleValueForCurrentDPI(300), 300)
         End Sub
 
         Public Sub SetScreen(screen As ScreenItem)
@@ -241,8 +241,8 @@ Public Class WindowConfig
                     If Width < minimumWidth OrElse Width > Screen.Screen.WorkingArea.Width Then Width = minimumWidth
                     If Height < minimumHeight OrElse Height > Screen.Screen.WorkingArea.Height Then Height = minimumHeight
 
-                    If Top < Screen.Screen.WorkingArea.Top Then Top = defaultTop
-                    If Left < Screen.Screen.WorkingArea.Left Then Left = defaultLeft
+                    If Top < Screen.Screen.WorkingArea.Top Then Top = Screen.Screen.WorkingArea.Top + defaultTop
+                    If Left < Screen.Screen.WorkingArea.Left Then Left = Screen.Screen.WorkingArea.Left + defaultLeft
                 Else
                     Console.WriteLine("")
                 End If
