@@ -26,6 +26,11 @@ Public Class _BaseControl
     Private Sub AppCore_FontChanged(ByVal font As Font)
         ' Update font to match the font change
         Me.Font = font
+        UpdateFonts(Me)
+    End Sub
+
+    Private Sub _BaseControl_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.FontChanged, AddressOf AppCore_FontChanged
     End Sub
 
     ''' <summary>
