@@ -469,6 +469,7 @@ Public Class ucDocumentPdfViewerPdfium
         Next
         Dim stream As New System.IO.MemoryStream
         xPdfDocument.Save(stream)
+        xPdfDocument.Dispose()
         WatermarkAdded = True
 
         Return stream
