@@ -276,12 +276,13 @@ Public Class ucDocumentPdfViewerSyncfusion
             ' Draws the watermark at 25 % opacity.
             graphics.SetTransparency(0.25F)
             graphics.RotateTransform(-90)
-            graphics.DrawString(WaterText, WaterFont, PdfBrushes.Gray, New PointF(shiftx, shifty))
+            graphics.DrawString(WaterText, WaterFont, New PdfSolidBrush(New PdfColor(WaterColor)), New PointF(shiftx, shifty))
             graphics.Restore()
         Next
 
         Dim mStream As New System.IO.MemoryStream()
         loadedDoc.Save(mStream)
+        loadedDoc.Close(True)
         WatermarkAdded = True
         Return mStream
     End Function
@@ -309,9 +310,9 @@ Public Class ucDocumentPdfViewerSyncfusion
         Dim fromPage As Integer = 0
         Dim toPage As Integer = 0
         Try
-            ' If this cast or read throws, copies, range and pages keep 0, AllPages, 0 and 0, and
+            ' If this read throws, copies, range and pages keep 0, AllPages, 0 and 0, and
             ' are logged with those values.
-            With CType(sender, Telerik.WinControls.UI.RadPrintDocument).PrinterSettings
+            With pd.PrinterSettings
                 copies = .Copies
                 pageRange = .PrintRange
                 toPage = .ToPage
@@ -426,7 +427,7 @@ Public Class ucDocumentPdfViewerSyncfusion
     End Sub
 
     Private Sub ucDocumentPdfViewerSyncfusion_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.Control AndAlso e.KeyData = Keys.P Then
+        If e.Control AndAlso e.KeyCode = Keys.P Then
             PdfViewerControl1.Print(True)
         End If
     End Sub

@@ -27,6 +27,11 @@ Namespace Syncfusion.Pdf.Parsing
             End If
             Document.Save(stream)
         End Sub
+
+        ''' <summary>Releases the loaded document.</summary>
+        Public Sub Close(completely As Boolean)
+            Document.Dispose()
+        End Sub
     End Class
 End Namespace
 
@@ -84,6 +89,20 @@ Namespace Syncfusion.Pdf.Graphics
         Friend ReadOnly Color As Color
         Friend Sub New(color As Color)
             Me.Color = color
+        End Sub
+    End Class
+
+    Public Structure PdfColor
+        Friend ReadOnly Color As Color
+        Public Sub New(color As Color)
+            Me.Color = color
+        End Sub
+    End Structure
+
+    Public Class PdfSolidBrush
+        Inherits PdfBrush
+        Public Sub New(color As PdfColor)
+            MyBase.New(color.Color)
         End Sub
     End Class
 
