@@ -351,7 +351,7 @@ Public Module ControlDelegates
             If height > 0 Then
                 l.Height = height
             End If
-            If Not IsNothing(dock) Then
+            If dock <> DockStyle.None Then
                 l.Dock = dock
             End If
         End If
@@ -457,7 +457,7 @@ Public Module ControlDelegates
     Public Sub SetLabel(l As Label, text As String, Optional font As Font = Nothing, Optional foreColor As Color = Nothing, Optional enabled As Boolean = True, Optional visible As Boolean = True, Optional toolTip As ToolTip = Nothing, Optional toolTipCaption As String = "")
         On Error Resume Next
         If l.InvokeRequired Then
-            l.Invoke(New SetLabelDelegate(AddressOf SetLabel), l, text, font, foreColor, enabled, visible, toolTip)
+            l.Invoke(New MethodInvoker(Sub() SetLabel(l, text, font, foreColor, enabled, visible, toolTip, toolTipCaption)))
         Else
             If Not IsNothing(text) Then
                 l.Text = text
@@ -465,7 +465,7 @@ Public Module ControlDelegates
             If Not IsNothing(font) Then
                 l.Font = font
             End If
-            If Not IsNothing(foreColor) Then
+            If Not foreColor.IsEmpty Then
                 l.ForeColor = foreColor
             End If
             If Not IsNothing(enabled) Then
@@ -812,9 +812,9 @@ Public Module ControlDelegates
             End If
 
             If suspendUpdate Then
-                l.SuspendLayout()
+                l.BeginUpdate()
             Else
-                l.ResumeLayout()
+                l.EndUpdate()
             End If
 
             If refresh Then
@@ -1086,7 +1086,7 @@ Public Module ControlDelegates
             If Not IsNothing(addControl) Then
                 l.Controls.Add(addControl)
             End If
-            If Not IsNothing(dock) Then
+            If dock <> DockStyle.None Then
                 l.Dock = dock
             End If
         End If
@@ -1117,7 +1117,7 @@ Public Module ControlDelegates
             If minHeight > -1 Then
                 l.MinimumSize = New Size(l.MinimumSize.Width, minHeight)
             End If
-            If Not IsNothing(dock) Then
+            If dock <> DockStyle.None Then
                 l.Dock = dock
             End If
         End If
@@ -1155,7 +1155,7 @@ Public Module ControlDelegates
                 l.Controls.Add(addControl)
             End If
             l.ResumeLayout()
-            If Not IsNothing(dock) Then
+            If dock <> DockStyle.None Then
                 l.Dock = dock
             End If
         End If
@@ -1173,7 +1173,7 @@ Public Module ControlDelegates
             If Not IsNothing(addControls) Then
                 l.Controls.AddRange(addControls.ToArray)
             End If
-            If Not IsNothing(dock) Then
+            If dock <> DockStyle.None Then
                 l.Dock = dock
             End If
         End If

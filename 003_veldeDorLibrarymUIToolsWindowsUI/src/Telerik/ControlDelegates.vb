@@ -746,7 +746,7 @@ Public Module ControlDelegates
             ' As in SetLabel, the tooltip repeats the check box text.
             If Not IsNothing(toolTip) Then toolTip.SetToolTip(l, text)
             If Not IsNothing(font) Then l.Font = font
-            If Not IsNothing(foreColor) Then l.ForeColor = foreColor
+            If Not foreColor.IsEmpty Then l.ForeColor = foreColor
             If l.Enabled <> enabled Then l.Enabled = enabled
             If l.Visible <> visible Then l.Visible = visible
         End If
@@ -1024,7 +1024,7 @@ Optional image As Image = Nothing, Optional toolTipMessage As String = "")
             If Len(headerText) > 0 Then l.HeaderText = headerText
             ' The default for dock is none, not ignore, so a call that omits it sets Dock to None.
             If dock <> MyDockStyle.ignore Then l.Dock = ToDockStyle(dock)
-            If Not IsNothing(bgColor) Then l.BackColor = bgColor
+            If Not bgColor.IsEmpty Then l.BackColor = bgColor
             If width > 0 Then l.Width = width
             If height > 0 Then l.Height = height
         End If
