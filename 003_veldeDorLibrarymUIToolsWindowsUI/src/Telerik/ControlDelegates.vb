@@ -341,7 +341,7 @@ Public Module ControlDelegates
     Public Sub SetTreeNodeRange(l As RadTreeNode, title As String, visible As Boolean, enabled As Boolean,
         Optional image As Image = Nothing, Optional clearChildNodes As Boolean = False, Optional nodesToAdd As IEnumerable(Of RadTreeNode) = Nothing)
         On Error Resume Next
-        If l.TreeView.InvokeRequired Then
+        If Not IsNothing(l.TreeView) AndAlso l.TreeView.InvokeRequired Then
             l.TreeView.Invoke(New SetTreeNodeRangeDelegate(AddressOf SetTreeNodeRange), New Object() {l, title, visible, enabled, image, clearChildNodes, nodesToAdd})
         Else
             With l
@@ -585,7 +585,7 @@ Public Module ControlDelegates
                 End If
             End If
             l.Image = image
-            l.Visibility = ElementVisibility.Visible
+            l.Visibility = visible
             l.Enabled = enabled
         End If
     End Sub
@@ -629,14 +629,17 @@ Public Module ControlDelegates
             If fi.Exists Then
                 Try
                     ' A Bitmap built from a path keeps that file open for as long as the bitmap is
-                    ' alive.
-                    i = New Bitmap(fi.FullName)
+                    ' alive, so a copy is kept and the file bitmap is released at once.
+                    Using src As New Bitmap(fi.FullName)
+                        i = New Bitmap(src)
+                    End Using
                 Catch ex As Exception
 
                 End Try
             End If
         Catch ex As Exception
         Finally
+            If w IsNot Nothing Then w.Dispose()
             SetImage(l, visible, enabled, i, adaptImage, resizeImageWidth, resizeImageHeight)
         End Try
 
@@ -678,7 +681,7 @@ Public Module ControlDelegates
             ' that test Len.
             If Not IsNothing(text) Then l.Text = text
             If Not IsNothing(font) Then l.Font = font
-            If Not IsNothing(foreColor) Then l.ForeColor = foreColor
+            If Not foreColor.IsEmpty Then l.ForeColor = foreColor
             l.Enabled = enabled
             l.Visible = visible
         End If
@@ -721,7 +724,7 @@ Public Module ControlDelegates
             ' The tooltip receives the same text as the label, and only when a ToolTip is passed.
             If Not IsNothing(toolTip) Then toolTip.SetToolTip(l, text)
             If Not IsNothing(font) Then l.Font = font
-            If Not IsNothing(foreColor) Then l.ForeColor = foreColor
+            If Not foreColor.IsEmpty Then l.ForeColor = foreColor
             If l.Enabled <> enabled Then l.Enabled = enabled
             If l.Visible <> visible Then l.Visible = visible
         End If
@@ -769,7 +772,7 @@ Public Module ControlDelegates
         On Error Resume Next
         If Not IsNothing(text) Then l.Text = text
         If Not IsNothing(font) Then l.Font = font
-        If Not IsNothing(foreColor) Then l.ForeColor = foreColor
+        If Not foreColor.IsEmpty Then l.ForeColor = foreColor
         l.Enabled = enabled
         If visible Then
             l.Visibility = ElementVisibility.Visible
@@ -947,12 +950,12 @@ Optional image As Image = Nothing, Optional toolTipMessage As String = "")
             If current < l.Minimum Then current = l.Minimum
             If current > l.Maximum Then current = l.Maximum
             l.Value1 = current
-            ' The placeholder $[percent] becomes Value1 divided by one hundredth of the range,
+            ' The placeholder $[percent] becomes Value1 minus Minimum divided by one hundredth of the range,
             ' rounded to a whole number. Example: Min 0, Max 200, current 50 gives 200/100 = 2,
             ' then 50/2 = 25, so the text shows "25%". A zero range gives "0%".
             If text.ToLower.Contains("$[percent]") Then
                 If (l.Maximum - l.Minimum) / 100 > 0 Then
-                    text = Replace(text, "$[percent]", FormatNumber(l.Value1 / ((l.Maximum - l.Minimum) / 100), 0) & "%")
+                    text = Replace(text, "$[percent]", FormatNumber((l.Value1 - l.Minimum) / ((l.Maximum - l.Minimum) / 100), 0) & "%")
                 Else
                     text = Replace(text, "$[percent]", "0%")
                 End If
@@ -1154,7 +1157,7 @@ Optional image As Image = Nothing, Optional toolTipMessage As String = "")
                     ' The view scrolls so that scrollIntoViewIndexShift rows stay visible above
                     ' the selection. Example: Index 40 with shift 5 scrolls to row 35. Index 3
                     ' with shift 5 stays at row 3, and the result never goes past RowCount - 1.
-                    If scrollIntoViewIndexShift > 0 Then
+                    If scrollIntoViewIndexShift >= 0 Then
                         Dim i As Integer = selectedRow.Index
                         If selectedRow.Index > scrollIntoViewIndexShift Then i = selectedRow.Index - scrollIntoViewIndexShift
                         If i >= l.RowCount Then i = l.RowCount - 1
