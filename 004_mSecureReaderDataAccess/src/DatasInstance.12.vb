@@ -57,14 +57,19 @@ Partial Public Class DatasInstance
         If IsInDesignMode() Then Return
         Dim ws = Services.Instances(SwitchName).wsStammdaten
         ' The handler is attached before the request so the reply cannot be missed. When offline,
-        ' no request is sent and the handler stays attached.
+        ' no request is sent and the handler is detached again.
         AddHandler ws.GetAnredenItemsCompleted, AddressOf wsStammdaten_GetSalutationItems
 
         Dim strFilter As String = String.Empty
         Try
-            If IsOnline() Then ws.GetAnredenItemsAsync(-1, strFilter, InstanceId)
+            If IsOnline() Then
+                ws.GetAnredenItemsAsync(-1, strFilter, InstanceId)
+            Else
+                RemoveHandler ws.GetAnredenItemsCompleted, AddressOf wsStammdaten_GetSalutationItems
+            End If
 
         Catch ex As Exception
+            RemoveHandler ws.GetAnredenItemsCompleted, AddressOf wsStammdaten_GetSalutationItems
             DebugMessage(ex, SwitchName)
         End Try
 
@@ -223,8 +228,13 @@ Partial Public Class DatasInstance
         Dim strFilter As String = String.Empty
 
         Try
-            If IsOnline() Then ws.GetLaenderItemsAsync(-1, strFilter, InstanceId)
+            If IsOnline() Then
+                ws.GetLaenderItemsAsync(-1, strFilter, InstanceId)
+            Else
+                RemoveHandler ws.GetLaenderItemsCompleted, AddressOf wsStammdaten_GetCountryItems
+            End If
         Catch ex As Exception
+            RemoveHandler ws.GetLaenderItemsCompleted, AddressOf wsStammdaten_GetCountryItems
             DebugMessage(ex, SwitchName)
         End Try
     End Sub
