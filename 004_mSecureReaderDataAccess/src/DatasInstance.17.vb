@@ -67,9 +67,8 @@ Partial Public Class DatasInstance
 
                     s = Nothing
                 Catch ex As Exception
-                    ' The exception text is stored in the cache itself. Later calls return that
-                    ' text without asking the service again.
-                    _ClientTcpIp = ex.Message
+                    ' The cache is left empty, so a later call asks the service again.
+                    _ClientTcpIp = String.Empty
                     returnMsg = ex.Message
 
                     AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Err, "ClientTcpIp", "could Not get Client-TCPIP", ex.Message, "", Me(False), "", "", "", "", "", "", "", "", "")
@@ -332,7 +331,7 @@ Partial Public Class DatasInstance
     Public Sub AutoUpdateSrdsAsync(Optional ByVal showForm As Boolean = False)
         ' Each call starts a new foreground thread and returns at once. The thread keeps the
         ' process alive until it ends.
-        Dim _thread = New Thread(Sub() AutoUpdateSrds(False)) With {
+        Dim _thread = New Thread(Sub() AutoUpdateSrds(showForm)) With {
             .Name = "AutoUpdateSrds"
         }
         _thread.Start()
