@@ -312,7 +312,7 @@ Partial Public Class DatasInstance
       ret = False
       Try
         With Datas.Instances(SwitchName)
-          .AddProtocolAsync(clsEnumeratorseProtocol_Type.Err, "ImportSrd(c)", "SRD NOT imported", returnMsg, "", .Product(False), srd.FullName, srd.Length.ToString, srd.LastWriteTime.ToString, returnProductId, pathLocal, "", "", "", "")
+          .AddProtocolAsync(clsEnumeratorseProtocol_Type.Err, "ImportSrd(c)", "SRD NOT imported", returnMsg, "", .Product(False), srd.FullName, "", srd.LastWriteTime.ToString, returnProductId, pathLocal, "", "", "", "")
         End With
       Catch
       End Try
@@ -373,7 +373,6 @@ Partial Public Class DatasInstance
             Catch
             End Try
           End If
-          ret = True
         Catch ex As Exception
           returnMsg = LabelTools.Text("mSecureReader.Document.import.srd not copied", "Die Datei konnte nicht kopiert werden: $[ERROR]", 0, SwitchName)
           returnMsg = Replace(returnMsg, "$[ERROR]", ex.Message)
