@@ -96,6 +96,9 @@ Partial Public Class DatasInstance
 				If _pathBaseData.Equals("<default>", StringComparison.OrdinalIgnoreCase) Then
 					_pathBaseData = PathBaseDataDefault
 				End If
+				If _pathBaseData.Contains("%") Then
+					_pathBaseData = Environment.ExpandEnvironmentVariables(_pathBaseData)
+				End If
 				Dim dirTest As New IO.DirectoryInfo(_pathBaseData)
 				If Not dirTest.Exists Then
 					dirTest.Create()
@@ -224,7 +227,12 @@ Partial Public Class DatasInstance
 
 			End If
 			Try
-				Dim dirTest As New IO.DirectoryInfo(_pathBaseData)
+				' An empty path means no local documents folder is configured, so nothing is tested.
+				If Len(_pathDocumentsLocal) = 0 Then Exit Try
+				If _pathDocumentsLocal.Contains("%") Then
+					_pathDocumentsLocal = Environment.ExpandEnvironmentVariables(_pathDocumentsLocal)
+				End If
+				Dim dirTest As New IO.DirectoryInfo(If(_pathDocumentsLocal.Equals("<default>", StringComparison.OrdinalIgnoreCase), PathDocumentsLocalDefault, _pathDocumentsLocal))
 				If Not dirTest.Exists Then
 					dirTest.Create()
 				End If
@@ -239,7 +247,7 @@ Partial Public Class DatasInstance
 					End If
 				Catch ex As Exception
 					AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Err, "DatasInstance.PathDocumentsLocal()", "Path is not writeable. Reset to Default.", ex.Message, "", _pathBaseData, ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir), "", "", "", "", "", "", "", "")
-					_pathBaseData = ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir)
+					_pathDocumentsLocal = ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir)
 				End Try
 
 			Catch ex As Exception
@@ -247,7 +255,7 @@ Partial Public Class DatasInstance
 					_pathDocumentsLocalLastProtocolAdded = DateTime.Now
 					AddProtocolAsync(srStammdaten.clsEnumeratorseProtocol_Type.Err, "DatasInstance.PathDocumentsLocal()", "Path is invalid. Reset to Default.", ex.Message, "", _pathBaseData, ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir), "", "", "", "", "", "", "", "")
 				End If
-				_pathBaseData = ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir)
+				_pathDocumentsLocal = ConcatPath(ConcatPath(mAppSettings.Paths.UserPath(), SwitchName), DocumentsSubDir)
 			End Try
 
 			' Guards the Contains and Equals calls below against Nothing.
