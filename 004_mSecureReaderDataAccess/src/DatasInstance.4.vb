@@ -428,7 +428,7 @@ Partial Public Class DatasInstance
             Return get_Image("Document.import", Nothing)
         End Get
         Set(ByVal value As Bitmap)
-            Call set_Image("Documents.import", Nothing, value)
+            Call set_Image("Document.import", Nothing, value)
         End Set
     End Property
 
