@@ -21,6 +21,7 @@ Partial Public Class DatasInstance
                     Dim lastDate = DateTime.Parse(file.ToText)
                     firstStart = DateTime.Now.Subtract(lastDate).TotalDays > 1
                 Catch
+                    firstStart = True
                 End Try
             End If
 
@@ -32,7 +33,7 @@ Partial Public Class DatasInstance
             SiaMode = lic("SRL")("Konfiguration").TryGetValue("SiaMode", False)
 
             FileUrl = lic("SRL")("Konfiguration").TryGetValue("App_Title", "")
-            If Not FileUrl.ToLower.Contains("$[version]") Then
+            If Len(FileUrl) > 0 AndAlso Not FileUrl.ToLower.Contains("$[version]") Then
                 FileUrl &= ", $[Version]"
             End If
             If Len(FileUrl) > 0 Then
@@ -122,7 +123,7 @@ Partial Public Class DatasInstance
                 If IsNothing(value) Then
                     value = "pdf"
                 End If
-                If HelpDocumentationUrl.ContainsKey(item.Code.ToUpper) AndAlso Not IsNothing(HelpDocumentationUrl(item.Code.ToUpper)) Then
+                If HelpDocumentationUrl.ContainsKey(item.Code.ToUpper) AndAlso Not String.IsNullOrEmpty(HelpDocumentationUrl(item.Code.ToUpper)) Then
                     DownloadFileAsync($"App.Help.{item.Code.ToUpper}", HelpDocumentationUrl(item.Code.ToUpper), Paths.UserPath.ConcatPath(SwitchName).ConcatPath($"files\{AppCore.CurrentDatas.VersionString}\App.Help.{item.Code.ToUpper}.{value}"), firstStart)
                 End If
             Next
@@ -376,7 +377,7 @@ Partial Public Class DatasInstance
             If Len(FileUrl) > 0 Then
                 Dim sValue = Split(FileUrl.Replace("/", "\"), "\").LastOrDefault(Function(m) m.Length > 0)
                 If Not IsNothing(sValue) Then
-                    DownloadImageAsync("Menu.Info.Hilfe", FileUrl, FileUrl, firstStart)
+                    DownloadImageAsync("Menu.Info.Hilfe", FileUrl, Paths.UserPath.ConcatPath(SwitchName).ConcatPath($"icons\{AppCore.CurrentDatas.VersionString}\info\{sValue}"), firstStart)
                 End If
             End If
 
