@@ -70,8 +70,8 @@ Partial Public Class DatasInstance
                                                      dynData1, dynData2, dynData3, dynData4, dynData5,
                                                      dynData6, dynData7, dynData8, dynData9, dynData10,
                                                      uiLanguageId, "", "", updtime)
+                        AddOnlineProtokoll = True
                     End If
-                    AddOnlineProtokoll = True
                 Catch ex As Exception
                     AppCore.DebugMessage(ex.Message, SwitchName)
                 End Try
