@@ -19,6 +19,7 @@ Partial Public Class DatasInstance
 		RaiseEvent LabelTextExcelDownloadUploadStatusChanged(1, 1, LabelTools.Text("mSecureReader.LabelTexts.Export.Status.download", "Sprachtexte herunterladen...", 0, SwitchName), userState)
 
 		Dim fi_av As IO.FileInfo = Nothing
+		Dim b_Written As Boolean = False
 		Dim l_Result As List(Of LabelModelSimple) = Nothing
 		With Services.Instances(SwitchName).wsStammdaten
 			Dim s_err As String = String.Empty
@@ -162,6 +163,7 @@ Partial Public Class DatasInstance
 				' 10.
 				If Len(savePath) > 0 Then
 					Excel.WriteFromDataTable(targetTable, savePath, False, Nothing)
+					b_Written = True
 				Else
 					RaiseEvent LabelTextExcelDownloadUploadStatusChanged(1, 99, LabelTools.Text("mSecureReader.LabelTexts.Export.Status.write.Error.missing Path", "Excel konnte nicht erzeugt werden: missing Save-Path", 0, SwitchName), userState)
 				End If
@@ -170,9 +172,9 @@ Partial Public Class DatasInstance
 			End If
 		End With
 
-		' Status 9 is reported whenever a file exists at savePath afterwards, otherwise status 10.
+		' Status 9 is reported when the sheet was written and a file exists at savePath afterwards, otherwise status 10.
 		' The first event argument is 1 for export and 2 for import, and 99 marks an error.
-		If Len(savePath) > 0 Then
+		If Len(savePath) > 0 AndAlso b_Written Then
 			fi_av = New IO.FileInfo(savePath)
 		End If
 		If Not IsNothing(fi_av) AndAlso fi_av.Exists Then
@@ -250,7 +252,7 @@ Partial Public Class DatasInstance
 					' A cell is stored only when no server entry has the same key and language
 					' with the same text, compared case-insensitively. A change in letter case
 					' alone is therefore not written. An empty cell counts as an empty text.
-					If Not l_Values.Any(Function(m) m.Schluessel.Equals(s_key1, StringComparison.OrdinalIgnoreCase) AndAlso
+					If IsNothing(l_Values) OrElse Not l_Values.Any(Function(m) m.Schluessel.Equals(s_key1, StringComparison.OrdinalIgnoreCase) AndAlso
 																				 m.LanguageId = kvpLanguageColumn.Value AndAlso
 																				 m.Wert.Equals(s_key2, StringComparison.OrdinalIgnoreCase)) Then
 						Try
