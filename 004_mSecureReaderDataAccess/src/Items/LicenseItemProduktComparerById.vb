@@ -15,7 +15,7 @@ Namespace Items
         ''' Must hash the same field Equals compares. A Nothing item throws here and in Equals.
         ''' </summary>
         Public Overloads Function GetHashCode(obj As LicenseItemProdukt) As Integer Implements IEqualityComparer(Of LicenseItemProdukt).GetHashCode
-            Return obj.ID.GetHashCode
+            Return StringComparer.CurrentCultureIgnoreCase.GetHashCode(obj.ID)
         End Function
 
     End Class
