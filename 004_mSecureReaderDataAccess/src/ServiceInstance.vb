@@ -73,8 +73,8 @@ Public Class ServiceInstance
     Get
       On Error Resume Next
       Dim _Basis As String = Me.WsBaseURL
-      If _Basis.ToLower.Contains("secure_webservice") Then _Basis = Replace(_Basis, "Secure_Webservice/", "", 1, -1, CompareMethod.Text)
       If _Basis.ToLower.Contains("msecure_webservice") Then _Basis = Replace(_Basis, "mSecure_Webservice/", "", 1, -1, CompareMethod.Text)
+      If _Basis.ToLower.Contains("secure_webservice") Then _Basis = Replace(_Basis, "Secure_Webservice/", "", 1, -1, CompareMethod.Text)
       If Not _Basis.EndsWith("/") Then _Basis &= "/"
       Return _Basis
     End Get
@@ -470,6 +470,7 @@ Public Class ServiceInstance
     _WsLizenz = Nothing
     _WsSortiment = Nothing
     _WsStammdaten = Nothing
+    _WsStammdatenShortTimeout = Nothing
     LastIsOnlineShopCheck = Nothing
     LastIsOnlineShopCheckResult = Nothing
   End Sub
@@ -650,7 +651,7 @@ Public Class ServiceInstance
           Datas.Instances(Me.SwitchName).SetOnlineState(raiseEvents, False)
           returnValue = False
         End If
-        _lastOnlineState = True
+        _lastOnlineState = returnValue
         _lastOnlineCheck = DateTime.Now
       Catch ex As Exception
         returnMsg = ex.Message
