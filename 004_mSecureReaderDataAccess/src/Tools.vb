@@ -93,6 +93,8 @@ Public Module Tools
                     data = Replace(data, "$[Updtime.toDatetime]", veldeDor.Library.mExtenders.ExtendDateTime.FormatDateTime(sender.Updtime, "dd.MM.yyyy HH:mm:ss"))
                 Case "sequence"
                     data = Replace(data, "$[Sequence]", sender.Sequence.ToString)
+                Case "date.now", "datetime.now"
+                    ' Left in place for the call below, which fills the two date tags.
                 Case Else
                     data = Replace(data, "$[" & PlaceHolder & "]", "<'" & PlaceHolder & "' is an unknown PlaceHolder!>")
             End Select
