@@ -31,7 +31,8 @@ Public Module CSV
                     parser.SetDelimiters(splitString)
                     ' The column count comes from the first record only, so later rows with more
                     ' or fewer fields do not change it.
-                    cols = parser.ReadFields.Length
+                    Dim firstFields As String() = parser.ReadFields
+                    If Not IsNothing(firstFields) Then cols = firstFields.Length
                     parser.Close()
                 End Using
             End Using
@@ -44,6 +45,7 @@ Public Module CSV
                 Do While (Not (sr.ReadLine) Is Nothing)
                     rows += 1
                 Loop
+                If rows < 0 Then rows = 0
             End Using
 
             Dim fiInfos As New Dictionary(Of String, Long)
@@ -128,6 +130,7 @@ Public Module CSV
                                 ' A data field is matched to a header by position. A row with
                                 ' fewer fields than the header gets no properties for the missing
                                 ' columns.
+                                If itemNo >= returnColumnInfos.Count Then Continue For
                                 Dim ci As Tools.ColumnInfo = returnColumnInfos.Item(itemNo)
                                 Try
                                     obj.Add(New JProperty(ci.Name, New JValue(value)))
@@ -261,13 +264,15 @@ Public Module CSV
         Dim ds As New DataSet
 
         If IsNothing(dt.DataSet) Then
-            ' Adding the table to ds sets dt.DataSet, which the call below depends on; the table
-            ' stays attached to ds afterwards. A table already in a DataSet writes every table of
-            ' that set.
+            ' Adding the table to ds sets dt.DataSet; the table stays attached to ds afterwards.
+            ' A table already in a DataSet is written through a copy, so only that table is
+            ' written.
             ds.Tables.Add(dt)
+        Else
+            ds.Tables.Add(dt.Copy())
         End If
 
-        WriteFromDataSet(dt.DataSet, savePath)
+        WriteFromDataSet(ds, savePath)
 
     End Sub
 
@@ -364,8 +369,8 @@ Public Module CSV
         Dim outputString As String = String.Empty
 
         If Not IsNothing(cell) AndAlso Not IsNothing(cell.CellValue) Then
-            ' InnerXml returns markup, so characters such as "&" come back in escaped form.
-            outputString = cell.CellValue.InnerXml
+            ' Text returns the plain cell text, so characters such as "&" come back unescaped.
+            outputString = cell.CellValue.Text
             If Not IsNothing(cell.DataType) Then
                 Select Case cell.DataType.Value
                     Case CellValues.Boolean
