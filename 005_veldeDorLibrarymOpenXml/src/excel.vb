@@ -203,6 +203,11 @@ Public Module Excel
             ' set column name:
             columnName = value
             If trimColumnNames Then columnName = Trim(columnName)
+            ' Header cells left out before this one get placeholder columns, so columns line up
+            ' with colIndex.
+            While returnValue.Columns.Count < colIndex
+              returnValue.Columns.Add()
+            End While
             ' columnIndex is never reset, so suffixes count across the whole header. For example,
             ' headers A, A, B, B become A, A_1, B, B_2.
             While returnValue.Columns.Contains(columnName)
@@ -295,7 +300,7 @@ Public Module Excel
       ' create document
       If fileInfo.Exists Then
         If appendTab Then
-          document = SpreadsheetDocument.Open(savePath, False)
+          document = SpreadsheetDocument.Open(savePath, True)
         Else
           fileInfo.Delete()
           document = SpreadsheetDocument.Create(savePath, SpreadsheetDocumentType.Workbook)
@@ -309,10 +314,12 @@ Public Module Excel
         If raiseProgress Then RaiseEvent Progress("WriteFromList", "add workbook", 0, 0, 0, rowCount, userContext)
 
         ' add workbook
-        document.AddWorkbookPart()
+        If IsNothing(document.WorkbookPart) Then
+          document.AddWorkbookPart()
 
-        document.WorkbookPart.Workbook = New Workbook
-        document.WorkbookPart.Workbook.Sheets = New Sheets
+          document.WorkbookPart.Workbook = New Workbook
+          document.WorkbookPart.Workbook.Sheets = New Sheets
+        End If
 
         If raiseProgress Then RaiseEvent Progress("WriteFromList", $"add worksheet '{tablename}'", 0, 0, 0, rowCount, userContext)
 
@@ -356,11 +363,11 @@ Public Module Excel
             Case GetType(Short),
                  GetType(Integer),
                  GetType(Long)
-              cell.DataType = CellValues.Number
+              cell.DataType = CellValues.String
             Case GetType(DateTime)
-              cell.DataType = CellValues.Date
+              cell.DataType = CellValues.String
             Case GetType(Boolean)
-              cell.DataType = CellValues.Boolean
+              cell.DataType = CellValues.String
             Case Else
               cell.DataType = CellValues.String
           End Select
@@ -398,7 +405,7 @@ Public Module Excel
                     cell.CellValue = New CellValue(CType(value, DateTime))
                   Case GetType(Boolean)
                     cell.DataType = CellValues.Boolean
-                    cell.CellValue = New CellValue(value.ToString)
+                    cell.CellValue = New CellValue(If(CBool(value), "1", "0"))
                   Case Else
                     cell.DataType = CellValues.String
                     cell.CellValue = New CellValue(value.ToString)
@@ -569,7 +576,7 @@ Public Module Excel
       ' For dates, this code returns the serialized value that 
       ' represents the date. The code handles strings, Booleans, and 
       ' formulas differently. Strings are handled as an SST lookup.
-      value = cell.CellValue.InnerXml
+      value = cell.CellValue.InnerText
 
       ' A cell with no data type keeps String here, although SpreadsheetML treats a missing type
       ' as a number.
@@ -835,11 +842,11 @@ Public Module Excel
   ''' Given a WorkbookPart, inserts a new worksheet.
   ''' </summary>
   Public Function InsertWorksheet(ByVal workbookPart As WorkbookPart, removeSheets As Boolean, worksheetName As String) As WorksheetPart
-    ' Only the worksheet parts are deleted here. The Sheet entries in the workbook are left as
-    ' they are.
+    ' The worksheet parts and their Sheet entries in the workbook are deleted here.
     If removeSheets Then
       Dim toDelete = workbookPart.GetPartsOfType(Of WorksheetPart)()
       workbookPart.DeleteParts(toDelete)
+      workbookPart.Workbook.GetFirstChild(Of Sheets)()?.RemoveAllChildren(Of Sheet)()
     End If
 
     ' Add a new worksheet part to the workbook.
@@ -910,10 +917,9 @@ Public Module Excel
     Else
       ' Cells must be in sequential order according to CellReference. Determine where to insert the new cell.
       Dim refCell As Cell = Nothing
-      ' The insertion point is the first cell whose reference sorts after the new one by
-      ' case-insensitive string comparison.
+      ' The insertion point is the first cell whose column index is greater than the new one's.
       For Each cell As Cell In row.Elements(Of Cell)()
-        If String.Compare(cell.CellReference.Value, cellReference, True) > 0 Then
+        If GetColIndexByLetters(GetColumnName(cell.CellReference.Value)) > GetColIndexByLetters(columnName) Then
           refCell = cell
           Exit For
         End If
