@@ -95,9 +95,9 @@ Public Module AppSettings
             Dim tmp As ImmutableDictionary(Of String, AppSettingItem) = Nothing
             ' An unknown profile is loaded once on demand. If still absent afterwards, an empty
             ' dictionary is returned rather than Nothing.
-            If Not _SettingsItems.TryGetValue(switchName.ToLower, tmp) Then
+            If IsNothing(_SettingsItems) OrElse Not _SettingsItems.TryGetValue(switchName.ToLower, tmp) Then
                 LoadSettings(eSettingsType._default, switchName)
-                If Not _SettingsItems.TryGetValue(switchName.ToLower, tmp) Then tmp = ImmutableDictionary(Of String, AppSettingItem).Empty
+                If IsNothing(_SettingsItems) OrElse Not _SettingsItems.TryGetValue(switchName.ToLower, tmp) Then tmp = ImmutableDictionary(Of String, AppSettingItem).Empty
             End If
             Return tmp
         End Get
@@ -276,7 +276,7 @@ Exit_This:
         Select Case type
             Case eSettingsType.priority : Return _SettingsItemsPriority.ContainsKey(key.ToLower)
             Case eSettingsType.appglobal : Return _SettingsItemsGlobal.ContainsKey(key.ToLower)
-            Case Else : Return _SettingsItems.ContainsKey(key.ToLower)
+            Case Else : Return SettingsItems(eSettingsType._default).ContainsKey(key.ToLower)
         End Select
     End Function
 
@@ -401,7 +401,7 @@ Exit_This:
                     Switchname = tmpSwitchName
                 Catch ex As Exception : Console.Write(ex.Message) : End Try
 
-                If Not IsNothing(_SettingsFile) AndAlso SettingsFile(Switchname) IsNot tmpF Then
+                If IsNothing(_SettingsFile) OrElse SettingsFile(Switchname).FullName <> tmpF.FullName Then
                     UpdateSettingsFile(tmpF, Switchname)
                     Call LoadSettings(type)
                 End If
@@ -520,6 +520,7 @@ Exit_This:
 
 
     Public Sub LoadSettingsForControls(form As System.Windows.Forms.Form, Optional appglobal As Boolean = False, Optional switchName As String = "")
+        LoadSettingsForControls(CType(form, System.Windows.Forms.Control), appglobal, switchName)
         For Each ctrl As System.Windows.Forms.Control In form.Controls
             LoadSettingsForControls(ctrl, appglobal, switchName)
         Next
@@ -597,11 +598,11 @@ Exit_This:
             Dim tmpFI As FileInfo = Nothing
             Dim tmpI As ImmutableDictionary(Of String, AppSettingItem) = Nothing
             Dim tmpD As IEnumerable(Of XElement) = Nothing
-            ' For a profile the target file comes from the switchName argument, while the written
-            ' items and the SwitchName attribute come from the current Switchname.
+            ' For a profile the target file, the written items and the SwitchName attribute come
+            ' from the switchName argument, or from the current Switchname when it is empty.
             If Not appglobal Then
                 If Not IsNothing(SettingsFile(switchName)) Then tmpFI = SettingsFile(switchName)
-                switchName = AppSettings.Switchname
+                If Len(switchName) = 0 Then switchName = AppSettings.Switchname
                 tmpI = SettingsItems(, switchName)
             Else
                 If Not IsNothing(SettingsFileGlobal) Then tmpFI = _SettingsFileGlobal
@@ -647,6 +648,7 @@ Exit_This:
     End Function
 
     Private Sub SaveSettingsForControls(form As System.Windows.Forms.Form, Optional appglobal As Boolean = False, Optional switchName As String = "")
+        SaveSettingsForControls(CType(form, System.Windows.Forms.Control), appglobal, switchName)
         For Each ctrl As System.Windows.Forms.Control In form.Controls
             SaveSettingsForControls(ctrl, appglobal, switchName)
         Next
@@ -897,7 +899,7 @@ End Property
     Public Property Item(key As String, defaultValue As Guid, Optional password As String = "", Optional description As String = "", Optional region As String = "", Optional useGlobalAppSettings As Boolean = False, Optional switchName As String = "") As Guid
         Get
             Dim tmp As String = Item(key, defaultValue.ToString, password, description, region, useGlobalAppSettings, switchName)
-            Dim tmpG As New Guid
+            Dim tmpG As Guid = defaultValue
             Try : tmpG = New Guid(tmp) : Catch ex As Exception : End Try
             If Not IsNothing(tmpG) Then Return tmpG Else Return defaultValue
         End Get
