@@ -230,6 +230,9 @@ Public Module AppStartArguments
     Public Function ReplaceArguments(ByVal data As String) As String
 
         If Not IsNothing(data) Then
+            If IsNothing(_arguments) = True Then
+                FillArguments()
+            End If
             For Each na As String In _arguments.Keys
                 ' The lowercased comparison finds the token in any letter case.
                 If data.ToLower.Contains(("$[Arg." & na & "]").ToLower) Then
