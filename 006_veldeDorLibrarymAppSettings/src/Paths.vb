@@ -19,6 +19,7 @@ Public Module Paths
         ' no longer exists.
         If Len(_ApplicationPath) = 0 OrElse _ApplicationPath.ToLower.Contains("Temporary ASP.NET Files".ToLower) OrElse _ApplicationPath = "\" OrElse Directory.Exists(_ApplicationPath) = False Then
             Dim dir As DirectoryInfo = Nothing
+            Dim strPath As String = String.Empty
             Try
                 ' The ASP.NET hosting path takes precedence, then the current request, then
                 ' the folder of the desktop executable.
@@ -39,15 +40,16 @@ Public Module Paths
                 If dir.Name.ToLower = "bin" Then
                     dir = dir.Parent
                 End If
-                _ApplicationPath = dir.FullName
+                strPath = dir.FullName
             Catch ex As Exception
-                _ApplicationPath = ""
+                strPath = ""
             End Try
 
-            _ApplicationPath = _ApplicationPath.Replace("/", "\")
-            If _ApplicationPath.EndsWith("\") = False Then
-                _ApplicationPath &= "\"
+            strPath = strPath.Replace("/", "\")
+            If strPath.EndsWith("\") = False Then
+                strPath &= "\"
             End If
+            _ApplicationPath = strPath
         End If
         Return _ApplicationPath
     End Function
