@@ -58,10 +58,13 @@ Public Function ToBitmap(ByVal sender As Byte(),
 
     Dim image As Drawing.Bitmap = Nothing
     Try
-        image = New Drawing.Bitmap(sender.ToMemoryStream)
-        image = New Drawing.Bitmap(ExtendImagesAndBitmaps.Resize(image, width, height, meta_title, meta_author, meta_keywords, meta_subject,
+        Using original As New Drawing.Bitmap(sender.ToMemoryStream)
+            Using resized As Drawing.Image = ExtendImagesAndBitmaps.Resize(original, width, height, meta_title, meta_author, meta_keywords, meta_subject,
                                                 smoothingMode, interpolationMode, pixelOffsetMode,
-                                                compositingMode, compositingQuality, returnMsg))
+                                                compositingMode, compositingQuality, returnMsg)
+                image = New Drawing.Bitmap(resized)
+            End Using
+        End Using
 
         Return image
     Catch ex As Exception
@@ -101,7 +104,7 @@ End Function
             fi.Directory.Create()
         End If
 
-            strRwr = New System.IO.FileStream(fi.FullName, System.IO.FileMode.Create)
+            strRwr = New System.IO.FileStream(fi.FullName, If(override, System.IO.FileMode.Create, System.IO.FileMode.CreateNew))
 
             strRwr.Write(sender, 0, sender.Length)
         Catch ex As Exception
@@ -171,7 +174,12 @@ Public Function CryptDesToString(sender As Byte(), desKey As String, desIV As St
 End Function
 <Runtime.CompilerServices.Extension()>
 Public Function CryptDesToFile(sender As Byte(), filename As String, desKey As String, desIV As String, Optional ByVal encoding As String = "UTF8", Optional ByVal override As Boolean = False, Optional ByRef returnMsg As String = "") As System.IO.FileInfo
-    Return sender.CryptDesToByte(desKey, desIV, encoding, returnMsg).SaveAsFile(filename, override)
+    Dim buffer As Byte() = sender.CryptDesToByte(desKey, desIV, encoding, returnMsg)
+    If IsNothing(buffer) = False Then
+        Return buffer.SaveAsFile(filename, override, returnMsg)
+    Else
+        Return Nothing
+    End If
 End Function
 <Runtime.CompilerServices.Extension()>
 Public Function DecryptDesToByte(sender As Byte(), desKey As String, desIV As String, Optional ByVal encoding As String = "UTF8", Optional ByRef returnMsg As String = "") As Byte()
