@@ -28,20 +28,20 @@ Public Module ExtendDecimals
         ' 0.945, which becomes 1, and prints as "0.7 KB".
         Dim mag = CInt(Math.Log(CDbl(value), 1024))
         If move > 0 Then
-            ' A positive move is applied only when mag + move does not exceed the suffix
+            ' A positive move is applied only when mag + move is below the suffix
             ' count. Otherwise it is ignored.
-            If ExtendEnumerables.Count2(Of String)(SizeSuffixes) >= (mag + move) Then
+            If ExtendEnumerables.Count2(Of String)(SizeSuffixes) > (mag + move) Then
                 mag = mag + move
             End If
         ElseIf move < 0 Then
-            If ExtendEnumerables.Count2(Of String)(SizeSuffixes) <= (mag + move) Then
+            If 0 <= (mag + move) Then
                 mag = mag + move
             End If
         End If
 
-        ' Shifting by 10 bits per step equals 1024^mag. For example, mag 2 divides by
+        ' Two shifts of 5 bits per step multiply to 1024^mag. For example, mag 2 divides by
         ' 1,048,576.
-        Dim adjustedSize As Decimal = value / (1L << (mag * 10))
+        Dim adjustedSize As Decimal = value / (CDec(1L << (mag * 5)) * CDec(1L << (mag * 5)))
 
         ' "n1" prints one decimal with the current culture's group and decimal separators.
         Return String.Format("{0:n1} {1}", adjustedSize, SizeSuffixes(mag))
