@@ -270,7 +270,7 @@ Public Module ExtendEnumerables
 
         'HINT: From https://stackoverflow.com/questions/26024911/check-if-two-lists-contains-same-values-regardless-of-order
 
-        Return second.Intersect(sender).IsEmpty(Of T)()
+        Return second.Except(sender).IsEmpty(Of T)() OrElse sender.Except(second).IsEmpty(Of T)()
     End Function
 
     ''' <summary>
@@ -288,8 +288,8 @@ Public Module ExtendEnumerables
 
         'HINT: From https://stackoverflow.com/questions/26024911/check-if-two-lists-contains-same-values-regardless-of-order
 
-        Dim noSecond As IEnumerable(Of T) = sender.Intersect(second)
-        Dim noSender As IEnumerable(Of T) = second.Intersect(sender)
+        Dim noSecond As IEnumerable(Of T) = sender.Except(second)
+        Dim noSender As IEnumerable(Of T) = second.Except(sender)
         Return noSecond.IsEmpty(Of T)() AndAlso noSender.IsEmpty(Of T)()
     End Function
 
@@ -353,14 +353,14 @@ Public Module ExtendEnumerables
             currentPage = 1
         End If
 
-        ' VB "/" divides as Double. A page past total/pageSize is pulled back to
-        ' CInt(total/pageSize), but never below 1. For example, 30 items with pageSize 10 and
+        ' VB "/" divides as Double. A page past the last page is pulled back to
+        ' Ceiling(total/pageSize), but never below 1. For example, 30 items with pageSize 10 and
         ' page 7 give page 3.
         If pageSize > 0 AndAlso
            currentPage > 1 AndAlso
-           returnCountTotal / pageSize < currentPage Then
+           Math.Ceiling(returnCountTotal / pageSize) < currentPage Then
 
-            currentPage = CInt(returnCountTotal / pageSize)
+            currentPage = CInt(Math.Ceiling(returnCountTotal / pageSize))
             If currentPage <= 0 Then
                 currentPage = 1
             End If
