@@ -53,7 +53,7 @@ Public Module ExtendExceptions
             For Each ex As Exception In ExceptionsList
                 xexInner = ex.ToMessageXml(False)
                 If IsNothing(xex) = False AndAlso IsNothing(xexInner) = False Then
-                    xexInner.Element("InnerException").SetValue(xex)
+                    xexInner.Element("InnerException").Add(xex)
                 End If
                 xex = xexInner
             Next
