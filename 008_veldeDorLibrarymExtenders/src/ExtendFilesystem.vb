@@ -109,7 +109,7 @@ Public Module ExtendFilesystem
 	Public Function IsLocked(sender As FileInfo) As Boolean
 		Dim fs As FileStream = Nothing
 		Try
-			fs = sender.Open(FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+			fs = sender.Open(FileMode.Open, If(sender.IsReadOnly, FileAccess.Read, FileAccess.ReadWrite), FileShare.None)
 		Catch ex As IOException
 			Return True
 		Finally
@@ -192,7 +192,6 @@ Public Module ExtendFilesystem
 				End Try
 
 				If Not IsNothing(targetfile) AndAlso targetfile.Exists Then
-					rVal = True
 					returnCopiedFiles.Add(targetfile)
 				Else
 					rVal = False
@@ -206,11 +205,13 @@ Public Module ExtendFilesystem
 				Dim dir As DirectoryInfo = Nothing
 				For Each di As DirectoryInfo In sender.GetDirectories.ToList
 					dir = New DirectoryInfo(ConcatPath(target.FullName, di.Name))
-					rVal = Copy(di, dir, continueOnError, returnCopiedDirectories, returnCopiedFiles)
-					If rVal Then
+					If Copy(di, dir, continueOnError, returnCopiedDirectories, returnCopiedFiles) Then
 						returnCopiedDirectories.Add(dir)
-					ElseIf Not continueOnError Then
-						Exit For
+					Else
+						rVal = False
+						If Not continueOnError Then
+							Exit For
+						End If
 					End If
 				Next
 			End If
@@ -256,17 +257,19 @@ Public Module ExtendFilesystem
 	Public Function RenameForced(sender As FileInfo, newName As String, Optional countUpIfExists As Boolean = True, Optional ByRef returnProcessesInfos As List(Of Process) = Nothing, Optional ByRef newFullname As String = "") As Boolean
 		Try
 			Dim arr() As Byte = sender.ToByte()
+			If IsNothing(arr) Then Return False
 
 			Dim r As String = ConcatPath(sender.Directory.FullName, newName)
 			Dim targetFN As String = ConcatPath(sender.Directory.FullName, newName)
-			Dim ext As String = "." & Split(newName, ".")(1)
+			Dim ext As String = If(newName.Contains("."), "." & Split(newName, ".")(1), "")
 			Dim f As Int32 = 0
-			While IO.File.Exists(targetFN)
-				targetFN = ConcatPath(sender.Directory.FullName, Replace(newName, ext, " (" & f & ")" & ext))
+			While countUpIfExists AndAlso IO.File.Exists(targetFN)
+				targetFN = ConcatPath(sender.Directory.FullName, If(ext = "", newName & " (" & f & ")", Replace(newName, ext, " (" & f & ")" & ext)))
 				f += 1
 			End While
+			If IO.File.Exists(targetFN) Then Return False
 
-			sender.DeleteForced()
+			If Not sender.DeleteForced(returnProcessesInfos) Then Return False
 			arr.SaveAsFile(targetFN)
 
 			newFullname = targetFN
@@ -280,7 +283,7 @@ Public Module ExtendFilesystem
 	End Function
 
 	''' <summary>
-	''' Benennt das Verzeichnis um. Existiert der Zielname bereits, wird eine fortlaufende Nummer angehängt.
+	''' Benennt das Verzeichnis um. Existiert der Zielname bereits und ist countUpIfExists gesetzt, wird eine fortlaufende Nummer angehängt.
 	''' Im Fehlerfall werden die Prozesse zurückgegeben, die das Verzeichnis gelockt haben.
 	''' </summary>
 	''' <param name="sender"></param>
@@ -295,7 +298,7 @@ Public Module ExtendFilesystem
 			Dim di As DirectoryInfo = New DirectoryInfo(path)
 			Dim targetName As String = newName
 			Dim f As Int32 = 0
-			While IO.Directory.Exists(ConcatPath(di.Parent.FullName, targetName))
+			While countUpIfExists AndAlso IO.Directory.Exists(ConcatPath(di.Parent.FullName, targetName))
 				targetName = newName & " (" & f & ")"
 				f += 1
 			End While
@@ -399,7 +402,7 @@ Public Module ExtendFilesystem
 			End If
 
 		Catch ex As Exception
-			rVal = ex.Message
+			rVal = String.Empty
 
 		Finally
 			If Not IsNothing(sr) Then
@@ -494,6 +497,7 @@ Public Module ExtendFilesystem
 			sw.Write(data)
 
 		Catch ex As Exception
+			Throw
 		Finally
 			If Not IsNothing(sw) Then
 				sw.Close()
@@ -512,7 +516,7 @@ Public Module ExtendFilesystem
 	''' <param name="enc"></param>
 	<Extension()>
 	Public Sub Append(sender As FileInfo, fileToAppend As FileInfo, Optional enc As Encoding = Nothing)
-		Append(sender, fileToAppend.ToText(enc), Nothing)
+		Append(sender, fileToAppend.ToText(enc), enc)
 	End Sub
 
 	<Extension()>
