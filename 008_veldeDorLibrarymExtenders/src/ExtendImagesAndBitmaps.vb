@@ -76,7 +76,7 @@ Public Module ExtendImagesAndBitmaps
     ''' <returns></returns>
     <Extension>
     Public Function ToByte(ByVal sender As Image, Optional ByVal fallbackImageFormat As eImageFormat = eImageFormat.MemoryBmp, Optional ByRef errorMsg As String = "") As Byte()
-        Return sender.ToByte(eImageFormat.Raw, fallbackImageFormat, errorMsg)
+        Return sender.ToByte(eImageFormat.Raw, If(fallbackImageFormat = eImageFormat.MemoryBmp, eImageFormat.Png, fallbackImageFormat), errorMsg)
     End Function
     ''' <summary>
     ''' Convert the image to byte array. Fallback as considers appropriate.
@@ -172,7 +172,9 @@ Public Module ExtendImagesAndBitmaps
     Public Function ToIcon(ByVal sender As Image) As Drawing.Icon
         ' A Nothing image fails in the Bitmap constructor before the Nothing check of the
         ' Bitmap overload is reached. That exception is not caught here.
-        Return ExtendImagesAndBitmaps.ToIcon(New Bitmap(sender))
+        Using bmp As New Bitmap(sender)
+            Return ExtendImagesAndBitmaps.ToIcon(bmp)
+        End Using
     End Function
     ''' <summary>
     ''' Resize this bitmap to the given width, height, and quality.
@@ -205,7 +207,13 @@ Public Module ExtendImagesAndBitmaps
                     ' Bitmap overload again. The result is copied into a new Bitmap. A Nothing
                     ' result returns the unchanged sender.
                     img = img.Resize(width, height, meta_title, meta_author, meta_keywords, meta_subject, smoothingMode, interpolationMode, pixelOffsetMode, compositingMode, compositingQuality, errorMsg)
-                    If Not IsNothing(img) Then Return New Bitmap(img) Else Return sender
+                    If Not IsNothing(img) Then
+                        Dim retValue As New Bitmap(img)
+                        If Not img Is sender Then img.Dispose()
+                        Return retValue
+                    Else
+                        Return sender
+                    End If
                 Else
                     Return sender
                 End If
@@ -361,10 +369,8 @@ Public Module ExtendImagesAndBitmaps
     Public Function GetAverageColor(ByVal sender As Bitmap, Optional lightenPercent As Single = 0, Optional darkenPercent As Single = 0, Optional ByRef returnMsg As String = "") As Color
         'https://stackoverflow.com/questions/2908582/fastest-way-to-get-average-image-color
         Dim bm As Bitmap = sender
-        ' The totals are Integer and Visual Basic checks overflow, so a channel sum above
-        ' Integer.MaxValue throws OverflowException. An all-white image passes that limit
-        ' beyond 8,421,504 pixels.
-        Dim redTotal As Integer = 0, greenTotal As Integer = 0, blueTotal As Integer = 0
+        ' The totals are Long so that the channel sums of large images do not overflow.
+        Dim redTotal As Long = 0, greenTotal As Long = 0, blueTotal As Long = 0
 
         For x As Integer = 0 To bm.Width - 1
             For y As Integer = 0 To bm.Height - 1 Step 1
@@ -380,9 +386,9 @@ Public Module ExtendImagesAndBitmaps
         ' Integer division truncates each channel, e.g. a red total of 511 over 2 pixels gives
         ' 255, not 255.5. A bitmap with zero width or height makes total 0 and throws
         ' DivideByZeroException here.
-        Dim averageRed As Integer = redTotal \ total
-        Dim averageGreen As Integer = greenTotal \ total
-        Dim averageBlue As Integer = blueTotal \ total
+        Dim averageRed As Integer = CInt(redTotal \ total)
+        Dim averageGreen As Integer = CInt(greenTotal \ total)
+        Dim averageBlue As Integer = CInt(blueTotal \ total)
 
         ' The alpha channel is not summed, so the average color is always fully opaque.
         Dim retValue As Color = System.Drawing.Color.FromArgb(averageRed, averageGreen, averageBlue)
