@@ -14,7 +14,7 @@ Public Module ExtendJsons
     ''' appears twice, the last value wins. Returns Nothing if the whole build fails.
     ''' </summary>
     <Extension()>
-    Public Function ToDictionary(sender As Newtonsoft.Json.Linq.JObject, Optional ByVal returnMsg As String = "") As ImmutableDictionary(Of String, JToken)
+    Public Function ToDictionary(sender As Newtonsoft.Json.Linq.JObject, Optional ByRef returnMsg As String = "") As ImmutableDictionary(Of String, JToken)
         Dim builder As ImmutableDictionary(Of String, JToken).Builder = Nothing
 
         Try
@@ -132,6 +132,8 @@ Public Module ExtendJsons
 
             If IsNothing(sender) Then Return defaultValue
 
+            If TypeOf sender Is JValue Then Return If(CType(sender, JValue).Value, defaultValue)
+
             If Not IsNothing(sender("#cdata-section")) Then
                 If Not IsNothing(sender.Value(Of Object)("#cdata-section")) Then
                     Return sender.Value(Of Object)("#cdata-section")
@@ -139,7 +141,7 @@ Public Module ExtendJsons
                     Return defaultValue
                 End If
             Else
-                Return defaultValue
+                Return sender
             End If
 
         Catch ex As Exception
