@@ -631,7 +631,7 @@ Public Module ExtendObjects
     Optional ByRef returnMsg As String = "") As DataSet
     Dim vReturn As DataSet = Nothing
 
-    Dim original As DataSet = New DataSet(dataTableName)
+    Dim original As DataSet = New DataSet(dataSetName)
 
     Try
       For Each obj In sender.ToList
@@ -758,7 +758,8 @@ Public Module ExtendObjects
                 If GetType(Collections.IList).IsAssignableFrom(property_.PropertyType) AndAlso property_.PropertyType.IsGenericType Then
                   Dim xCollection As Collections.IList = property_.GetValue(sender, Nothing)
                   If Not IsNothing(xCollection) Then
-                    xRoot.Add(New XElement(property_.Name))
+                    Dim xList As New XElement(property_.Name)
+                    xRoot.Add(xList)
                     For Each lstItem In xCollection
                       xElement = Nothing
                       val = lstItem
@@ -768,14 +769,16 @@ Public Module ExtendObjects
                       End If
 
                       If IsNothing(xElement) Then xElement = New XElement(property_.Name & "Item", errTmp)
-                      If Not IsNothing(xElement) Then xRoot.Add(xElement)
+                      If Not IsNothing(xElement) Then xList.Add(xElement)
                     Next
                   End If
                 Else
                   xElement = Nothing
                   val = property_.GetValue(sender, Nothing)
 
-                  If Not IsNothing(val) Then
+                  If Not IsNothing(val) AndAlso (val.GetType.IsPrimitive OrElse TypeOf val Is Guid OrElse TypeOf val Is Date OrElse TypeOf val Is Decimal) Then
+                    xElement = New XElement(property_.Name, val)
+                  ElseIf Not IsNothing(val) Then
                     xElement = ToXElement(val, property_.Name, includeComplexProperties, errTmp)
                   End If
 
@@ -1773,9 +1776,9 @@ Public Module ExtendObjects
             Else
               If compareValues Then
                 If Not IsNothing(srcVal) Then
-                  doCopy = Not srcVal.Equals(propertyMap.SourceProperty.GetValue(target, Nothing))
+                  doCopy = Not srcVal.Equals(propertyMap.TargetProperty.GetValue(target, Nothing))
                 Else
-                  doCopy = Not IsNothing(propertyMap.SourceProperty.GetValue(target, Nothing))
+                  doCopy = Not IsNothing(propertyMap.TargetProperty.GetValue(target, Nothing))
                 End If
               Else
                 doCopy = True
@@ -1790,7 +1793,7 @@ Public Module ExtendObjects
         Catch ex As Exception
           If IsNothing(propertyMap.SourceProperty) Then
             errList.Append(propertyMap.TargetProperty.Name & " (" & i & ") not copied: " & ex.ToMessagesString(True, vbNewLine) & vbNewLine)
-          ElseIf IsNothing(propertyMap.TargetProperty) Then
+          Else
             errList.Append(propertyMap.SourceProperty.Name & " (" & i & ") not copied: " & ex.ToMessagesString(True, vbNewLine) & vbNewLine)
           End If
         End Try
@@ -1844,7 +1847,7 @@ Public Module ExtendObjects
         Try
           If fields.IsEmpty OrElse fields.Any(Function(m) m.Equals(propertyMap.TargetProperty.Name, StringComparison.OrdinalIgnoreCase)) Then
             Dim src As Object = propertyMap.SourceProperty.GetValue(source, Nothing)
-            Dim dst As Object = propertyMap.SourceProperty.GetValue(compare, Nothing)
+            Dim dst As Object = propertyMap.TargetProperty.GetValue(compare, Nothing)
 
             Try
               Select Case propertyMap.SourceProperty.PropertyType
@@ -1866,7 +1869,7 @@ Public Module ExtendObjects
                      propertyMap.SourceProperty.PropertyType.Name.StartsWith("ICollection") Then
                     'Do not add compare item here!
                   Else
-                    If CType(src, String) <> CType(dst, String) Then
+                    If If(TypeOf src Is IConvertible OrElse TypeOf dst Is IConvertible, CType(src, String) <> CType(dst, String), Not Object.Equals(src, dst)) Then
                       valueChanges.Add(New CompareValueItem(propertyMap.SourceProperty.Name, src, dst))
                     Else
                       'Do not add compare item here!
@@ -1923,7 +1926,7 @@ Public Module ExtendObjects
 
     Try
       If IsNothing(except) Then except = New List(Of String)
-      If Not except.Contains("*") AndAlso except.Any(Function(m) Trim(m).Length > 0) Then
+      If Not except.Contains("*") Then
         Dim properties As IList(Of PropertyInfo)
         properties = GetProperties(source.GetType)
         For i As Integer = 0 To properties.Count2 - 1
@@ -1931,12 +1934,12 @@ Public Module ExtendObjects
           Try
             If Not except.Any(Function(m) m.Equals(property_.Name, StringComparison.OrdinalIgnoreCase)) Then
               If property_.CanWrite AndAlso (property_.PropertyType.IsPublic OrElse includePrivates) Then
-                cntCleared += 1
                 property_.SetValue(source, Nothing, Nothing)
+                cntCleared += 1
               End If
             End If
           Catch ex As Exception
-            If IsNothing(property_) Then
+            If Not IsNothing(property_) Then
               errList.Append(property_.Name & " (" & i & ") not cleared: " & ex.ToMessagesString(True, vbNewLine) & vbNewLine)
             End If
           End Try
