@@ -8,7 +8,12 @@ Public Module ExtendStreams
         Try
             If sender.Position > 0 Then sender.Position = 0
             ReDim returnValue(sender.Length - 1)
-            sender.Read(returnValue, 0, sender.Length)
+            Dim offset As Integer = 0
+            Do While offset < returnValue.Length
+                Dim n As Integer = sender.Read(returnValue, offset, returnValue.Length - offset)
+                If n <= 0 Then Exit Do
+                offset += n
+            Loop
         Catch ex As Exception
             returnValue = Nothing
         End Try
@@ -21,7 +26,7 @@ Public Module ExtendStreams
     <Runtime.CompilerServices.Extension()>
     <Obsolete("Use CryptDesToByte() instead!")>
     Public Function ToByteCryptoDES(sender As IO.Stream, key As String, iv As String, ByRef returnMsg As String) As Byte()
-        Return CryptDesToByte(sender, key, iv, returnMsg)
+        Return CryptDesToByte(sender, key, iv, returnMsg:=returnMsg)
     End Function
 
     ''' <summary>Steraminhalt anhand eines Codepage zurückgeben</summary>
@@ -85,9 +90,10 @@ Public Module ExtendStreams
             If sender.Position > 0 Then sender.Position = 0
             Dim Daten(sender.Length - 1) As Byte
             sender.Read(Daten, 0, sender.Length)
-            Dim MyFile As New IO.FileStream(f.FullName, IO.FileMode.CreateNew, IO.FileAccess.Write)
-            MyFile.Write(Daten, 0, Daten.Length)
-            MyFile.Close()
+            Using MyFile As New IO.FileStream(f.FullName, IO.FileMode.CreateNew, IO.FileAccess.Write)
+                MyFile.Write(Daten, 0, Daten.Length)
+                MyFile.Close()
+            End Using
             Daten = Nothing
             f = New IO.FileInfo(filename)
         Catch ex As Exception
@@ -144,7 +150,7 @@ Public Module ExtendStreams
                                            Optional encoding As String = "UTF8",
                                            Optional override As Boolean = False,
                                            Optional ByRef returnMsg As String = "") As IO.FileInfo
-        Return ExtendBytes.SaveAsFile(CryptDesToByte(sender, desKey, desIV, encoding, returnMsg), filename, override, "")
+        Return ExtendBytes.SaveAsFile(CryptDesToByte(sender, desKey, desIV, encoding, returnMsg), filename, override, returnMsg)
     End Function
 #End Region
 
@@ -199,7 +205,7 @@ Public Module ExtendStreams
                                           Optional ByRef returnMsg As String = "") As IO.FileInfo
         Dim returnBytes As Byte() = DecryptDesToByte(sender, desKey, desIV, encoding, returnMsg)
         If IsNothing(returnBytes) = False Then
-            Return ExtendBytes.SaveAsFile(returnBytes, filename, override, "")
+            Return ExtendBytes.SaveAsFile(returnBytes, filename, override, returnMsg)
         End If
         Return Nothing
     End Function
