@@ -421,6 +421,10 @@ Public Module ExtendStrings
             sw.Write(sender)
         End Using
 
+        If Err.Number <> 0 Then
+            Return Nothing
+        End If
+
         Return New FileInfo(f.FullName)
     End Function
 
@@ -657,7 +661,7 @@ Public Module ExtendStrings
             End If
 
         Catch ex As Exception
-            retValue = New DirectoryInfo("")
+            retValue = Nothing
 
         End Try
 
@@ -682,7 +686,7 @@ Public Module ExtendStrings
             End If
 
         Catch ex As Exception
-            retValue = New FileInfo("")
+            retValue = Nothing
 
         End Try
 
@@ -841,7 +845,7 @@ Public Module ExtendStrings
     <Extension()>
     Public Function ToColor(ByVal colorSplitOrName As String, Optional ByVal splitValue As String = "/", Optional ByVal defaultColor As Color = Nothing) As Color
         Try
-            If IsNothing(defaultColor) Then
+            If defaultColor.IsEmpty Then
                 defaultColor = Color.Black
             End If
 
@@ -1206,8 +1210,8 @@ Public Module ExtendStrings
 
                                 Try
                                     ' header names not found! e.g. 1 line csv => create own column-names '
-                                    If IsNothing(headerNames) Then
-                                        columnName = .Columns(columnNr).ColumnName
+                                    If headerNames.Count = 0 Then
+                                        columnName = If(columnNr <= .Columns.Count, .Columns(columnNr - 1).ColumnName, "")
                                     Else
                                         columnName = Trim(Replace(Replace(Replace(headerNames(columnNr.ToString), "'", ""), """", ""), "-", "_"))
                                     End If
@@ -1322,7 +1326,7 @@ Public Module ExtendStrings
             Return sb.ToString
 
         Catch ex As Exception
-            Return ex.Message
+            Return String.Empty
 
         Finally
             If Not IsNothing(sb) Then
@@ -2200,6 +2204,11 @@ Public Module ExtendStrings
             breakCharacter = vbCrLf
         End If
 
+        ' html-encode the text before any tags are inserted '
+        If htmlEncoded Then
+            sender = ExtendStrings.HtmlEncode(sender)
+        End If
+
         ' replace bulletlist-entries to HTML-Listentries '
         If replaceBulletLists Then
             Dim sb As New StringBuilder
@@ -2235,11 +2244,7 @@ Public Module ExtendStrings
             sender = sender.Replace(vbTab, vbTab & "&nbsp;&nbsp;&nbsp;&nbsp;")
         End If
 
-        If htmlEncoded Then
-            Return ExtendStrings.HtmlEncode(sender)
-        Else
-            Return sender
-        End If
+        Return sender
     End Function
 
 
@@ -2520,7 +2525,7 @@ Public Module ExtendStrings
         Dim value As String = sender
 
         If value.Contains(separator) Or value.Contains("""") Then
-            value = """" & value & """"
+            value = """" & value.Replace("""", """""") & """"
         End If
 
         If value.Contains(vbCrLf) Then
@@ -2664,7 +2669,8 @@ Public Module ExtendStrings
     Public Function HandlePrefix(ByVal sender As String, ByVal prefixData As String, Optional ByVal addIfAlreadyExists As Boolean = False) As String
         If Len(prefixData) > 0 Then
             If prefixData.StartsWith("<!empty>") Then
-                If Len(sender) > 0 Then
+                prefixData = prefixData.Substring(Len("<!empty>"))
+                If Len(sender) = 0 Then
                     If addIfAlreadyExists Or Not sender.StartsWith(prefixData) Then
                         Return prefixData & sender
                     Else
@@ -2674,7 +2680,8 @@ Public Module ExtendStrings
                     Return sender
                 End If
             ElseIf prefixData.StartsWith("<empty>") Then
-                If Len(sender) = 0 Then
+                prefixData = prefixData.Substring(Len("<empty>"))
+                If Len(sender) > 0 Then
                     If addIfAlreadyExists Or Not sender.StartsWith(prefixData) Then
                         Return prefixData & sender
                     Else
