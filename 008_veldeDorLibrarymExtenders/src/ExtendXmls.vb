@@ -48,7 +48,7 @@ Public Module ExtendXmls
                     ' Format pads the counter to at least three digits: 7 gives "007", 42
                     ' gives "042", 1234 stays "1234". Only tab characters are swapped for
                     ' tabChars, so indentChars other than a tab pass through unchanged.
-                    sbh.Append("<samp>" & Format(lns, "00#") & " " & ln.Replace(vbTab, tabChars) & "</samp><br />")
+                    sbh.Append("<samp>" & Format(lns, "00#") & " " & System.Net.WebUtility.HtmlEncode(ln).Replace(vbTab, tabChars) & "</samp><br />")
                 Next
 
                 '</code>
@@ -59,10 +59,8 @@ Public Module ExtendXmls
             End If
 
         Catch ex As Exception
-            ' Any failure, including one from codePage.ToEncoding, comes back as the exception
-            ' text in place of the XML. Callers cannot tell an error from output by the return
-            ' type.
-            rslt = ex.Message
+            ' Any failure, including one from codePage.ToEncoding, is passed on to the caller.
+            Throw
         Finally
             ' sbh is only created on the HTML path, so it may still be Nothing here.
             If Not IsNothing(sbh) Then
@@ -120,7 +118,7 @@ Public Module ExtendXmls
 
                 For Each ln As String In Split(sb.ToString(), vbCrLf, , CompareMethod.Text)
                     lns = lns + 1
-                    sbh.Append("<samp>" & Format(lns, "00#") & " " & ln.Replace(vbTab, tabChars) & "</samp><br />")
+                    sbh.Append("<samp>" & Format(lns, "00#") & " " & System.Net.WebUtility.HtmlEncode(ln).Replace(vbTab, tabChars) & "</samp><br />")
                 Next
 
                 '</code>
@@ -131,7 +129,7 @@ Public Module ExtendXmls
             End If
 
         Catch ex As Exception
-            rslt = ex.Message
+            Throw
         Finally
             If Not IsNothing(sbh) Then
                 sbh.Clear()
@@ -185,21 +183,33 @@ Public Module ExtendXmls
     <Extension>
     Public Function GetAttributeValue(sender As XElement, attributeName As String, defaultValue As Short) As Short
 
-        Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Try
+            Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetAttributeValue(sender As XElement, attributeName As String, defaultValue As Integer) As Integer
 
-        Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Try
+            Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetAttributeValue(sender As XElement, attributeName As String, defaultValue As Single) As Single
 
-        Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Try
+            Return GetAttributeValue(sender, attributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
@@ -263,21 +273,33 @@ Public Module ExtendXmls
     <Extension>
     Public Function GetElementValue(sender As XElement, ElementName As String, defaultValue As Short) As Short
 
-        Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Try
+            Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetElementValue(sender As XElement, ElementName As String, defaultValue As Integer) As Integer
 
-        Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Try
+            Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetElementValue(sender As XElement, ElementName As String, defaultValue As Single) As Single
 
-        Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Try
+            Return GetElementValue(sender, ElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
@@ -341,21 +363,33 @@ Public Module ExtendXmls
     <Extension>
     Public Function GetElementOrAttributeValue(sender As XElement, ElementOrAttributeName As String, defaultValue As Short) As Short
 
-        Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Try
+            Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetElementOrAttributeValue(sender As XElement, ElementOrAttributeName As String, defaultValue As Integer) As Integer
 
-        Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Try
+            Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetElementOrAttributeValue(sender As XElement, ElementOrAttributeName As String, defaultValue As Single) As Single
 
-        Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Try
+            Return GetElementOrAttributeValue(sender, ElementOrAttributeName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
@@ -448,21 +482,33 @@ Public Module ExtendXmls
     <Extension>
     Public Function GetAttributeOrElementValue(sender As XElement, AttributeOrElementName As String, defaultValue As Short) As Short
 
-        Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Try
+            Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetAttributeOrElementValue(sender As XElement, AttributeOrElementName As String, defaultValue As Integer) As Integer
 
-        Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Try
+            Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
     <Extension>
     Public Function GetAttributeOrElementValue(sender As XElement, AttributeOrElementName As String, defaultValue As Single) As Single
 
-        Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Try
+            Return GetAttributeOrElementValue(sender, AttributeOrElementName, CObj(defaultValue))
+        Catch ex As InvalidCastException
+            Return defaultValue
+        End Try
 
     End Function
 
