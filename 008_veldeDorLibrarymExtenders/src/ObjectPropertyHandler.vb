@@ -27,7 +27,7 @@ Public Module ObjectPropertyHandler
                 ' Indexed properties such as Item are skipped, so the call falls through to
                 ' GetType(Object).
                 If pInfo.GetIndexParameters().Length = 0 Then
-                    Return pInfo.DeclaringType
+                    Return pInfo.PropertyType
                 End If
             Catch ex As Exception
                 Return ex.GetType()
@@ -203,11 +203,8 @@ Public Module ObjectPropertyHandler
                     Return pInfo.GetValue(sender)
                 End If
             Catch ex As Exception
-                ' A getter that throws makes this return the error text, such as "Customer.Total:
-                ' message", instead of defaultValue. The String overload passes that text on
-                ' unchanged, and the numeric, date and Boolean overloads fall back to their
-                ' default because the text does not parse.
-                Return $"{sender.GetType().Name}.{propertyName}: {ex.Message}"
+                ' A getter that throws makes this return defaultValue.
+                Return defaultValue
             End Try
         End If
 
@@ -273,7 +270,7 @@ Public Module ObjectPropertyHandler
                 ElseIf item.PropertyType.IsArray Then
                     Dim v As Array = item.GetValue(sender)
                     For Each nV In v
-                        Console.WriteLine(nV.ToString())
+                        tmpArray.Add(nV)
                     Next
                 ElseIf item.PropertyType Is GetType(IEnumerable) Then
                     Dim v As IEnumerable = item.GetValue(sender)
@@ -285,9 +282,10 @@ Public Module ObjectPropertyHandler
                 End If
             Next
         Catch ex As Exception
-            ' Any failure, including a Nothing sender, is swallowed here. Items gathered before
-            ' the failure are still returned.
+            ' Any failure, including a Nothing sender, is caught here, and defaultList, or an
+            ' empty list when none is given, is returned.
             Console.Write("Exception @ GetPropertyList: " & ex.Message)
+            Return If(defaultList, New List(Of Object)())
         End Try
 
         Try
@@ -430,12 +428,12 @@ Public Module ObjectPropertyHandler
                 ElseIf IsNothing(value) AndAlso pInfo.PropertyType Is GetType(Guid) Then ' Fall back for setting a guid to empty for a nothing value
                     pInfo.SetValue(sender, Guid.Empty)
                 Else
-                    ' A Boolean value going into a non-Boolean property is first tried as a
-                    ' Boolean. Otherwise it is stored as Int16, where CShort(True) is -1, so it is
+                    ' A Boolean value going into a non-Boolean property is kept as a Boolean when
+                    ' the property accepts one. Otherwise it is stored as Int16, where CShort(True) is -1, so it is
                     ' mapped to 1: True becomes 1 and False stays 0.
                     If Not IsNothing(value) AndAlso value.GetType() Is GetType(Boolean) AndAlso Not pInfo.PropertyType Is GetType(Boolean) Then
                         Dim tmpBoolean As Boolean = False
-                        If ExtendObjects.TryToBoolean(value, tmpBoolean) Then
+                        If ExtendObjects.TryToBoolean(value, tmpBoolean) AndAlso pInfo.PropertyType.IsAssignableFrom(GetType(Boolean)) Then
                             pInfo.SetValue(sender, tmpBoolean)
                         Else
                             Try
@@ -458,9 +456,10 @@ Public Module ObjectPropertyHandler
                                 If tmpInt16 = -1 Then
                                     tmpInt16 = 1 ' Just a trick. 
                                 End If
-                                pInfo.SetValue(sender, tmpInt16)
+                                pInfo.SetValue(sender, tmpInt16 <> 0)
                             Catch ex As Exception
                                 Console.Write(ex.Message)
+                                Throw
                             End Try
                         End If
                     ElseIf Not IsNothing(value) AndAlso value.GetType() Is GetType(String) AndAlso CStr(value).StartsWith("data:", StringComparison.OrdinalIgnoreCase) AndAlso Not IsNothing(pInfo.PropertyType.BaseType) AndAlso pInfo.PropertyType.BaseType Is GetType(Array) Then
