@@ -114,6 +114,10 @@ Public Class UcAccountManager
     UcAccountManager_Resize(sender, e)
   End Sub
 
+  Private Sub UcAccountManager_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+    RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+  End Sub
+
   Private Sub AppCore_LanguageChanged(newLanguageId As Short)
     SetLabelTextsAsync()
   End Sub

@@ -81,6 +81,10 @@ Public Class UcConfiguration
         ShowSelectedTab()
     End Sub
 
+    Private Sub UcConfiguration_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         SetLabelTextsAsync()
     End Sub

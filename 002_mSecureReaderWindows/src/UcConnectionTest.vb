@@ -38,6 +38,10 @@ Public Class UcConnectionTest
         TestConnectionAsync()
     End Sub
 
+    Private Sub UcConnectionTest_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         SetLabelTextsAsync()
     End Sub

@@ -36,6 +36,10 @@ Partial Public Class UcContent
         LoadContentAsync()
     End Sub
 
+    Private Sub UcContent_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If AppCore.IsInDesignMode Then Exit Sub
         LoadContentAsync()

@@ -44,6 +44,10 @@ Public Class UcDeviceManager
         Me.IsLoading = False
     End Sub
 
+    Private Sub UcDeviceManager_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     ''' <summary>
     ''' Every license load reloads the list on a worker thread, whatever the result. The result and
     ''' message are not used here.

@@ -472,6 +472,7 @@ Public Class UcDocument : Inherits _BaseControl
 
    Private Sub UcDocument_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
       If AppCore.IsInDesignMode Then Return
+      RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
       SaveLayout()
       Dim TotalSeconds As Double = 0
       Try

@@ -35,6 +35,10 @@ Partial Public Class UcDocumentInformations
         SetLabelTexts()
     End Sub
 
+    Private Sub UcDocumentInformations_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If AppCore.IsInDesignMode Then Exit Sub
         Dim th As New Threading.Thread(Sub()

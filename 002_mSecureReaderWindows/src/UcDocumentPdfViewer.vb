@@ -162,6 +162,10 @@ Partial Public Class UcDocumentPdfViewer
 
     End Sub
 
+    Private Sub UcDocumentPdfViewer_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
 #Region "Language Changed"
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
 

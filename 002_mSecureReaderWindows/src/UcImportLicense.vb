@@ -34,6 +34,10 @@ Partial Public Class UcImportLicense
         SetLabelTexts()
     End Sub
 
+    Private Sub UcImportLicense_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If AppCore.IsInDesignMode Then Exit Sub
         Dim th As New Threading.Thread(Sub() SetLabelTexts()) With {.Name = "SetLabelTexts()"}

@@ -964,6 +964,7 @@ Public Class UcLabelsEditor
 
     Private Sub UcLabelsEditor_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         On Error Resume Next
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
         Datas.Instances(SwitchName).AddOrUpdateLabelItemEnabled = False
     End Sub
 

@@ -29,6 +29,10 @@ Partial Public Class UcLanguageConfig
         th.Start()
     End Sub
 
+    Private Sub UcLanguageConfig_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If AppCore.IsInDesignMode Then Exit Sub
         Dim th As New Threading.Thread(Sub() SetLabelTexts()) With {.Name = "SetLabelTexts()"}

@@ -66,6 +66,10 @@ Public Class UcLicenseManager
         IsLoading = False
     End Sub
 
+    Private Sub UcLicenseManager_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         ' Relabeling runs on a new thread, so this handler returns before the texts change.
         SetLabelTextsAsync()

@@ -113,6 +113,10 @@ Public Class UcLogIn
         SetLabelTextsAsync()
         HandlePanelsAsync()
     End Sub
+
+    Private Sub UcLogIn_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
     Private Sub _LicenseLockChanged(ByVal locked As Boolean)
         ' Only a lock shows the message. Unlocking leaves the last text in lblInfo until it is
         ' cleared elsewhere.

@@ -45,6 +45,10 @@ Public Class UcOfflineHandler
         AddHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
         SetLabelTexts()
     End Sub
+
+    Private Sub UcOfflineHandler_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         ' This runs SetLabelTexts on a new thread, while Load runs it on the UI thread, so every
         ' control update in there goes through the Set* helpers.

@@ -27,6 +27,10 @@ Public Class UcOptionsConfig
         RaiseEvent IsReady()
     End Sub
 
+    Private Sub UcOptionsConfig_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         SetLabelTextsAsync()
     End Sub

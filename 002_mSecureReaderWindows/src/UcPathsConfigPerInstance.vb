@@ -111,6 +111,10 @@ Public Class UcPathsConfigPerInstance
 
     End Sub
 
+    Private Sub UcPathsConfigPerInstance_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         SetLabelTextsAsync()
 

@@ -69,6 +69,10 @@ Partial Public Class UcPortfolio
         RaiseEvent IsReady()
     End Sub
 
+    Private Sub UcPortfolio_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If AppCore.IsInDesignMode Then Exit Sub
         Dim th As New Threading.Thread(Sub() SetLabelTexts()) With {.Name = "SetLabelTexts()"}

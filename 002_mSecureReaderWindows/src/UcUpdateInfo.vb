@@ -37,6 +37,10 @@ Public Class UcUpdateInfo
         AddHandler LanguageChanged, AddressOf AppCore_LanguageChanged
         SetLabelTextsAsync()
     End Sub
+
+    Private Sub UcUpdateInfo_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
     Private Sub AppCore_LanguageChanged(ByVal newLanguageId As Short)
         SetLabelTextsAsync()
     End Sub

@@ -262,6 +262,10 @@ Public Class ucDocumentPdfViewerPdfium
         End If
     End Sub
 
+    Private Sub ucDocumentPdfViewerPdfium_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(newLanguageId As Short)
         If Not AppCore.IsInDesignMode Then
             SetLabelTextsAsync()

@@ -158,6 +158,10 @@ Public Class ucDocumentPdfViewerSyncfusion
         If Not IsNothing(_PdfDocument) Then LoadDocument()
     End Sub
 
+    Private Sub ucDocumentPdfViewerSyncfusion_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        RemoveHandler mSecureReaderDataAccess.AppCore.LanguageChanged, AddressOf AppCore_LanguageChanged
+    End Sub
+
     Private Sub AppCore_LanguageChanged(ByVal newLanguageId As Short)
         If mSecureReaderDataAccess.AppCore.IsInDesignMode() Then Exit Sub
 
