@@ -68,6 +68,11 @@ Public Class AppSettingsTests
         veldeDor.Library.mAppSettings.AppSettings.Reset()
         Assert.Equal("geheim", veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Password", "", "pw"))
         Assert.Equal("localhost", veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Host"))
+
+        ' Another profile is saved with its own values.
+        veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Host", "", , , , False, "Other") = "otherhost"
+        Assert.True(veldeDor.Library.mAppSettings.AppSettings.SaveSettingsForm(Nothing, False, "Other", msg), msg)
+        Assert.Contains("otherhost", File.ReadAllText(veldeDor.Library.mAppSettings.AppSettings.SettingsFile("Other").FullName))
     End Sub
 End Class
 

@@ -160,6 +160,12 @@ Public Class DocumentImportTests
         Assert.True(d.ImportSrd(good, True, False, p.ID, msg), msg)
         Assert.True(p.HasSrdFileLocal)
         Assert.Equal(File.ReadAllBytes(good.FullName), File.ReadAllBytes(p.SrdFilenameLocal))
+
+        ' A central copy that fails fails the import, although the local copy works.
+        d.PathDocumentsCentral = Path.Combine(dir, "central")
+        File.WriteAllText(Path.GetDirectoryName(p.SrdFilenameCentral), "a file where the product's folder goes")
+        Assert.False(d.ImportSrd(good, True, True, p.ID, msg))
+        Assert.Contains("nicht kopiert", msg)
     End Sub
 End Class
 

@@ -25,6 +25,8 @@ Public Class ProgramTests
             Assert.True(TestEnv.Pump(Function() form.IsReady AndAlso form.MainMenuStrip.Items.Count >= 4 AndAlso split.Panel1.Controls.Count > 0, 30))
             Assert.Equal({"Datei", "Verwaltung", "Konfiguration", "Infos"}, form.MainMenuStrip.Items.Cast(Of ToolStripItem).Take(4).Select(Function(i) i.Text).ToArray())
             Assert.IsType(Of UcPortfolio)(split.Panel1.Controls.Cast(Of Control).Single())
+            ' the help entry's text is registered under its own label key, for the labels editor
+            Assert.True(TestEnv.Pump(Function() ControlsHandler.GetControls("").Any(Function(c) c.LabelKey = "mSecureReader.TopMenu.Info.Help.Text")))
 
             form.Size = New Drawing.Size(901, 602)
             split.SplitterDistance = 333
