@@ -1,6 +1,6 @@
 Imports mSecureReaderDataAccess
 
-''' <summary>Job 6: registering an account whose e-mail is already taken is refused by the stand-in.</summary>
+''' <summary>Registering an account whose e-mail is already taken is refused by the stand-in.</summary>
 <Collection("AppCore")>
 Public Class AccountTests
     <Fact>

@@ -1,7 +1,7 @@
 Imports mSecureReaderDataAccess
 Imports mSecureReaderDataAccess.srBenutzerkonto
 
-''' <summary>Job 7: the device ids the device manager lists come from the stand-in.</summary>
+''' <summary>The device ids the device manager lists come from the stand-in.</summary>
 <Collection("AppCore")>
 Public Class DeviceTests
     <Fact>

@@ -10,7 +10,7 @@ Imports Telerik.WinControls.UI
 Imports veldeDor.Library.mExtenders
 Imports System.Collections.Immutable
 
-''' <summary>Job 12: open a document behind the licence (test products and .V2.srd, see DocumentsFixture).</summary>
+''' <summary>Open a document behind the licence (test products and .V2.srd, see DocumentsFixture).</summary>
 <Collection("Documents")>
 Public Class DocumentOpenTests
 
@@ -133,7 +133,7 @@ Public Class DocumentOpenTests
     End Sub
 End Class
 
-''' <summary>Job 13: import a .V2.srd into the local documents.</summary>
+''' <summary>Import a .V2.srd into the local documents.</summary>
 <Collection("Documents")>
 Public Class DocumentImportTests
     <Fact>
@@ -169,7 +169,7 @@ Public Class DocumentImportTests
     End Sub
 End Class
 
-''' <summary>Jobs 10 and 11: the portfolio tree and the search over the licence objects.</summary>
+''' <summary>The portfolio tree and the search over the licence objects.</summary>
 <Collection("Documents")>
 Public Class PortfolioTests
     Private Shared Function Setup(sw As String) As DatasInstance

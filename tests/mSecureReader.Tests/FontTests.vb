@@ -3,7 +3,7 @@ Imports mSecureReaderDataAccess
 Imports veldeDor.Library.mAppSettings
 Imports veldeDor.Library.mExtenders
 
-''' <summary>Job 16: the font chosen in Konfiguration > Schriftart goes to Font.cfg and AppCore.LoadFont reads it back.</summary>
+''' <summary>The font chosen in Konfiguration > Schriftart goes to Font.cfg and AppCore.LoadFont reads it back.</summary>
 Public Class FontTests
     <Fact>
     Public Sub FontIsSavedOnlyWhenReadyAndLoadedBack()

@@ -1,7 +1,7 @@
 Imports mSecureReaderDataAccess
 Imports Telerik.WinControls.UI
 
-''' <summary>Job 19: a grid's column widths saved by App.SaveGridLayout come back with App.LoadGridLayout.</summary>
+''' <summary>A grid's column widths saved by App.SaveGridLayout come back with App.LoadGridLayout.</summary>
 Public Class GridLayoutTests
     <Fact>
     Public Sub ColumnWidthRoundTrip()

@@ -3,7 +3,7 @@ Imports mSecureReaderDataAccess
 Imports mSecureReaderDataAccess.DataClasses
 Imports mSecureReader_Windows
 
-''' <summary>Jobs 15/1: the UI language back to German relabels from the German texts, not from the French placeholders.</summary>
+''' <summary>The UI language back to German relabels from the German texts, not from the French placeholders; a relabelled option the administrator locked stays locked.</summary>
 Public Class LanguageSwitchTests
     <Fact>
     Public Sub BackToGermanRelabelsFromTheGermanText()

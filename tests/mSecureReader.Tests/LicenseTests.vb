@@ -1,6 +1,6 @@
 Imports mSecureReaderDataAccess
 
-''' <summary>Job 9: a licence number is refused while no user is logged in, and the licence service stand-in refuses it for a logged-in one.</summary>
+''' <summary>A licence number is refused while no user is logged in, and the licence service stand-in refuses it for a logged-in one.</summary>
 <Collection("AppCore")>
 Public Class LicenseTests
     <Fact>

@@ -1,7 +1,7 @@
 Imports mSecureReaderDataAccess
 Imports mSecureReaderDataAccess.srBenutzerkonto
 
-''' <summary>Job 5: log-in against the stand-in server (127.0.0.1:8731), set up like the program (AppCore.Init with the shipped cfg/Instances.cfg).</summary>
+''' <summary>Log-in against the stand-in server (127.0.0.1:8731), set up like the program (AppCore.Init with the shipped cfg/Instances.cfg).</summary>
 <Collection("AppCore")>
 Public Class LogInTests
     <Fact>

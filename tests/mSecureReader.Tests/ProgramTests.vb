@@ -16,7 +16,7 @@ Public Class ProgramTests
         AppSettings.Switchname = "Default"
         mSecureReaderDataAccess.AppCore.Init()
         Dim layouts As String = user.Replace("\", "/") & "Window/config/layouts/"
-        ' the update check at Load is a synchronous call on the UI thread that at times never returns from the stand-in (see report)
+        ' the update check at Load is a synchronous call on the UI thread that at times never returns from the stand-in
         mSecureReaderDataAccess.AppCore.AppUpdateMessages = False
         Dim form As New FormMainDPI()
         Try
