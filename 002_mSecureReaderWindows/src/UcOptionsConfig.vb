@@ -36,10 +36,7 @@ Public Class UcOptionsConfig
     End Sub
 
     Private Sub SetLabelTextsAsync()
-        Dim Thread = New Threading.Thread(Sub()
-                                              Me.BeginInvoke(New Action(AddressOf SetLabelTexts))
-                                          End Sub) With {.Name = "SetLabelTexts()"}
-        Thread.Start()
+        Me.BeginInvoke(New Action(AddressOf SetLabelTexts))
     End Sub
 
     Private Sub SetLabelTexts()

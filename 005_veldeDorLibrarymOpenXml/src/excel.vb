@@ -359,19 +359,8 @@ Public Module Excel
         For Each rpi In rowProperties.Where(Function(pi) pi.CanRead)
           Dim cell As Cell = New Cell
 
-          Select Case rpi.PropertyType
-            Case GetType(Short),
-                 GetType(Integer),
-                 GetType(Long)
-              cell.DataType = CellValues.String
-            Case GetType(DateTime)
-              cell.DataType = CellValues.String
-            Case GetType(Boolean)
-              cell.DataType = CellValues.String
-            Case Else
-              cell.DataType = CellValues.String
-          End Select
-
+          ' A header cell holds the property's name, so it is text whatever the property's type.
+          cell.DataType = CellValues.String
           cell.CellValue = New CellValue(rpi.Name)
 
           headerRow.AppendChild(Of Cell)(cell)
