@@ -48,7 +48,7 @@ Public Module ControlDelegates
 
     Private Delegate Sub SetLabelBorderDelegate(l As Label, style As BorderStyle)
     Private Delegate Sub SetLabelColorsDelegate(l As Label, foreColor As Color, backColor As Color)
-    Private Delegate Sub SetLabelDelegate(l As Label, text As String, font As Font, foreColor As Color, enabled As Boolean, visible As Boolean, toolTip As ToolTip)
+    Private Delegate Sub SetLabelDelegate(l As Label, text As String, font As Font, foreColor As Color, enabled As Boolean, visible As Boolean, toolTip As ToolTip, toolTipCaption As String)
 
     Private Delegate Sub SetTextBoxDelegate(l As TextBox, text As String, visible As Boolean, enabled As Boolean, append As Boolean, scrollToEnd As Boolean, selectAll As Boolean)
     Private Delegate Sub SetRichTextBoxDelegate(l As RichTextBox, text As String, append As Boolean, scrollToEnd As Boolean)
@@ -457,7 +457,7 @@ Public Module ControlDelegates
     Public Sub SetLabel(l As Label, text As String, Optional font As Font = Nothing, Optional foreColor As Color = Nothing, Optional enabled As Boolean = True, Optional visible As Boolean = True, Optional toolTip As ToolTip = Nothing, Optional toolTipCaption As String = "")
         On Error Resume Next
         If l.InvokeRequired Then
-            l.Invoke(New MethodInvoker(Sub() SetLabel(l, text, font, foreColor, enabled, visible, toolTip, toolTipCaption)))
+            l.Invoke(New SetLabelDelegate(AddressOf SetLabel), l, text, font, foreColor, enabled, visible, toolTip, toolTipCaption)
         Else
             If Not IsNothing(text) Then
                 l.Text = text
