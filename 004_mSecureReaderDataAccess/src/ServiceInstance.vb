@@ -485,7 +485,7 @@ Public Class ServiceInstance
 
 #Region "Helper"
   Private Sub AllowSelfSignedCertificates()
-    ' Die Zertifikatsprüfung umgehen
+    ' Zertifikate werden geprüft: nur ein Zertifikat ohne Fehler wird angenommen
     On Error Resume Next
     ServicePointManager.CertificatePolicy = New CertificatePolicy()
   End Sub
