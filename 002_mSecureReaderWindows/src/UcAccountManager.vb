@@ -287,7 +287,7 @@ Public Class UcAccountManager
   End Sub
 
   Private Sub SetInfos()
-    Dim fieldsOk As Boolean = False
+    Dim fieldsOk As Boolean = True
 
     Dim replacements As New List(Of KeyValuePair(Of String, String))
     ' Mode is read here and again in HandleSubmitButtons. Both reads must agree, or the wrong
@@ -372,17 +372,17 @@ Public Class UcAccountManager
 
     If String.IsNullOrEmpty(tPassword.Text) Then
       SetLabelControl(lblPasswordInfo, "mSecureReader.UcAccountManager.lblPasswordInfo.Text.missing", "Bitte geben Sie Ihr Passwort ein.", -1, SwitchName, lblPasswordInfo.Visible, lblPasswordInfo.Enabled, Nothing, Nothing, "")
-      fieldsOk = True
+      fieldsOk = False
     Else
       SetLabelControl(lblPasswordInfo, "<leer>", "", -1, SwitchName, lblPasswordInfo.Visible, lblPasswordInfo.Enabled, Nothing, Nothing, "")
     End If
 
     If String.IsNullOrEmpty(tPasswordConfirm.Text) Then
       SetLabelControl(lblPasswordConfirmInfo, "mSecureReader.UcAccountManager.lblPasswordConfirmInfo.Text.missing", "Bitte bestätigen Sie Ihr Passwort.", -1, SwitchName, lblPasswordConfirmInfo.Visible, lblPasswordConfirmInfo.Enabled, Nothing, Nothing, "")
-      fieldsOk = True
+      fieldsOk = False
     ElseIf Not String.Equals(tPassword.Text, tPasswordConfirm.Text) Then
       SetLabelControl(lblPasswordConfirmInfo, "mSecureReader.UcAccountManager.lblPasswordConfirmInfo.Text.wrong", "Die beiden Passwörter sind unterschiedlich.", -1, SwitchName, lblPasswordConfirmInfo.Visible, lblPasswordConfirmInfo.Enabled, Nothing, Nothing, "")
-      fieldsOk = True
+      fieldsOk = False
     Else
       SetLabelControl(lblPasswordConfirmInfo, "<leer>", -1, SwitchName, lblPasswordConfirmInfo.Visible, lblPasswordConfirmInfo.Enabled, Nothing, Nothing, "")
     End If
