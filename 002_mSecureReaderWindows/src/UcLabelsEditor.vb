@@ -155,7 +155,7 @@ Public Class UcLabelsEditor
 
         ' A negative index is shown as the first entry.
         If UntranslatedIndex < 0 Then UntranslatedIndex = 0
-        If UntranslatedIndex >= UntranslatedTotal Then UntranslatedTotal = -1
+        If UntranslatedIndex >= UntranslatedTotal Then UntranslatedIndex = UntranslatedTotal - 1
         ' Previous is enabled only after the first entry.
         ExtendersUi.SetButtonControl(bPreviousUntranslated, LanguageTools.CurrentLanguageId, SwitchName, , UntranslatedIndex > 0, bPreviousUntranslated.Image,, variables)
         ' Next is enabled while entries remain. With total 5 and index 4 it is disabled.
@@ -204,6 +204,7 @@ Public Class UcLabelsEditor
             ExtendersUi.SetButtonControl(bSave, "mSecureReader.UcLabelsEditor.bSave.Text", "speichern", , SwitchName,)
 
             ClearTreeView(treeNavigation)
+            PathNodePairs = Nothing
 
             Dim controlsList As List(Of ControlsHandler.ControlKeyPair) = ControlsHandler.GetControls(SwitchName).ToList()
             ' Pairs without a control are skipped. Nodes are added in TabIndex order, then by
@@ -215,7 +216,7 @@ Public Class UcLabelsEditor
             ExtendersUi.SetLabelControl(lblStatus, "mSecureReader.UcLabelsEditor.lblInfo.Text.ok", "", LanguageTools.CurrentLanguageId, SwitchName,,,,, "")
             ExtendersUi.SetLabelControl(lblInfo, "mSecureReader.UcLabelsEditor.lblInfo.Text.ok", "", LanguageTools.CurrentLanguageId, SwitchName, False, False)
 
-            SetSplitContainer(splitEditControlsPerLanguage, True, True)
+            SetSplitContainer(splitEditControlsPerLanguage, True, True, , True)
 
             Dim masterSplitpanel As Telerik.WinControls.UI.SplitPanel = Nothing
             Dim childLabel As Telerik.WinControls.UI.RadLabel = Nothing
@@ -710,7 +711,7 @@ Public Class UcLabelsEditor
 
         ' In ByControl mode, typing shows the text live on the selected control.
         If Mode = eMode.ByControl AndAlso Not IsNothing(_selectedControlPair) AndAlso Not IsNothing(_selectedControlPair.Ctrl) Then
-            SetControlText(_selectedControlPair.Ctrl, CType(sender, Telerik.WinControls.UI.RadTextBox).Text)
+            SetControlText(_selectedControlPair.Ctrl, e.NewValue)
         End If
     End Sub
 

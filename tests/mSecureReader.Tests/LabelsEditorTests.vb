@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports mSecureReaderDataAccess
 Imports mSecureReader_Windows
 
-''' <summary>Verwaltung > Sprachtexte (admin): a registered control picked in the tree fills one box per language; saving writes the texts to the server.</summary>
+''' <summary>Verwaltung > Sprachtexte (admin): a registered control picked in the tree fills one box per language; saving writes the texts to the server; refresh builds the tree again.</summary>
 Public Class LabelsEditorTests
     Private Shared Iterator Function AllNodes(nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         For Each n As TreeNode In nodes
@@ -46,6 +46,19 @@ Public Class LabelsEditorTests
             Dim msg As String = ""
             Dim saved = Services.Instances(switchName).wsStammdaten.GetLabelItems(french, key, msg)
             Assert.Equal(text, saved.Single().Wert)
+
+            ' the refresh button's load (on a thread of its own there) builds the tree again, with one editor box per language
+            Invoke(editor, "LoadControls")
+            Assert.Contains(AllNodes(tree.Nodes), Function(n) TypeOf n.Tag Is ControlsHandler.ControlKeyPair AndAlso CType(n.Tag, ControlsHandler.ControlKeyPair).LabelKey = key)
+            Assert.Single(editor.Controls.Find("tValue_" & french, True))
+
+            ' the untranslated texts' navigator after a recount left the index past the end (the last one was translated): it shows the last one of the total
+            Dim field As Func(Of String, Integer) = Function(name) CInt(GetType(UcLabelsEditor).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(editor))
+            Dim total As Integer = field("UntranslatedTotal")
+            SetField(editor, "UntranslatedIndex", total)
+            Invoke(editor, "SetLabelTextUntranslatedNavInfo")
+            Assert.Equal(total, field("UntranslatedTotal"))
+            Assert.Equal(total - 1, field("UntranslatedIndex"))
         Finally
             form.Dispose()
             Datas.Instances(switchName).RemoveDeviceId(Services.Instances(switchName).DeviceId(False))
