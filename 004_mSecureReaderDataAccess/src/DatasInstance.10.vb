@@ -357,10 +357,13 @@ Partial Public Class DatasInstance
             If labelsFile.LastWriteTime > Date.Now.AddDays(-90) Then
                 Dim errMsg As String = String.Empty
                 allLabels = labelsFile.ReadBinary(Of IEnumerable(Of LabelModelSimple))(errMsg)
-                ' Only labels with Status 1 are used.
-                allLabels = allLabels.Where(Function(m) m.Status = 1)
-                Me.FillLabels(allLabels)
-                Exit Sub
+                ' An unreadable file falls through to the next source. Only labels with Status 1
+                ' are used.
+                If Not IsNothing(allLabels) Then
+                    allLabels = allLabels.Where(Function(m) m.Status = 1)
+                    Me.FillLabels(allLabels)
+                    Exit Sub
+                End If
             End If
         End If
 
@@ -377,9 +380,11 @@ Partial Public Class DatasInstance
             If addedLabelsFileInfo.LastWriteTime > Date.Now.AddDays(-90) Then
                 Dim errMsg As String = String.Empty
                 allLabels = addedLabelsFileInfo.ReadBinary(Of IEnumerable(Of LabelModelSimple))(errMsg)
-                allLabels = allLabels.Where(Function(m) m.Status = 1)
-                Me.FillLabels(allLabels)
-                Exit Sub
+                If Not IsNothing(allLabels) Then
+                    allLabels = allLabels.Where(Function(m) m.Status = 1)
+                    Me.FillLabels(allLabels)
+                    Exit Sub
+                End If
             End If
         End If
 

@@ -22,6 +22,19 @@ Public Class LabelTextTests
         ' once translated the placeholder is replaced
         LabelTools.AddOrUpdate(key, 4, "Ouvrir", 1, "Reader")
         Assert.Equal("Ouvrir", LabelTools.Text(key, "Datei öffnen", 4, "Reader"))
+
+        ' an offline start whose labels cache cannot be read goes on to the next source
+        Dim cache As String = Path.Combine(datas.PathBaseData.Replace("\", "/"), "Base/Labels.bin")
+        Dim offline As String = Path.Combine(Paths.ApplicationPath().Replace("\", "/"), "OfflineOnly.cfg")
+        Directory.CreateDirectory(Path.GetDirectoryName(cache))
+        File.WriteAllBytes(cache, Enumerable.Repeat(CByte(7), 100).ToArray())
+        File.WriteAllText(offline, "")
+        Try
+            datas.InitializeLabelItems()
+        Finally
+            File.Delete(offline)
+            File.Delete(cache)
+        End Try
     End Sub
 End Class
 
