@@ -418,7 +418,7 @@ Public Module AppCore
                 End If
 
                 If Not IsNothing(dict) AndAlso dict.ContainsKey("Size") Then
-                    size = dict("Size").ToString
+                    size = Val(dict("Size").ToString)
                 End If
 
                 If Not IsNothing(dict) AndAlso dict.ContainsKey("Style") Then
@@ -543,7 +543,7 @@ Public Module AppCore
             Dim msg() As String = Nothing
 
 
-            If CBool(lines.Count) Then
+            If lines.Any(Function(l) Not l.StartsWith("#")) Then
                 For Each line As String In lines
                     ' Only lines starting with # are skipped; every other line, blank ones
                     ' included, becomes an instance. Fields are SwitchName;IsDefault;Title;Url, so

@@ -3,7 +3,7 @@ Imports mSecureReaderDataAccess
 
 Public Class InstancesTests
     <Fact>
-    Public Sub InstancesCfgGivesInstancesAndMissingFileEndsApplication()
+    Public Sub InstancesCfgGivesInstancesAndMissingOrEmptyFileEndsApplication()
         TestEnv.StartReader()
         Dim ended As String = Nothing
         Dim onEnd As AppCore.EndApplicationEventHandler = Sub(msg) ended = msg
@@ -30,6 +30,13 @@ Public Class InstancesTests
             AppSettings.Switchname = "Missing"
             AppCore.Init()
             Assert.Equal("InstancesMissing.cfg not found!" & vbNewLine & "Application will be closed...", ended)
+            Assert.Empty(AppCore.Instances)
+
+            ' a file with comment lines only holds no instance
+            File.WriteAllText(user & "cfg/InstancesComments.cfg", "# SwitchName;IsDefault;Title;Url" & vbCrLf & "# Alpha;1;Alpha Titel;http://127.0.0.1:8731/")
+            AppSettings.Switchname = "Comments"
+            AppCore.Init()
+            Assert.Equal("InstancesComments.cfg found but it's empty!" & vbNewLine & "Application will be closed...", ended)
             Assert.Empty(AppCore.Instances)
         Finally
             RemoveHandler AppCore.EndApplication, onEnd

@@ -10,6 +10,7 @@ Public Class FontTests
         TestEnv.UseTempUser()
         Dim fontCfg As String = Paths.UserPath().ConcatPath(AppCore.CurrentSwitchName & "\config\layouts\Font.cfg")
         Dim before As Font = AppCore.Font
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Try
             AppCore.IsReady = True
             AppCore.Font = New Font(FontFamily.GenericSansSerif, 13, FontStyle.Bold)
@@ -21,7 +22,15 @@ Public Class FontTests
             AppCore.LoadFont()
             Assert.Equal(13.0F, AppCore.Font.Size)
             Assert.Equal(FontStyle.Bold, AppCore.Font.Style)
+
+            ' a fractional size read back under a culture with a decimal comma
+            AppCore.IsReady = True
+            AppCore.Font = New Font(FontFamily.GenericSansSerif, 12.5F)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            AppCore.LoadFont()
+            Assert.Equal(12.5F, AppCore.Font.Size)
         Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
             AppCore.IsReady = True
             AppCore.Font = before
             AppCore.IsReady = False
