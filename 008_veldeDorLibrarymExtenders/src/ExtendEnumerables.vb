@@ -435,9 +435,9 @@ Public Module ExtendEnumerables
                 data = Replace(data, "$[" & item.Key.ToLower & "]", item.Value)
             End If
 
-            ' The bare key is replaced too, without brackets, wherever its text occurs. For
-            ' example, the key "name" also changes "username".
-            If data.ToLower.Contains(item.Key.ToLower) Then
+            ' A key that is itself a placeholder ("$[name]") is replaced as it stands; a bare key
+            ' ("name") only inside "$[...]", so "username" stays as it is.
+            If item.Key.StartsWith("$[") AndAlso data.ToLower.Contains(item.Key.ToLower) Then
                 data = Replace(data, item.Key.ToLower, item.Value)
             End If
         Next

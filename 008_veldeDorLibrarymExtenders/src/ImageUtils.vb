@@ -63,6 +63,7 @@ Public Class ImageUtils
 
         Try
             Using g = Graphics.FromImage(bmp)
+                SmoothGraphics(g)
                 g.DrawImage(Me.OriginalImage, 0, 0, width, height)
             End Using
 

@@ -50,6 +50,25 @@ Public Class ExtendersTests
         Assert.Equal("Inhalt B", Text.Encoding.UTF8.GetString(onlyB(0).Value))
         Assert.Null(ZIP.Extract(Text.Encoding.UTF8.GetBytes("kein zip"), ""))
     End Sub
+
+    <Fact>
+    Public Sub ResizeUsesTheGivenInterpolation()
+        ' black and white stretched with nearest neighbour: no grey in between
+        Dim source As New Drawing.Bitmap(2, 1)
+        source.SetPixel(0, 0, Drawing.Color.Black)
+        source.SetPixel(1, 0, Drawing.Color.White)
+        Dim resized As Drawing.Bitmap = CType(source.Resize(8, 4, interpolationMode:=Drawing.Drawing2D.InterpolationMode.NearestNeighbor), Drawing.Bitmap)
+        For x As Integer = 0 To 7
+            Assert.Contains(CInt(resized.GetPixel(x, 2).R), {0, 255})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PlaceholderKeyReplacesOnlyItsPlaceholder()
+        ' a bare key replaces its placeholder, not the same word elsewhere
+        Dim values As New List(Of KeyValuePair(Of String, String)) From {New KeyValuePair(Of String, String)("name", "Ada")}
+        Assert.Equal("Ada username", values.ReplacePlaceholders("$[name] username"))
+    End Sub
 End Class
 
 Public Class AppSettingsTests
