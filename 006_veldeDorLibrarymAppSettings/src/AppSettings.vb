@@ -145,6 +145,10 @@ Public Module AppSettings
         End Get
     End Property
     Public _SettingsFile As ImmutableDictionary(Of String, FileInfo) = Nothing
+    ''' <summary>
+    ''' Full names of the settings files whose settings could not be read.
+    ''' </summary>
+    Private _UnreadableFiles As ImmutableHashSet(Of String) = ImmutableHashSet(Of String).Empty
     Public ReadOnly Property SettingsFile(Optional switchName As String = "") As FileInfo
         Get
             If Len(switchName) = 0 Then switchName = AppSettings.Switchname
@@ -444,6 +448,7 @@ Exit_This:
                     ' Priority.config, whatever SettingsFilesExtension is set to.
                     Dim tmpD As XDocument = XDocument.Load(New FileInfo(mExtenders.ExtendStrings.ConcatPath(Paths.ApplicationPath, "config/Priority.config")).FullName)
                     For Each setting As XElement In tmpD.Element("Settings").Elements("Setting")
+                        If IsNothing(setting.Element("Key")) Then Continue For
                         If setting.Element("Key").Value.Equals("Redirect", StringComparison.OrdinalIgnoreCase) AndAlso Len(setting.Element("Value").Value) > 0 Then sPrioRedirectTo = setting.Element("Value").Value : Exit For
                     Next setting
                     ' The priority file's Redirect is dropped when it equals or contains the
@@ -461,6 +466,7 @@ Exit_This:
                     Try
                         Dim tmpD As XDocument = XDocument.Load(cFile.FullName)
                         For Each setting As XElement In tmpD.Element("Settings").Elements("Setting")
+                            If IsNothing(setting.Element("Key")) Then Continue For
                             If setting.Element("Key").Value.Equals("Redirect", StringComparison.OrdinalIgnoreCase) AndAlso Len(setting.Element("Value").Value) > 0 Then sRedirect = setting.Element("Value").Value : Exit For
                         Next setting
                     Catch ex As Exception
@@ -471,16 +477,19 @@ Exit_This:
             'Adding each Value to Items
             Try
                 Dim tmpD As XDocument = XDocument.Load(cFile.FullName)
-                ' A Setting without a Key or Value element throws and ends this loop; settings
-                ' read before it are kept and later ones are dropped.
+                ' A Setting without a Key or Value element is skipped. A file that can't be read
+                ' is not overwritten by a later save.
                 For Each setting As XElement In tmpD.Element("Settings").Elements("Setting")
+                    If IsNothing(setting.Element("Key")) OrElse IsNothing(setting.Element("Value")) Then Continue For
                     ' Keys are stored lower-cased, so lookups ignore case. Remove before Add lets
                     ' a key that appears twice in the file keep its last value instead of
                     ' throwing.
                     tmpItems.Remove(setting.Element("Key").Value.ToLower)
                     tmpItems.Add(setting.Element("Key").Value.ToLower, New AppSettingItem(setting))
                 Next setting
+                _UnreadableFiles = _UnreadableFiles.Remove(cFile.FullName)
             Catch ex As Exception
+                _UnreadableFiles = _UnreadableFiles.Add(cFile.FullName)
             End Try
         End If
 
@@ -624,6 +633,7 @@ Exit_This:
                                                             New XAttribute("SwitchName", switchName),
                                                             tmpD}))
 
+            If _UnreadableFiles.Contains(tmpFI.FullName) Then returnMsg = $"File '{tmpFI.FullName}' could not be read and is not overwritten!" : Return False
             If Not tmpFI.Directory.Exists Then tmpFI.Directory.Create()
             tmpX.Save(tmpFI.FullName)
 

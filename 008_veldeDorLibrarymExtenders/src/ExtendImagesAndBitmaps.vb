@@ -348,13 +348,10 @@ Public Module ExtendImagesAndBitmaps
     Public Function Concat(ByVal sender As Bitmap, ByVal addOnImage As Bitmap, ByVal addOnPosition As Point, ByVal addOnSize As Size, Optional ByRef returnMsg As String = "") As Bitmap
         Dim original As Bitmap = sender
         Using g As Graphics = Graphics.FromImage(original)
-            ' The Using disposes addOnImage, so the caller's add-on bitmap can't be used after
-            ' this call. The add-on is drawn onto sender itself, and the returned bitmap is
-            ' that same instance. returnMsg is never set.
-            Using addOn As Bitmap = addOnImage
-                g.DrawImage(addOn, addOnPosition.X, addOnPosition.Y, addOnSize.Width, addOnSize.Height)
-                Return original
-            End Using
+            ' addOnImage stays the caller's and is not disposed. The add-on is drawn onto sender
+            ' itself, and the returned bitmap is that same instance. returnMsg is never set.
+            g.DrawImage(addOnImage, addOnPosition.X, addOnPosition.Y, addOnSize.Width, addOnSize.Height)
+            Return original
         End Using
     End Function
     ''' <summary>

@@ -64,6 +64,15 @@ Public Class ExtendersTests
     End Sub
 
     <Fact>
+    Public Sub ConcatLeavesTheAddOnToTheCaller()
+        Dim addOn As New Drawing.Bitmap(2, 2)
+        addOn.SetPixel(0, 0, Drawing.Color.Red)
+        Dim result As Drawing.Bitmap = New Drawing.Bitmap(4, 4).Concat(addOn, New Drawing.Point(0, 0), New Drawing.Size(2, 2))
+        Assert.Equal(255, CInt(result.GetPixel(0, 0).R))
+        Assert.Equal(255, CInt(addOn.GetPixel(0, 0).R))
+    End Sub
+
+    <Fact>
     Public Sub PlaceholderKeyReplacesOnlyItsPlaceholder()
         ' a bare key replaces its placeholder, not the same word elsewhere
         Dim values As New List(Of KeyValuePair(Of String, String)) From {New KeyValuePair(Of String, String)("name", "Ada")}
@@ -92,6 +101,22 @@ Public Class AppSettingsTests
         veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Host", "", , , , False, "Other") = "otherhost"
         Assert.True(veldeDor.Library.mAppSettings.AppSettings.SaveSettingsForm(Nothing, False, "Other", msg), msg)
         Assert.Contains("otherhost", File.ReadAllText(veldeDor.Library.mAppSettings.AppSettings.SettingsFile("Other").FullName))
+    End Sub
+
+    <Fact>
+    Public Sub BadSettingsDoNotCostTheOthers()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "cfg_" & Guid.NewGuid.ToString("N")) & "\"
+        Directory.CreateDirectory(dir.TrimEnd("\"c))
+        ' a setting without a key is skipped, the ones after it are read
+        File.WriteAllText(dir & "Default.config", "<Settings><Setting><Value>x</Value></Setting><Setting><Key>Proxy.Host</Key><Value>localhost</Value></Setting></Settings>")
+        ' a file that can't be read is kept as it is on save
+        Dim broken As String = "<Settings><Setting><Key>Proxy.Host</Key><Value>otherhost</Value></Setting>"
+        File.WriteAllText(dir & "Other.config", broken)
+        veldeDor.Library.mAppSettings.AppSettings.BasePath = dir
+        Assert.Equal("localhost", veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Host"))
+        veldeDor.Library.mAppSettings.AppSettings.Item("Proxy.Port", "", , , , False, "Other") = "8080"
+        Assert.False(veldeDor.Library.mAppSettings.AppSettings.SaveSettingsForm(Nothing, False, "Other"))
+        Assert.Equal(broken, File.ReadAllText(veldeDor.Library.mAppSettings.AppSettings.SettingsFile("Other").FullName))
     End Sub
 End Class
 
